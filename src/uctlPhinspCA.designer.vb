@@ -1,0 +1,114 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class uctlPhinspCA
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.grdPhinspDED = New TELTANORSystem.GUI.Controls.TELTANORGridNET()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        CType(Me.grdPhinspDED, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'grdPhinspDED
+        '
+        Me.grdPhinspDED.AllowAddNew = True
+        DataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
+        Me.grdPhinspDED.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.grdPhinspDED.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.grdPhinspDED.AutoTabInReadOnlyCell = False
+        Me.grdPhinspDED.ChangeCellOnRightClick = False
+        DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle5.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle5.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.grdPhinspDED.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle5
+        Me.grdPhinspDED.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grdPhinspDED.ColumnType = TELTANORSystem.GUI.Controls.TELTANORGridNET.GridColumnType.Generic
+        DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle6.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle6.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle6.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle6.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.grdPhinspDED.DefaultCellStyle = DataGridViewCellStyle6
+        Me.grdPhinspDED.Editable = False
+        Me.grdPhinspDED.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.grdPhinspDED.FileSaveLocation = ""
+        Me.grdPhinspDED.GlobalGLDSYSDistrict = Nothing
+        Me.grdPhinspDED.GridBold = False
+        Me.grdPhinspDED.GridFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grdPhinspDED.GrowingCombo = False
+        Me.grdPhinspDED.HeaderBold = False
+        Me.grdPhinspDED.HeaderFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grdPhinspDED.ImportBypassRowsWithDuplicateData = False
+        Me.grdPhinspDED.ImportColumns = 0
+        Me.grdPhinspDED.ImportMaximumRows = 10000
+        Me.grdPhinspDED.InterceptTabs = True
+        Me.grdPhinspDED.JustCalculateNoOfPages = False
+        Me.grdPhinspDED.Location = New System.Drawing.Point(3, 3)
+        Me.grdPhinspDED.Name = "grdPhinspDED"
+        Me.grdPhinspDED.Persistence = False
+        Me.grdPhinspDED.PresetNewAccountClassColumnWithWildCards = False
+        Me.grdPhinspDED.ProcessBackTabKeyPressed = False
+        Me.grdPhinspDED.RowHeight = 22
+        Me.grdPhinspDED.Size = New System.Drawing.Size(495, 47)
+        Me.grdPhinspDED.SmartCombo = False
+        Me.grdPhinspDED.TabIndex = 1
+        Me.grdPhinspDED.WordWrap = True
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.grdPhinspDED)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 8)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(504, 56)
+        Me.GroupBox1.TabIndex = 3
+        Me.GroupBox1.TabStop = False
+        '
+        'uctlPhinspCA
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Name = "uctlPhinspCA"
+        Me.Size = New System.Drawing.Size(515, 67)
+        CType(Me.grdPhinspDED, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents grdPhinspDED As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+
+End Class
