@@ -557,7 +557,7 @@ Public Class DataForm
 
 #Region "Delete"
     ' Currently, the DataForm does not Delete data
-    Public Sub DeleteData(Optional data As Object = Nothing) Implements IDataForm.DeleteData
+    Public Sub DeleteData(data As Object) Implements IDataForm.DeleteData
     End Sub
 #End Region
 
@@ -573,7 +573,7 @@ Public Class DataForm
 #End Region
 
 #Region "Retrieve"
-    Public Sub GetData(Optional data As Object = Nothing) Implements IDataForm.GetData
+    Public Sub GetData(data As Object) Implements IDataForm.GetData
         Dim emp As Employee
         emp = TryCast(data, Employee)
         ' Data that is not an Employee leaves the current employee and its comments unchanged.
@@ -598,7 +598,7 @@ Public Class DataForm
 
 
     ' Currently, the DataForm does not Validate data
-    Public Sub ValidateData(Optional data As Object = Nothing) Implements IDataForm.ValidateData
+    Public Sub ValidateData(data As Object) Implements IDataForm.ValidateData
     End Sub
 
 #End Region
@@ -606,7 +606,10 @@ Public Class DataForm
 #Region "Save"
 
     ' Currently, the DataForm has no data to save
-    Public Sub SaveData(Optional data As Object = Nothing) Implements IDataForm.SaveData
+    Private Sub SaveData()
+        SaveData(Nothing)
+    End Sub
+    Public Sub SaveData(data As Object) Implements IDataForm.SaveData
         ' _IsSaved is set to True and never cleared, so after the first save the navigation checks
         ' of _IsSaved always pass.
         _IsDirty = False

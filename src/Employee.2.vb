@@ -28,7 +28,7 @@ Partial Public Class Employee
                             " is mal-formed", _
                             "Employee.GetEmpDemographic()", _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            GUI.GlobalDialogs.TELTANORExceptionReporter.ReportCriticalException(
+            TELTANORSystem.GUI.GlobalDialogs.TELTANORExceptionReporter.ReportCriticalException(
                 GetType(Employee), "Invalid Di0SSN key for employee passed", True)
             Return Nothing
             '
@@ -53,6 +53,7 @@ Partial Public Class Employee
         '
         '(c) set-up the receive handler
         _GetEmployeeResult = New Employee(Nothing, Nothing)
+        _PerPay = New PER_PAY()
         '
         '---------------------------------------------------
         '(d) Save the Socket so that the handler can use it
@@ -259,6 +260,7 @@ Partial Public Class Employee
         '
         '(b) set-up the receive handler
         _GetEmployeeResult = New Employee(Nothing, Nothing)
+        _PerPay = New PER_PAY()
         '------------------------------------------------------------------------
         ' (d) Save the Socket so that the handler can use it
         'Called the first time

@@ -192,7 +192,7 @@ Partial Public Class Employee
         Public BankABANumber As String
         Public EmpID As String
 
-        Public Shared ReadOnly BUFFERSIZE As Integer = 540   ' WARNING: If changing the size, you must also update Dir Packet !!!
+        Public Shared ReadOnly BUFFERSIZE As Integer = 546   ' WARNING: If changing the size, you must also update Dir Packet !!!
 
         Public RFU As String
 
@@ -213,8 +213,8 @@ Partial Public Class Employee
                 If String.IsNullOrEmpty(theString) Then
                     Return SearchSpec
                 Else
-                    ' Every offset below assumes exactly BUFFERSIZE (540) characters, and the
-                    ' largest read ends at 531 + 4 = 535, so this length check is what keeps each
+                    ' Every offset below assumes exactly BUFFERSIZE (546) characters, and the
+                    ' RFU read runs from 535 to the end, so this length check is what keeps each
                     ' Substring call in range.
                     If theString.Length <> EMPLOYEE_SEARCH_SPEC.BUFFERSIZE Then
                         Return SearchSpec
@@ -303,7 +303,7 @@ Partial Public Class Employee
                 .EmplPhoneNumber = theString.Substring(419, 7)
                 .EmplWorkAreaCode = theString.Substring(426, 3)
                 .EmplWorkPhoneNumber = theString.Substring(429, 7)
-                .EmplWorkExtension = theString.Substring(436, 4)
+                .EmplWorkExtension = theString.Substring(436, 10)
                 .LastCheckDateStart = theString.Substring(446, 10)
                 .LastCheckDateEnd = theString.Substring(456, 10)
 
@@ -347,7 +347,7 @@ Partial Public Class Employee
                 .BankABANumber = theString.Substring(521, 10)
                 .EmpID = theString.Substring(531, 4)
 
-                .RFU = theString.Substring(523)
+                .RFU = theString.Substring(535)
 
             End With
 

@@ -72,9 +72,9 @@ Partial Public Class Employee
 
             End With
 
-            ' A BASIC_SC search sends only the header. Every other search type appends the
+            ' A Simple search sends only the header. Every other search type appends the
             ' extended block below.
-            If SearchType = EMP_SEARCH_TYPE.BASIC_SC Then
+            If SearchType = EMP_SEARCH_TYPE.Simple Then
 
                 ToString = temp.ToString
 
@@ -386,7 +386,7 @@ Partial Public Class Employee
         ''' BUFFERSIZE is Shared ReadOnly, so all instances share one value and it cannot be
         ''' reassigned after the type is initialized.
         ''' </summary>
-        Public Shared ReadOnly BUFFERSIZE As Integer = 1201
+        Public Shared ReadOnly BUFFERSIZE As Integer = 1288
 
     End Class
 

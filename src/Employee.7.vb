@@ -57,9 +57,9 @@ Partial Public Class Employee
                 .Append(SearchCoverageToString(SearchCoverage)) '1
                 .Append(GetFixedLengthString(FiscalYear, 2, CChar(Space(1)), True)) '2
 
-                ' A Quick search sends only the header fields built above. Everything below is
+                ' A Simple search sends only the header fields built above. Everything below is
                 ' added only for other search types.
-                If SearchType = enumSearchType.Quick Then
+                If SearchType = EMP_SEARCH_TYPE.Simple Then
                     searchSpec = esSearchSpec.ToString
                 Else
                     With esSearchSpec

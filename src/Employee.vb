@@ -86,7 +86,7 @@ Partial Public Class Employee
 
                 End Try
 
-                ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.FeatureType.GetEmployee, "GetEmployee", FormName))
+                ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.GetEmployeeUsed, "GetEmployee", FormName))
 
             Catch ex As Exception
 
@@ -136,13 +136,13 @@ Partial Public Class Employee
         End Try
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf getEmployeeArrayProcessCommand
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessEmployeeSearchEx
         Catch ex As Exception
 
         End Try
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf getEmployeeArrayProcessCommandEx
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetEmployee
         Catch ex As Exception
 
         End Try
@@ -526,9 +526,9 @@ Partial Public Class Employee
             Dim strFeatureName As String = strSearchType & Space(1) & strCoverage & " Search"
 
             If Spec.OriginalSearchType = EMP_SEARCH_TYPE.Advanced Then
-                featureEvent = New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.FeatureType.AdvancedSearch, strFeatureName)
+                featureEvent = New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.AdvancedSearch, strFeatureName)
             Else
-                featureEvent = New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.FeatureType.SimpleSearch, strFeatureName)
+                featureEvent = New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.SimpleSearch, strFeatureName)
             End If
 
             Dim strAdditionalInfo As String = String.Empty
@@ -552,7 +552,7 @@ Partial Public Class Employee
                 strCategory = "BySSN"
             ElseIf Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchByLastName OrElse Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchByFirstName Then
                 strCategory = "ByName"
-            ElseIf Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchByExternalRef Then
+            ElseIf Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchByExternalReference Then
                 strCategory = "ByExtRef"
             ElseIf Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchByAlternateID Then
                 strCategory = "ByEmpID"

@@ -2,10 +2,11 @@ Option Explicit On
 
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures
+Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports System.Data
 Imports TELTANORControls.ErrComponent
 Imports SELVEVEL.modGlobal
-Partial Public Module GlobalServerCalls
+Partial Public NotInheritable Class GlobalServerCalls
 
 #Region "PRIVATE MEMBER VARIABLES"
     '#################################################################
@@ -31,7 +32,7 @@ Partial Public Module GlobalServerCalls
     ''' other status leaves _UpdateEIDCodeTableResult as it was. Finally always clears
     ''' _IsProcessing.
     ''' </summary>
-    Private Sub ProcessUpdateEIDCodeTable(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+    Private Shared Sub ProcessUpdateEIDCodeTable(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
             ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         Try
             'UN-register these notifications to prevent cross contamination.
@@ -79,7 +80,7 @@ Partial Public Module GlobalServerCalls
     ''' also lets other UI code start another call; the leading wait loop queues such a call behind
     ''' this one.
     ''' </summary>
-    Public Function GetOdometeredExtRef(ByRef SearchSocket As TELTANORSocketProxy, ByVal parms As GetOdometeredExtRefRequest) As GetOdometeredExtRefResult
+    Public Shared Function GetOdometeredExtRef(ByRef SearchSocket As TELTANORSocketProxy, ByVal parms As GetOdometeredExtRefRequest) As GetOdometeredExtRefResult
         'Check if Currently Processing another request
         'If there is, loop and wait until the proccessing is completed
         While _IsProcessing
@@ -135,7 +136,7 @@ Partial Public Module GlobalServerCalls
     ''' RemoveHandler on a handler that is not attached does nothing. Whatever the status, Finally
     ''' clears _IsProcessing, which releases the wait loop in GetOdometeredExtRef.
     ''' </summary>
-    Private Sub ProcessGetOdometeredExtRef(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+    Private Shared Sub ProcessGetOdometeredExtRef(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
             ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         Try
             'UN-register these notifications to prevent cross contamination.
@@ -201,7 +202,7 @@ Partial Public Module GlobalServerCalls
     ''' The result is first built with parms.Mode, so even an empty or unmatched reply returns the
     ''' caller's Mode.
     ''' </summary>
-    Public Function CheckDuplicateExtRef(ByRef SearchSocket As TELTANORSocketProxy, ByVal parms As CheckDuplicateExtRefRequest) As CheckDuplicateExtRefResult
+    Public Shared Function CheckDuplicateExtRef(ByRef SearchSocket As TELTANORSocketProxy, ByVal parms As CheckDuplicateExtRefRequest) As CheckDuplicateExtRefResult
         'Check if Currently Processing another request
         'If there is, loop and wait until the proccessing is completed
         While _IsProcessing
@@ -252,7 +253,7 @@ Partial Public Module GlobalServerCalls
     ''' Same life cycle as ProcessGetOdometeredExtRef: it removes itself on entry and in Finally,
     ''' and Finally always clears _IsProcessing.
     ''' </summary>
-    Private Sub ProcessCheckDuplicateExtRef(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+    Private Shared Sub ProcessCheckDuplicateExtRef(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
             ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         Try
             'UN-register these notifications to prevent cross contamination.
@@ -313,7 +314,7 @@ Partial Public Module GlobalServerCalls
 
     ''Private vars needed
 
-    Friend Function GetSTRSRates(ByRef holdData As STRSRatesData) As Boolean
+    Friend Shared Function GetSTRSRates(ByRef holdData As STRSRatesData) As Boolean
 
         'init vars
         _holdSTRSRatesData = holdData
@@ -528,7 +529,7 @@ Partial Public Module GlobalServerCalls
 
     End Function
 
-    Private Sub ProcessGetSTRSRates(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+    Private Shared Sub ProcessGetSTRSRates(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         ' Only a reply to command "18" with option STR_04 is handled here. Any other reply returns
         ' without clearing _IsProcessing. This handler never removes itself, so GetSTRSRates
@@ -662,7 +663,7 @@ Partial Public Module GlobalServerCalls
     ''' the handlers and sort the view by District. The return value is True when no error status
     ''' was recorded.
     ''' </summary>
-    Friend Function GetPERSRates(ByRef holdData As PERSRatesData) As Boolean
+    Friend Shared Function GetPERSRates(ByRef holdData As PERSRatesData) As Boolean
 
         'init vars
         _holdPERSRatesData = holdData
@@ -838,4 +839,4 @@ Partial Public Module GlobalServerCalls
 
 #End Region
 
-End Module
+End Class

@@ -151,7 +151,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                         Ctr = 0
                         Try
                             For Each tRec As String In tRecs
-                                _GetLinkedPaySchedulesResult(Ctr) = PAY_SCHEDULE_RECORD.FromRecordString(tRec)
+                                _GetLinkedPaySchedulesResult(Ctr) = PAY_SCHEDULE_RECORD.FromString(tRec)
                                 Ctr += 1
                             Next
                         Catch ex As Exception

@@ -434,6 +434,93 @@ Partial Public NotInheritable Class GlobalServerCalls
 		End If
 	End Sub
 
+	'Pay lines of one employee for the Time Card screen (HRE/HRPTA 02/03)
+	Friend Shared Function GetPayLineRecords(ByRef SearchSocket As TELTANORSocketProxy, ByVal strDistrict As String, ByVal strYear As String, ByVal strSSN As String, ByVal strSite As String) As String
+		EntryPoint._SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
+		EntryPoint._SCB.ResetRecords()
+		EntryPoint._SCB.SuppressStatus = True
+		If _PayLineDataTable.Columns.Count = 0 Then
+			_PayLineDataTable.Columns.Add(_GRD_PAY_LINE_NO, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_ACCT_CLASS, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_ACCT_PPP_SEQ, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_ACCT_PPA_SEQ, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_STAT_DED, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_POS_NO, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_PLRATE, Type.GetType("System.String"))
+			_PayLineDataTable.Columns.Add(_GRD_PAY_TYPE, Type.GetType("System.String"))
+		End If
+
+		_PayLineDataTable.Rows.Clear()
+		'now make the call
+		Dim strRec_Key As String = ""
+		Try
+			' The key is district(3), full year(4), SSN(9, dashes removed) and the form's site(4).
+			strRec_Key = strRec_Key & strDistrict.PadLeft(3, "0")
+			strRec_Key = strRec_Key & getFullYear(strYear)
+			strRec_Key = strRec_Key & strSSN.Replace("-", "").PadLeft(9, "0")
+			strRec_Key = strRec_Key & strSite.PadLeft(4, "0")
+		Catch ex As Exception
+		End Try
+		' Set up to intercept output from server
+		AddHandler EntryPoint._SCB.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessPayLineRecord)
+		AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+
+		_IsProcessing = True
+
+		Dim TaskInfo As New TELTANORDataStructures.ServerTaskInfo("HRE", "HRPTA", "GENERAL")
+		SearchSocket.SendCommand(TaskInfo, New TELTANORDataStructures.ServerCommandInfo(TaskInfo, STR_02, STR_03, STR_00, "N", strRec_Key))
+
+
+		While _IsProcessing
+			Application.DoEvents()
+		End While
+
+		Return ""
+
+	End Function
+
+	Private Shared Sub ProcessPayLineRecord(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+		If MH.strCmd = STR_02 And MH.strOption = STR_03 Then
+			remDatabaseEventHandles()
+
+			Dim strInfoParts() As String = EntryPoint._SCB.Records
+			If strInfoParts(LBound(strInfoParts)) Is Nothing Then
+				_IsProcessing = False
+				Exit Sub
+			End If
+			Dim strRecords() As String = SplitRecords(strInfoParts, CType(MH.strRec_Size, Integer), False)
+			Try
+				Select Case MH.strStatus
+
+					Case STR_03
+
+						For i As Integer = 0 To UBound(strRecords)
+							Dim myRow As DataRow = _PayLineDataTable.NewRow()
+							' The record layout (96) is pay line 1-2, account class 3-66, PPP
+							' sequence 67-68, PPA sequence 69-70, stat-ded profile 71-74, position
+							' 75-82, rate 83-92 ("12.50") and pay type 93-96.
+							myRow(_GRD_PAY_LINE_NO) = Mid(strRecords(i), 1, 2)
+							myRow(_GRD_ACCT_CLASS) = Trim(Mid(strRecords(i), 3, 64))
+							myRow(_GRD_ACCT_PPP_SEQ) = Mid(strRecords(i), 67, 2)
+							myRow(_GRD_ACCT_PPA_SEQ) = Mid(strRecords(i), 69, 2)
+							myRow(_GRD_STAT_DED) = Trim(Mid(strRecords(i), 71, 4))
+							myRow(_GRD_POS_NO) = Trim(Mid(strRecords(i), 75, 8))
+							myRow(_GRD_PLRATE) = Trim(Mid(strRecords(i), 83, 10))
+							myRow(_GRD_PAY_TYPE) = Trim(Mid(strRecords(i), 93, 4))
+							_PayLineDataTable.Rows.Add(myRow)
+						Next
+
+					Case STR_04
+					Case STR_05
+				End Select
+				_LastMessageHeader = MH
+			Catch ex As Exception
+			End Try
+			_IsProcessing = False
+
+		End If
+	End Sub
+
 	'FD1027
 	Friend Shared Function GetBatchRecords(ByRef SearchSocket As TELTANORSocketProxy, ByVal strDistrict As String, ByVal strYear As String) As String
 		EntryPoint._SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
@@ -572,4 +659,56 @@ Partial Public NotInheritable Class GlobalServerCalls
 
 	End Function
 
+
+	Private Shared Sub ProcessBatchTransRecord(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+		If MH.strCmd = STR_03 And MH.strOption = STR_01 Then
+			remDatabaseEventHandles()
+
+			Dim strInfoParts() As String = EntryPoint._SCB.Records
+			If strInfoParts(LBound(strInfoParts)) Is Nothing Then
+				_IsProcessing = False
+				Exit Sub
+			End If
+			Dim strRecords() As String = SplitRecords(strInfoParts, CType(MH.strRec_Size, Integer), False)
+			Try
+				Select Case MH.strStatus
+
+					Case STR_03
+
+						For i As Integer = 0 To UBound(strRecords)
+							Dim myRow As DataRow = _BatchTransDataTable.NewRow()
+							' The record layout (200) is tran code 1-2, hours/days 3-9, rate
+							' 10-19, hours per day 20-24, pay amount 25-34, pay type 35-38, start
+							' 39-48 and end 49-58 (MM/dd/yyyy), SSN 59-69, name 70-99, account
+							' 100-163, and the passed-back overrides 164-179, rate type 180, stat-ded
+							' profile 181-184 and SSN 185-193; 194-200 reserved.
+							myRow(_GRD_TRAN_CODE) = Mid(strRecords(i), 1, 2)
+							myRow(_GRD_HOURS_DAYS) = Trim(Mid(strRecords(i), 3, 7))
+							myRow("RATE") = Trim(Mid(strRecords(i), 10, 10))
+							myRow(_GRD_HOURS_DAY) = Trim(Mid(strRecords(i), 20, 5))
+							myRow(_GRD_PAY_AMOUNT) = Trim(Mid(strRecords(i), 25, 10))
+							myRow(_GRD_PAY_TYPE) = Trim(Mid(strRecords(i), 35, 4))
+							If Trim(Mid(strRecords(i), 39, 10)) <> "" Then myRow(_GRD_START_DATE) = Mid(strRecords(i), 39, 10)
+							If Trim(Mid(strRecords(i), 49, 10)) <> "" Then myRow(_GRD_END_DATE) = Mid(strRecords(i), 49, 10)
+							myRow(_GRD_SSN) = Mid(strRecords(i), 59, 11)
+							myRow(_GRD_EMP_NAME) = Trim(Mid(strRecords(i), 70, 30))
+							myRow(_GRD_ACCOUNT) = Trim(Mid(strRecords(i), 100, 64))
+							myRow(_GRD_REC_DATA_OVERRIDE) = Mid(strRecords(i), 164, 16)
+							myRow(_GRD_REC_DATA_RATE_TYPE) = Mid(strRecords(i), 180, 1)
+							myRow(_GRD_REC_DATA_STAT_DED_PROFILE) = Mid(strRecords(i), 181, 4)
+							myRow(_GRD_REC_DATA_SSN) = Mid(strRecords(i), 185, 9)
+							_BatchTransDataTable.Rows.Add(myRow)
+						Next
+
+					Case STR_04
+						_holderrormessage = strInfo
+					Case STR_05
+				End Select
+				_LastMessageHeader = MH
+			Catch ex As Exception
+			End Try
+			_IsProcessing = False
+
+		End If
+	End Sub
 End Class

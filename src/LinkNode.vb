@@ -320,8 +320,8 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
                     RecCount += 1
                     ReDim Preserve Results(RecCount - 1)
                     Results(RecCount - 1) = Mid$(RecordBuffers(I), k, RecordLen)
-                    k = k + RecordLen
                 End If
+                k = k + RecordLen
             Next
         Next I
         Return Results
@@ -345,6 +345,8 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
         cln.SecurityFlag = Me.SecurityFlag
         cln.ToolTipText = Me.ToolTipText
         cln.TitleBarDescription = Me.TitleBarDescription
+        cln.ModuleOrTaskFlag = Me.ModuleOrTaskFlag
+        cln.ModuleOrTaskName = Me.ModuleOrTaskName
         cln.AdditionalRFU = Me.AdditionalRFU
         Return cln
 

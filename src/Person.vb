@@ -45,6 +45,14 @@ Public Class Person
             Me._homePhone = value
         End Set
     End Property
+    Public Property WorkPhone As PHONEINFO
+        Get
+            Return Me._workPhone
+        End Get
+        Set(ByVal value As PHONEINFO)
+            Me._workPhone = value
+        End Set
+    End Property
     Public ReadOnly Property HomePhoneStr As String
         Get
             Dim result As String = String.Empty

@@ -135,7 +135,7 @@ Public Class dlgFieldNavigationEditor
                 Catch ex As Exception
 
                 End Try
-                ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.Feature.fldnav_configSaved, msg, detail, detail))
+                ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.FieldNavigationSaved, msg, detail, detail))
             Catch ex As Exception
 
             End Try
@@ -173,7 +173,7 @@ Public Class dlgFieldNavigationEditor
             End Try
             ' Logged before showing, because ShowDialog blocks until the dialog closes. The
             ' matching close entry is written in FormClosed on both OK and Cancel.
-            ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.Feature.fldnav_configLaunched, msg, detail, detail))
+            ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.FieldNavigationLaunched, msg, detail, detail))
 
 
             ' TryCast gives Nothing when the sender is not a Form, so the dialog is then shown
@@ -255,7 +255,7 @@ Public Class dlgFieldNavigationEditor
             Catch ex As Exception
 
             End Try
-            ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.Feature.fldnav_configClosed, msg, detail, detail))
+            ApplicationLogManager.ApplicationLog.AddLog(New ApplicationLogManager.FeatureUsedEvent(ApplicationLogManager.LoggableEvents.FieldNavigationClosed, msg, detail, detail))
         Catch ex As Exception
 
         End Try

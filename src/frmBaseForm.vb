@@ -1,3 +1,4 @@
+Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Public Class frmBaseForm
@@ -774,7 +775,7 @@ Public Class frmBaseForm
         _InstanceCount -= 1
     End Function
 
-    Public Overridable Property CurrentEmployee() As Employee Implements TELTANORSystem.TELTANORNetBase.IDataForm.CurrentEmployee
+    Public Overridable Property CurrentEmployee() As Employee
         Get
             Return _CurrentEmployee
         End Get
@@ -797,7 +798,7 @@ Public Class frmBaseForm
     ''' if the user has made changes to data and has chosen not to save out completely, then those changes are reneterd in dirty link state.
     ''' 
     ''' </remarks>
-    Public Overridable Property IsLinked() As Boolean Implements TELTANORSystem.TELTANORNetBase.IDataForm.IsLinked
+    Public Overridable Property IsLinked() As Boolean
         Get
             Return _IsLinked
         End Get
@@ -829,7 +830,7 @@ Public Class frmBaseForm
         End Get
     End Property
 
-    Public Overridable ReadOnly Property ClosedBySpeedLinkTray() As Boolean Implements TELTANORSystem.TELTANORNetBase.IDataForm.ClosedBySpeedLinkTray
+    Public Overridable ReadOnly Property ClosedBySpeedLinkTray() As Boolean
         Get
             Return _ClosedBySpeedLinkTray
         End Get
@@ -926,6 +927,14 @@ Public Class frmBaseForm
         Get
             Return tslEmployee
         End Get
+    End Property
+    Public Overridable Property WillListenForChanges() As Boolean Implements IEmployeeStatusContainer.WillListenForChanges
+        Get
+            Return _willListenForChanges
+        End Get
+        Set(ByVal value As Boolean)
+            _willListenForChanges = value
+        End Set
     End Property
     Public Overridable Property ID() As String Implements TELTANORSystem.TELTANORNetBase.IDataForm.ID
         Get

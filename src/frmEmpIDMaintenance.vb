@@ -6,13 +6,14 @@ Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.TELTANORNetBase.GlobalInheritedFunctions
 Imports TELTANORSystem.GUI.Controls
+Imports SELVEVEL.UserSecurityManager
 
 Public Class frmEmpIDMaintenance
     Implements IDataForm
     Implements IEmployeeStatusContainer
     Shadows Event DataFormClosed(ByVal sender As IDataForm, ByVal data As Object, ByVal header As String) Implements IDataForm.DataFormClosed
     Event DataFormShown(ByVal sender As IDataForm, ByVal data As Object, ByVal header As String) Implements IDataForm.DataFormShown
-    Shadows Event DataObjectChanged(ByVal sender As IDataForm, ByVal data As Object, ByVal header As String) Implements IDataForm.DataObjectChanged
+    Shadows Event DataObjectChanged(ByVal sender As IDataForm, ByVal data As Object) Implements IDataForm.DataObjectChanged
 #Region "Member Variables"
     Private _MyMode As DATA_FORM_MODE
     Private _MyID As String
@@ -795,7 +796,7 @@ Public Class frmEmpIDMaintenance
         End Set
     End Property
 
-    Public ReadOnly Property CloseCancelled() As Boolean
+    Public ReadOnly Property CloseCancelled() As Boolean Implements IDataForm.CloseCancelled
         Get
             Return _CloseCancelled
         End Get
@@ -927,7 +928,7 @@ Public Class frmEmpIDMaintenance
         End Get
     End Property
 
-    Public Property IsSaved() As Boolean Implements IDataForm.IsSaved
+    Public Property IsSaved() As Boolean
         Get
             Return Me._IsSaved
         End Get
@@ -984,7 +985,7 @@ Public Class frmEmpIDMaintenance
         End Set
     End Property
 
-    Public Property SSManager() As QSSSTatusStripManager Implements IDataForm.SSManager
+    Public Property SSManager() As QSSSTatusStripManager
         Get
             Return _SSManager
         End Get

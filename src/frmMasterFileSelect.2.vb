@@ -35,7 +35,7 @@ Partial Public Class frmMasterFileSelect
         InitializeComponent()
         booUseOnlyExistingCodes = UseOnlyExistingCodes
         strCallingForm = LCase(CallingForm)
-        strMFType = LCase(MFType)
+        strMFType = MFType
         CurrDataTable = dataTbl
         CurrSortMode = initialSortMode
         CodeColumnName = codeColName

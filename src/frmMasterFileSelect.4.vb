@@ -70,7 +70,7 @@ Partial Public Class frmMasterFileSelect
         Select Case strCallingForm.ToLower
             Case "useevents"
                 Dim events(1 - 1) As String
-                RaiseEvent SetupDataEvent(events, _itemCount)
+                RaiseEvent SetupData(events, _itemCount)
                 SetValues(events)
                 If _itemCount = 5 Then
                     HideListBoxes5()

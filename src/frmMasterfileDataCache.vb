@@ -226,11 +226,8 @@ Public Class frmMasterfileDataCache
             For ctr = 0 To Info.Length - 1
                 Dim Member As MemberInfo = Info(ctr)
 
-                If Member.GetType.IsClass Then
-                    Dim FileNameLen As Integer = Member.Name.Length
-                    ' Mid from Length - 5 takes the last six characters. For example, "ABC_CACHE"
-                    ' (length 9) yields Mid from 4, which is "_CACHE".
-                    If Mid(Member.Name, FileNameLen - 5) = "_CACHE" Then
+                If Member.MemberType = MemberTypes.NestedType Then
+                    If Member.Name.EndsWith("_CACHE") Then
                         If FileName = Member.Name Then
                             Try
                                 ' "+" is the CLR separator for a nested type name. The type must
@@ -325,9 +322,8 @@ Public Class frmMasterfileDataCache
             Dim ctr As Integer
             For ctr = 0 To Info.Length - 1
                 Dim Member As MemberInfo = Info(ctr)
-                If Member.GetType.IsClass Then
-                    Dim FileNameLen As Integer = Member.Name.Length
-                    If Mid(Member.Name, FileNameLen - 5) = "_CACHE" Then
+                If Member.MemberType = MemberTypes.NestedType Then
+                    If Member.Name.EndsWith("_CACHE") Then
                         Try
                             Dim MyObject
                             MyObject = Type.GetType("SELVEVEL.MasterfileDataCache+" & Member.Name).GetConstructor(Type.EmptyTypes).Invoke(New Object() {})
@@ -609,7 +605,7 @@ Public Class frmMasterfileDataCache
         AddHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
         AddHandler _MFSCB.NotifyServerTimeout, AddressOf HandleMasterFileTimeout
 
-        Dim sti As ServerTaskInfo = New ServerTaskInfo("QQCC", "QCC", "XDS")
+        Dim sti As ServerTaskInfo = New ServerTaskInfo("QSYSTEM", "QCC", "XDS")
         _MFSocketProxy.SendCommand(sti, New ServerCommandInfo(sti, "05", "01", "00", "Y", strBuffer, "SYSCTL", "M_MASTERFILES", 0, 0))
 
         Do While _IsProcessing = True
@@ -654,7 +650,7 @@ Public Class frmMasterfileDataCache
                         Try
 
                             Dim oMFR As New TELTANORSystem.Databases.SYSCTL.M_MASTERFILES
-                            oMFR = oMFR.FromString(strData, _MySocketProxy.ServerDataType)
+                            oMFR = oMFR.FromString(strData, _MFSocketProxy.ServerDataType)
 
                             Dim myNewRow As DataRow = _MasterfileRecs.NewRow()
 

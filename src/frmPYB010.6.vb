@@ -5,7 +5,6 @@ Imports TELTANORSystem.GUI
 Partial Public Class frmPYB010
     Inherits System.Windows.Forms.Form
 
-    Friend Property formMode As DATA_FORM_MODE
 
 
 

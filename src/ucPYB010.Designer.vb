@@ -1,6 +1,7 @@
 Imports QSSNETBase
 Imports QSSNETSHARED
 Imports QSSSYSTEM.GUI.Controls
+Imports TELTANORSystem.GUI.Controls
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ucPYB010

@@ -1,4 +1,5 @@
 Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports TELTANORSystem.GUI.Controls
 Imports System.Text
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations

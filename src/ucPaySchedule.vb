@@ -371,7 +371,7 @@ Public Class ucPaySchedule
     End Sub
 
     Private Sub qtbCode1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-        qtbCode1.Validated, qtbCode1.Validated, qtbCode2.Validated, qtbCode3.Validated, qtbCode4.Validated, qtbCode5.Validated, qtbCode6.Validated, _
+        qtbCode1.Validated, qtbCode11.Validated, qtbCode2.Validated, qtbCode3.Validated, qtbCode4.Validated, qtbCode5.Validated, qtbCode6.Validated, _
          qtbCode7.Validated, qtbCode8.Validated, qtbCode9.Validated, qtbCode10.Validated, _
          qtbCode12.Validated, qtbCode13.Validated, qtbCode14.Validated, qtbCode15.Validated, qtbCode16.Validated, _
          qtbCode17.Validated, qtbCode18.Validated, qtbCode19.Validated, qtbCode20.Validated

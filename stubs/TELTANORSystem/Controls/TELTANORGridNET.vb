@@ -1,0 +1,508 @@
+' Stand-in for the maker's TELTANORSystem framework: the data grid with cell access by column/row number,
+' row helpers, output of its rows to a file, a Dirty event, and the grid columns and editing controls
+' (text, money, date) that go with it.
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
+
+Namespace TELTANORSystem.GUI.Controls
+
+    Public Class TELTANORGridNET
+        Inherits DataGridView
+
+        Public Enum GridColumnType
+            Standard = 0
+            Generic = 0 : [String] = 0 : NormalColumn = 0 : ctStandColumn = 0 : DataGridViewTextBoxColumnType = 0
+            DataGridViewTextBoxColumn = 0 : FreeForm = 0 : AllDataEntry = 0
+            MoneyTextBoxColumn = 1
+            RestrictedForWrite = 2
+            [Static] = 2
+            OnlySpecifiedColumns = 3
+            EID = 4
+        End Enum
+
+        ''' <summary>Raised when the grid's data changes; Reason names what changed.</summary>
+        Public Event Dirty(ByVal Reason As String)
+
+        ' Designer settings kept as set.
+        Public Property ColumnType As GridColumnType
+        Public Property AllowAddNew As Boolean
+        Public Property AutoTabInReadOnlyCell As Boolean
+        Public Property ChangeCellOnRightClick As Boolean
+        Public Property GridBold As Boolean
+        Public Property HeaderBold As Boolean
+        Public Property GrowingCombo As Boolean
+        Public Property SmartCombo As Boolean
+        Public Property InterceptTabs As Boolean
+        Public Property JustCalculateNoOfPages As Boolean
+        Public Property Persistence As Boolean
+        Public Property PresetNewAccountClassColumnWithWildCards As Boolean
+        Public Property ProcessBackTabKeyPressed As Boolean
+        Public Property ImportAllowFixedLengthFile As Boolean
+        Public Property ImportAppendData As Boolean
+        Public Property ImportBypassRowsWithDuplicateData As Boolean
+        Public Property ImportColumns As Short
+        Public Property ImportFileLocation As String
+        Public Property ImportFixedLengthFileFilter As String
+        Public Property ImportFixedLengthFileFilterCol As Integer = -1
+        Public Property ImportMaximumRows As Long
+        Public Property ImportProcessEveryAcctLine As Boolean
+        Public Property ImportRemoveHeader As Boolean
+        Public Property ImportReturnFixedLengthFileRow As Boolean
+        ''' <summary>Folder (or file) that OutputGrid writes to; empty means the temp folder.</summary>
+        Public Property FileSaveLocation As String
+
+        ''' <summary>The settings the grid's money columns format and edit with.</summary>
+        Public ReadOnly Property GlobalMoneyTextBox As New TELTANORMoneyTextBoxEditingControl
+        ''' <summary>The account-class layout the grid's account columns use.</summary>
+        Public ReadOnly Property GlobalAccountClass As New TELTANORAccountClassEditingControl
+        ''' <summary>The district whose account layout GlobalAccountClass holds.</summary>
+        Public Property GlobalGLDSYSDistrict As TELTANORSystem.Databases.GLDSYS.DISTRICT
+
+        Public Property Editable As Boolean
+            Get
+                Return Not [ReadOnly]
+            End Get
+            Set(ByVal value As Boolean)
+                [ReadOnly] = Not value
+            End Set
+        End Property
+
+        Public Property GridFont As Font
+            Get
+                Return DefaultCellStyle.Font
+            End Get
+            Set(ByVal value As Font)
+                DefaultCellStyle.Font = value
+            End Set
+        End Property
+
+        Public Property HeaderFont As Font
+            Get
+                Return ColumnHeadersDefaultCellStyle.Font
+            End Get
+            Set(ByVal value As Font)
+                ColumnHeadersDefaultCellStyle.Font = value
+            End Set
+        End Property
+
+        Public Property RowHeight As Integer
+            Get
+                Return RowTemplate.Height
+            End Get
+            Set(ByVal value As Integer)
+                RowTemplate.Height = value
+                For Each r As DataGridViewRow In Rows
+                    r.Height = value
+                Next
+            End Set
+        End Property
+
+        Public Property WordWrap As Boolean
+            Get
+                Return DefaultCellStyle.WrapMode = DataGridViewTriState.True
+            End Get
+            Set(ByVal value As Boolean)
+                DefaultCellStyle.WrapMode = If(value, DataGridViewTriState.True, DataGridViewTriState.False)
+            End Set
+        End Property
+
+        ''' <summary>The current cell's row and column (-1 when there is none).</summary>
+        Public ReadOnly Property RowIndex As Integer
+            Get
+                Return If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)
+            End Get
+        End Property
+
+        Public ReadOnly Property ColIndex As Integer
+            Get
+                Return If(CurrentCell Is Nothing, -1, CurrentCell.ColumnIndex)
+            End Get
+        End Property
+
+        ''' <summary>The current row; a detached row (Index -1) when there is none.</summary>
+        Public ReadOnly Property Row As DataGridViewRow
+            Get
+                Return If(CurrentRow, New DataGridViewRow)
+            End Get
+        End Property
+
+        Public Function GetCurrentRow() As Integer
+            Return RowIndex
+        End Function
+
+        Public Function GetCurrentColumn() As Integer
+            Return ColIndex
+        End Function
+
+        Public Function GetCellValue(ByVal col As Integer, ByVal row As Integer) As Object
+            Return Item(col, row).Value
+        End Function
+
+        Public Sub SetCellValue(ByVal col As Integer, ByVal row As Integer, ByVal value As Object)
+            Item(col, row).Value = value
+        End Sub
+
+        ''' <summary>Adds an empty row and returns its index.</summary>
+        Public Function AddRow() As Integer
+            Dim i As Integer = Rows.Add()
+            RaiseEvent Dirty("AddRow")
+            Return i
+        End Function
+
+        Public Sub RemoveRow(ByVal row As DataGridViewRow)
+            If row Is Nothing OrElse row.Index < 0 OrElse row.IsNewRow Then Exit Sub
+            Rows.Remove(row)
+            RaiseEvent Dirty("RemoveRow")
+        End Sub
+
+        ''' <summary>Removes every row (or the bound data source).</summary>
+        Public Sub ClearGrid()
+            If DataSource IsNot Nothing Then DataSource = Nothing
+            Rows.Clear()
+        End Sub
+
+        ''' <summary>
+        ''' Writes the visible columns' headers and every row's formatted values, tab-separated, to a text file
+        ''' in FileSaveLocation (the temp folder when empty) and returns the file's path.
+        ''' </summary>
+        Public Function OutputGrid() As String
+            Dim path As String = FileSaveLocation
+            If String.IsNullOrEmpty(path) Then path = IO.Path.GetTempPath
+            If IO.Directory.Exists(path) OrElse path.EndsWith("\") OrElse path.EndsWith("/") Then
+                IO.Directory.CreateDirectory(path)
+                path = IO.Path.Combine(path, If(String.IsNullOrEmpty(Name), "Grid", Name) & "_" & Now.ToString("yyyyMMddHHmmss") & ".txt")
+            End If
+            Dim cols As New List(Of DataGridViewColumn)
+            For Each c As DataGridViewColumn In Columns
+                If c.Visible Then cols.Add(c)
+            Next
+            cols.Sort(Function(a, b) a.DisplayIndex.CompareTo(b.DisplayIndex))
+            Using w As New IO.StreamWriter(path, False)
+                w.WriteLine(String.Join(vbTab, cols.Select(Function(c) c.HeaderText)))
+                For Each r As DataGridViewRow In Rows
+                    If r.IsNewRow Then Continue For
+                    w.WriteLine(String.Join(vbTab, cols.Select(Function(c) Convert.ToString(r.Cells(c.Index).FormattedValue))))
+                Next
+            End Using
+            Return path
+        End Function
+
+        Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            RaiseEvent Dirty("CellValueChanged")
+        End Sub
+
+        ' The Enter key moves to the next cell like Tab; AutoTabInReadOnlyCell skips read-only cells.
+        Protected Overrides Sub OnCellEnter(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellEnter(e)
+            If AutoTabInReadOnlyCell AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso Item(e.ColumnIndex, e.RowIndex).ReadOnly Then
+                For c As Integer = e.ColumnIndex + 1 To ColumnCount - 1
+                    If Columns(c).Visible AndAlso Not Item(c, e.RowIndex).ReadOnly Then
+                        Dim col As Integer = c, row As Integer = e.RowIndex
+                        BeginInvoke(New MethodInvoker(Sub() If row < RowCount AndAlso col < ColumnCount Then CurrentCell = Item(col, row)))
+                        Exit For
+                    End If
+                Next
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCellMouseDown(ByVal e As DataGridViewCellMouseEventArgs)
+            If ChangeCellOnRightClick AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then CurrentCell = Item(e.ColumnIndex, e.RowIndex)
+            MyBase.OnCellMouseDown(e)
+        End Sub
+    End Class
+
+#Region "Text column"
+    Public Class TELTANORTextBoxColumn
+        Inherits DataGridViewColumn
+        Public Sub New()
+            MyBase.New(New TELTANORTextBoxCell)
+        End Sub
+    End Class
+
+    Public Class TELTANORTextBoxCell
+        Inherits DataGridViewTextBoxCell
+        Public Overrides ReadOnly Property EditType As Type
+            Get
+                Return GetType(TELTANORTextBoxEditingControl)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The text box a TELTANORTextBoxColumn edits with (content spec, case and length rules of TELTANORTextBox).</summary>
+    Public Class TELTANORTextBoxEditingControl
+        Inherits TELTANORTextBox
+        Implements IDataGridViewEditingControl
+
+        Public Property EditingControlDataGridView As DataGridView Implements IDataGridViewEditingControl.EditingControlDataGridView
+        Public Property EditingControlRowIndex As Integer Implements IDataGridViewEditingControl.EditingControlRowIndex
+        Public Property EditingControlValueChanged As Boolean Implements IDataGridViewEditingControl.EditingControlValueChanged
+
+        Public Overridable Property EditingControlFormattedValue As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
+            Get
+                Return Text
+            End Get
+            Set(ByVal value As Object)
+                Text = Convert.ToString(value)
+            End Set
+        End Property
+
+        Public ReadOnly Property EditingPanelCursor As Cursor Implements IDataGridViewEditingControl.EditingPanelCursor
+            Get
+                Return Cursors.IBeam
+            End Get
+        End Property
+
+        Public ReadOnly Property RepositionEditingControlOnValueChange As Boolean Implements IDataGridViewEditingControl.RepositionEditingControlOnValueChange
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overridable Function GetEditingControlFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
+            Return EditingControlFormattedValue
+        End Function
+
+        Public Sub ApplyCellStyleToEditingControl(ByVal style As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl
+            Font = style.Font
+            ForeColor = style.ForeColor
+            BackColor = style.BackColor
+            TextAlign = If(style.Alignment.ToString.EndsWith("Right"), HorizontalAlignment.Right, If(style.Alignment.ToString.EndsWith("Center"), HorizontalAlignment.Center, HorizontalAlignment.Left))
+        End Sub
+
+        Public Function EditingControlWantsInputKey(ByVal keyData As Keys, ByVal dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
+            Select Case keyData And Keys.KeyCode
+                Case Keys.Left : Return SelectionStart > 0 OrElse SelectionLength > 0
+                Case Keys.Right : Return SelectionStart < TextLength
+                Case Keys.Home, Keys.End, Keys.Delete : Return True
+                Case Else : Return Not dataGridViewWantsInputKey
+            End Select
+        End Function
+
+        Public Sub PrepareEditingControlForEdit(ByVal selectAll As Boolean) Implements IDataGridViewEditingControl.PrepareEditingControlForEdit
+            If selectAll Then Me.SelectAll() Else SelectionStart = TextLength
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            MyBase.OnTextChanged(e)
+            If EditingControlDataGridView IsNot Nothing AndAlso Focused Then
+                EditingControlValueChanged = True
+                EditingControlDataGridView.NotifyCurrentCellDirty(True)
+            End If
+        End Sub
+    End Class
+#End Region
+
+#Region "Money column"
+    Public Class TELTANORMoneyTextBoxColumn2
+        Inherits DataGridViewColumn
+        Public Sub New()
+            MyBase.New(New TELTANORMoneyTextBoxCell)
+            DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        End Sub
+    End Class
+
+    ''' <summary>A money cell: shown and edited per the grid's GlobalMoneyTextBox settings.</summary>
+    Public Class TELTANORMoneyTextBoxCell
+        Inherits DataGridViewTextBoxCell
+
+        Public Overrides ReadOnly Property EditType As Type
+            Get
+                Return GetType(TELTANORMoneyTextBoxEditingControl)
+            End Get
+        End Property
+
+        Private Function Settings() As TELTANORMoneyTextBoxEditingControl
+            Dim g As TELTANORGridNET = TryCast(DataGridView, TELTANORGridNET)
+            Return If(g Is Nothing, Nothing, g.GlobalMoneyTextBox)
+        End Function
+
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle,
+                                                       ByVal valueTypeConverter As System.ComponentModel.TypeConverter, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter,
+                                                       ByVal context As DataGridViewDataErrorContexts) As Object
+            Dim s As TELTANORMoneyTextBoxEditingControl = Settings()
+            If s Is Nothing OrElse value Is Nothing OrElse TypeOf value Is DBNull Then Return MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+            Return s.Format(Convert.ToString(value))
+        End Function
+
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            Dim ctl As TELTANORMoneyTextBoxEditingControl = TryCast(DataGridView.EditingControl, TELTANORMoneyTextBoxEditingControl)
+            Dim s As TELTANORMoneyTextBoxEditingControl = Settings()
+            If ctl Is Nothing Then Exit Sub
+            If s IsNot Nothing Then ctl.CopySettingsFrom(s)
+            ' Editing shows the bare amount.
+            ctl.Text = Convert.ToString(initialFormattedValue).Replace("$", "").Replace(",", "")
+        End Sub
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle,
+                                                      ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            Dim s As String = Convert.ToString(formattedValue).Replace("$", "").Replace(",", "").Trim
+            Return s
+        End Function
+    End Class
+
+    ''' <summary>The money text box a TELTANORMoneyTextBoxColumn2 edits with.</summary>
+    Public Class TELTANORMoneyTextBoxEditingControl
+        Inherits TELTANORTextBoxEditingControl
+
+        Public Property DisplayCommas As Boolean
+        Public Property DisplayDollarSign As Boolean
+        Public Property DisplayZeroWhenEmpty As Boolean
+        ''' <summary>The largest amount accepted (0 = no limit); larger amounts are cut to it.</summary>
+        Public Property MaxAmount As Double
+        ''' <summary>True: the grid's cells show the bare amount, zero-padded to UnformattedLength.</summary>
+        Public Property GridReturnUnformatted As Boolean
+        Public Property UnformattedLength As Integer
+
+        Public Sub New()
+            ContentSpec = TELTANORTextSpec.Money
+            TextAlign = HorizontalAlignment.Right
+        End Sub
+
+        Friend Sub CopySettingsFrom(ByVal s As TELTANORMoneyTextBoxEditingControl)
+            DisplayCommas = s.DisplayCommas : DisplayDollarSign = s.DisplayDollarSign : DisplayZeroWhenEmpty = s.DisplayZeroWhenEmpty
+            MaxAmount = s.MaxAmount : MoneyPrecision = s.MoneyPrecision : AllowNegativeNumbers = s.AllowNegativeNumbers
+            GridReturnUnformatted = s.GridReturnUnformatted : UnformattedLength = s.UnformattedLength
+        End Sub
+
+        ''' <summary>An amount as these settings show it.</summary>
+        Public Function Format(ByVal s As String) As String
+            If GridReturnUnformatted Then
+                Dim raw As String = TextRules.FormatMoney(s, MoneyPrecision, False, False, DisplayZeroWhenEmpty).Replace(".", "")
+                Return If(UnformattedLength > 0 AndAlso raw <> "", raw.PadLeft(UnformattedLength, "0"c), raw)
+            End If
+            Return TextRules.FormatMoney(s, MoneyPrecision, DisplayCommas, DisplayDollarSign, DisplayZeroWhenEmpty)
+        End Function
+
+        ''' <summary>The text formatted with these settings.</summary>
+        Public ReadOnly Property FormattedValue As String
+            Get
+                Return TextRules.FormatMoney(Text, MoneyPrecision, DisplayCommas, DisplayDollarSign, DisplayZeroWhenEmpty)
+            End Get
+        End Property
+
+        Protected Overrides Function FormatAmount(ByVal s As String) As String
+            Return FormattedValue
+        End Function
+
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If e.Handled OrElse Char.IsControl(e.KeyChar) OrElse MaxAmount <= 0 Then Exit Sub
+            Dim would As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, e.KeyChar)
+            Dim d As Decimal
+            If Decimal.TryParse(would, Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, d) AndAlso Math.Abs(d) > CDec(MaxAmount) Then e.Handled = True
+        End Sub
+    End Class
+#End Region
+
+#Region "Date column"
+    Public Class TELTANORDateTimePicker2Column
+        Inherits DataGridViewColumn
+        Public Sub New()
+            MyBase.New(New TELTANORDateTimePicker2Cell)
+        End Sub
+    End Class
+
+    ''' <summary>A date cell shown MM/dd/yyyy (blank for ZERO_DATE) and edited with a TELTANORDateTimePicker2.</summary>
+    Public Class TELTANORDateTimePicker2Cell
+        Inherits DataGridViewTextBoxCell
+
+        Public Overrides ReadOnly Property EditType As Type
+            Get
+                Return GetType(TELTANORDateTimePicker2EditingControl)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property ValueType As Type
+            Get
+                Return GetType(Date)
+            End Get
+        End Property
+
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle,
+                                                       ByVal valueTypeConverter As System.ComponentModel.TypeConverter, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter,
+                                                       ByVal context As DataGridViewDataErrorContexts) As Object
+            If TypeOf value Is Date Then
+                Dim d As Date = CDate(value)
+                Return If(d <= TELTANORDateTimePicker.ZERO_DATE, "", d.ToString("MM/dd/yyyy"))
+            End If
+            Return Convert.ToString(value)
+        End Function
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle,
+                                                      ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            Dim d As Date
+            If Date.TryParse(Convert.ToString(formattedValue), d) Then Return d
+            Return TELTANORDateTimePicker.ZERO_DATE
+        End Function
+
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            Dim ctl As TELTANORDateTimePicker2EditingControl = TryCast(DataGridView.EditingControl, TELTANORDateTimePicker2EditingControl)
+            If ctl Is Nothing Then Exit Sub
+            Dim d As Date
+            ctl.DateOnScreen = If(Date.TryParse(Convert.ToString(initialFormattedValue), d), d, TELTANORDateTimePicker.ZERO_DATE)
+        End Sub
+    End Class
+
+    Public Class TELTANORDateTimePicker2EditingControl
+        Inherits TELTANORDateTimePicker2
+        Implements IDataGridViewEditingControl
+
+        Public Property EditingControlDataGridView As DataGridView Implements IDataGridViewEditingControl.EditingControlDataGridView
+        Public Property EditingControlRowIndex As Integer Implements IDataGridViewEditingControl.EditingControlRowIndex
+        Public Property EditingControlValueChanged As Boolean Implements IDataGridViewEditingControl.EditingControlValueChanged
+
+        Public Property EditingControlFormattedValue As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
+            Get
+                Return If(DateOnScreen <= ZERO_DATE, "", DateOnScreen.ToString("MM/dd/yyyy"))
+            End Get
+            Set(ByVal value As Object)
+                Dim d As Date
+                DateOnScreen = If(Date.TryParse(Convert.ToString(value), d), d, ZERO_DATE)
+            End Set
+        End Property
+
+        Public ReadOnly Property EditingPanelCursor As Cursor Implements IDataGridViewEditingControl.EditingPanelCursor
+            Get
+                Return Cursors.Default
+            End Get
+        End Property
+
+        Public ReadOnly Property RepositionEditingControlOnValueChange As Boolean Implements IDataGridViewEditingControl.RepositionEditingControlOnValueChange
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Function GetEditingControlFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
+            Return EditingControlFormattedValue
+        End Function
+
+        Public Sub ApplyCellStyleToEditingControl(ByVal style As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl
+            Font = style.Font
+        End Sub
+
+        Public Function EditingControlWantsInputKey(ByVal keyData As Keys, ByVal dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
+            Select Case keyData And Keys.KeyCode
+                Case Keys.Left, Keys.Right, Keys.Up, Keys.Down, Keys.Home, Keys.End, Keys.PageUp, Keys.PageDown, Keys.Delete
+                    Return True
+                Case Else
+                    Return Not dataGridViewWantsInputKey
+            End Select
+        End Function
+
+        Public Sub PrepareEditingControlForEdit(ByVal selectAll As Boolean) Implements IDataGridViewEditingControl.PrepareEditingControlForEdit
+        End Sub
+
+        Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
+            MyBase.OnValueChanged(e)
+            If EditingControlDataGridView IsNot Nothing Then
+                EditingControlValueChanged = True
+                EditingControlDataGridView.NotifyCurrentCellDirty(True)
+            End If
+        End Sub
+    End Class
+#End Region
+
+End Namespace

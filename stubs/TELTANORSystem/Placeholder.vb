@@ -1,0 +1,2 @@
+Namespace TELTANORSystem
+End Namespace
