@@ -24,27 +24,28 @@ Public Class Session
         listener.Stop()
         Call New CommandServer(Net.IPAddress.Loopback, _Port).Start()
 
+        Dim shown As New ManualResetEvent(False)
         _ui = New Thread(Sub()
+                             ' The test runner's context must not flow in: WinForms installs its own on this thread.
+                             SynchronizationContext.SetSynchronizationContext(Nothing)
                              Try
+                                 ' EntryPoint's module init (it creates the main window) must run on this thread,
+                                 ' so no other thread touches EntryPoint before this.
+                                 Dim main As Form = SELVEVEL.EntryPoint._mainForm
+                                 AddHandler main.Shown, Sub() shown.Set()
                                  SELVEVEL.EntryPoint.main(New String() {"PORT=" & _Port, "USER=JSMITH"})
                              Catch ex As Exception
                                  _failure = ex
+                                 shown.Set()
                              End Try
                          End Sub) With {.IsBackground = True, .Name = "UI"}
         _ui.SetApartmentState(ApartmentState.STA)
         _ui.Start()
-        Dim until As Date = Date.Now.AddSeconds(90)
-        Do Until _failure IsNot Nothing OrElse Date.Now > until OrElse MainShown()
-            Thread.Sleep(100)
-        Loop
+        ' Nothing touches the UI thread's windows until the main window has shown.
+        Dim done As Boolean = shown.WaitOne(TimeSpan.FromSeconds(90))
         If _failure IsNot Nothing Then Throw New Exception("The start failed", _failure)
-        If Not MainShown() Then Throw New TimeoutException("The main window did not show")
+        If Not done Then Throw New TimeoutException("The main window did not show")
     End Sub
-
-    Private Shared Function MainShown() As Boolean
-        Dim f As Form = SELVEVEL.EntryPoint._mainForm
-        Return f IsNot Nothing AndAlso f.IsHandleCreated AndAlso CBool(f.Invoke(New Func(Of Boolean)(Function() f.Visible)))
-    End Function
 
     Private Shared Sub CopyFolder(ByVal source As String, ByVal target As String)
         IO.Directory.CreateDirectory(target)
@@ -97,7 +98,13 @@ Public Class Session
         Return seen
     End Function
 
+    ''' <summary>Ends the program's message loop, so that its thread ends before the test process does.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        SELVEVEL.EntryPoint._mainForm.Invoke(New Action(Sub()
+                                                           TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy.CloseAll()
+                                                           Application.ExitThread()
+                                                       End Sub))
+        _ui.Join(TimeSpan.FromSeconds(10))
     End Sub
 End Class
 
