@@ -60,13 +60,15 @@ Public Class Session
     ''' <summary>Runs a test's steps on the program's UI thread, where the socket's replies arrive.</summary>
     Public Shared Sub Ui(ByVal steps As Action)
         Dim err As Exception = Nothing
-        SELVEVEL.EntryPoint._mainForm.Invoke(New Action(Sub()
-                                                           Try
-                                                               steps()
-                                                           Catch ex As Exception
-                                                               err = ex
-                                                           End Try
-                                                       End Sub))
+        Dim call_ As IAsyncResult = SELVEVEL.EntryPoint._mainForm.BeginInvoke(New Action(Sub()
+                                                                                       Try
+                                                                                           steps()
+                                                                                       Catch ex As Exception
+                                                                                           err = ex
+                                                                                       End Try
+                                                                                   End Sub))
+        ' A step that never returns (a dialog left open, a reply that never comes) fails its test.
+        If Not call_.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("The steps did not end on the UI thread")
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
@@ -100,10 +102,10 @@ Public Class Session
 
     ''' <summary>Ends the program's message loop, so that its thread ends before the test process does.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        SELVEVEL.EntryPoint._mainForm.Invoke(New Action(Sub()
-                                                           TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy.CloseAll()
-                                                           Application.ExitThread()
-                                                       End Sub))
+        SELVEVEL.EntryPoint._mainForm.BeginInvoke(New Action(Sub()
+                                                                TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy.CloseAll()
+                                                                Application.ExitThread()
+                                                            End Sub))
         _ui.Join(TimeSpan.FromSeconds(10))
     End Sub
 End Class

@@ -1,2 +1,0 @@
-Namespace TELTANORSystem
-End Namespace
