@@ -395,15 +395,15 @@ Public Class DataEntryManager
                             With item.EntryConstraint
                                 Dim constraint As DataEntryConstraint = DirectCast(ec.EntryConstraint.Clone(), DataEntryConstraint)
                                 .FieldName = .DefaultFieldName
-                                .EnforcementType = .DefaultEnforcementType
-                                .ValidationScope = .DefaultValidationScope
-                                .AllowNegativeForHighValue = .AllowNegativeForHighValue
-                                .AllowNegativeForLowValue = .AllowNegativeForLowValue
-                                .AllowZeroForHighValue = .AllowZeroForHighValue
-                                .AllowZeroForLowValue = .AllowZeroForLowValue
-                                .HighValue = .HighValue
-                                .LowValue = .LowValue
-                                .ValueList = .ValueList
+                                .EnforcementType = constraint.EnforcementType
+                                .ValidationScope = constraint.ValidationScope
+                                .AllowNegativeForHighValue = constraint.AllowNegativeForHighValue
+                                .AllowNegativeForLowValue = constraint.AllowNegativeForLowValue
+                                .AllowZeroForHighValue = constraint.AllowZeroForHighValue
+                                .AllowZeroForLowValue = constraint.AllowZeroForLowValue
+                                .HighValue = constraint.HighValue
+                                .LowValue = constraint.LowValue
+                                .ValueList = constraint.ValueList
                                 ' The saved entry gets a clone, so later edits to the registered
                                 ' constraint do not reach RetrievedDataEntryLimitsInfo.
                                 ec.EntryConstraint = DirectCast(.Clone(), DataEntryConstraint)

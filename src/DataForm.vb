@@ -290,9 +290,9 @@ Public Class DataForm
 
         'Update resize properties
         m_Middle += m_Delta
-        ' The middle moves 0.1 on each paint and reverses once it passes 0 or 1, so the middle
-        ' colour of the header text sweeps back and forth.
-        If m_Middle > 1.0 OrElse m_Middle < 0.0 Then
+        ' The middle moves 0.1 on each paint and reverses before it would pass 0 or 1, so the
+        ' middle colour of the header text sweeps back and forth.
+        If m_Middle + m_Delta > 1.0 OrElse m_Middle + m_Delta < 0.0 Then
             m_Delta = -m_Delta
         End If
     End Sub

@@ -246,6 +246,10 @@ Module EntryPoint
         While _MasterfilesReceived = False
             Application.DoEvents()
         End While
+        ' The settings request went out before the masterfiles; its reply has loaded the Settings* values.
+        While _SettingsReceived = False
+            Application.DoEvents()
+        End While
         ' The images are added before Application.Run, so the tree keys "0" to "14" exist when the
         ' main form loads.
         SetupImageLists()
@@ -829,7 +833,7 @@ Module EntryPoint
             .Images.Add("SEARCH4PEOPLE", TELTANORGlobal.GetTELTANORIcon("search"))
             .Images.Add("BYEXTREF", TELTANORGlobal.GetTELTANORIcon("icoPASTE24"))
             .Images.Add("BYSSN", TELTANORGlobal.GetTELTANORIcon("icoCREATERAWNOGROUP24"))
-            .Images.Add("BYEXTREF", TELTANORGlobal.GetTELTANORIcon("icoFONT24"))
+            .Images.Add("BYNAME", TELTANORGlobal.GetTELTANORIcon("icoFONT24"))
         End With
     End Sub
 #End Region
@@ -991,6 +995,8 @@ Module EntryPoint
         If Not cached Then
 
             SettingsExpandedNodes = QSSXDSProxy.SettingValue("GENERAL", "EXPANDEDNODES", Nothing)
+            NewGetSettings()
+            ApplyStartSettings()
 
         End If
 
@@ -1234,6 +1240,86 @@ Module EntryPoint
 
         _SettingsReceived = True
 
+    End Sub
+
+    ''' <summary>
+    ''' Puts the settings that NewGetSettings loaded in force at start: the slot colours from their
+    ''' strings, the blink timer, and the main window's grid and tree styled as frmEmployeeSettings
+    ''' styles them on OK. Colours never saved take the defaults.
+    ''' </summary>
+    Private Sub ApplyStartSettings()
+        ColorsFromSetting(SettingsHatchColors, _HatchColors)
+        ColorsFromSetting(SettingsHatch16Colors, _Hatch16Colors)
+        ColorsFromSetting(SettingsHatchForeColors, _HatchForeColors)
+        ColorsFromSetting(SettingsHatch16ForeColors, _Hatch16ForeColors)
+        Dim cc As New System.Drawing.ColorConverter
+        If String.IsNullOrEmpty(SettingsGridHighlightBackColor) Then SettingsGridHighlightBackColor = cc.ConvertToString(_DefaultGridHighlightBackColor)
+        If String.IsNullOrEmpty(SettingsGridHighlightForeColor) Then SettingsGridHighlightForeColor = cc.ConvertToString(_DefaultGridHighlightForeColor)
+        If String.IsNullOrEmpty(SettingsMainTreeBackColor) Then SettingsMainTreeBackColor = cc.ConvertToString(_DefaultMainTreeBackColor)
+        If String.IsNullOrEmpty(SettingsMainTreeForeColor) Then SettingsMainTreeForeColor = cc.ConvertToString(_DefaultMainTreeForeColor)
+        EmployeeLoader.SetBlinkTimer(SettingsTerminatedEmployeeBlinkSettings)
+
+        With CType(_mainForm.grdResults, DataGridView)
+            .RowsDefaultCellStyle.SelectionBackColor = CType(cc.ConvertFromString(SettingsGridHighlightBackColor), Color)
+            .RowsDefaultCellStyle.SelectionForeColor = CType(cc.ConvertFromString(SettingsGridHighlightForeColor), Color)
+            .AlternatingRowsDefaultCellStyle.SelectionBackColor = .RowsDefaultCellStyle.SelectionBackColor
+            .AlternatingRowsDefaultCellStyle.SelectionForeColor = .RowsDefaultCellStyle.SelectionForeColor
+        End With
+        With _mainForm.treeEmp
+            .BackColor = CType(cc.ConvertFromString(SettingsMainTreeBackColor), Color)
+            .ForeColor = CType(cc.ConvertFromString(SettingsMainTreeForeColor), Color)
+            .Font = New Font(.Font.FontFamily, GetActualFontSize(SettingsMainTreeFontWeight), If(SettingsMainTreeFontBold, FontStyle.Bold, FontStyle.Regular))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Sends the settings that the settings screens change to the user's XDS settings, under the
+    ''' keys NewGetSettings reads, so the next start uses them. A value never set is not sent.
+    ''' </summary>
+    Friend Sub NewSaveSettings()
+        SettingsHatchColors = ColorsToSetting(_HatchColors)
+        SettingsHatch16Colors = ColorsToSetting(_Hatch16Colors)
+        SettingsHatchForeColors = ColorsToSetting(_HatchForeColors)
+        SettingsHatch16ForeColors = ColorsToSetting(_Hatch16ForeColors)
+        Dim values As New Dictionary(Of String, String) From {
+            {"MAXEMPLOYEES", SettingsMaxEmployees}, {"EMPCOLORMODE", SettingsEmployeeColorMode},
+            {"HATCHCOLORS", SettingsHatchColors}, {"HATCH16COLORS", SettingsHatch16Colors},
+            {"HATCHFORECOLORS", SettingsHatchForeColors}, {"HATCH16FORECOLORS", SettingsHatch16ForeColors},
+            {"GRIDHIGHLIGHTBCOLOR", SettingsGridHighlightBackColor}, {"GRIDHIGHLIGHTFCOLOR", SettingsGridHighlightForeColor},
+            {"MAINTREEBCOLOR", SettingsMainTreeBackColor}, {"MAINTREEFCOLOR", SettingsMainTreeForeColor},
+            {"EMPLISTTREEBCOLOR", SettingsEmpListTreeBackColor}, {"EMPLISTTREEFCOLOR", SettingsEmpListTreeForeColor},
+            {"MAINTREEBOLD", BooleanToHPYesNo(SettingsMainTreeFontBold)}, {"MAINTREEFSIZE", SettingsMainTreeFontWeight.ToString},
+            {"EMPLISTTREEBOLD", BooleanToHPYesNo(SettingsEmpListTreeFontBold)}, {"EMPLISTTREEFSIZE", SettingsEmpListTreeFontWeight.ToString},
+            {"BlinkInfo", If(SettingsTerminatedEmployeeBlinkSettings Is Nothing, Nothing, SettingsTerminatedEmployeeBlinkSettings.ToString)},
+            {"IndentInfo", If(SettingsEmployeePanelInfoIndentationSettings Is Nothing, Nothing, SettingsEmployeePanelInfoIndentationSettings.ToString)},
+            {"NoOfRecentlyViewedEmployees", SettingsNumberOfRecentlyViewedEmployees}, {"SaveEmployeeHistoryList", SettingsSaveEmployeeHistoryList},
+            {"HLEraserUseDef", SettingsUseDefaultHistoryListEraserStyle.ToString}, {"HLEraserStyle", CInt(SettingsHistoryListEraserStyle).ToString}}
+        For Each kv As KeyValuePair(Of String, String) In values
+            If kv.Value IsNot Nothing Then QSSXDSProxy.AddSettingsUpdate("GENERAL", kv.Key, kv.Value, kv.Key, False)
+        Next
+        QSSXDSProxy.UpdateSettings()
+    End Sub
+
+    ''' <summary>
+    ''' The slot colours as one setting: each colour as ColorConverter writes it, "|" between them.
+    ''' </summary>
+    Friend Function ColorsToSetting(ByVal colors() As Color) As String
+        Dim cc As New System.Drawing.ColorConverter
+        Return String.Join("|", colors.Select(Function(c As Color) cc.ConvertToString(c)))
+    End Function
+
+    ''' <summary>
+    ''' Reads ColorsToSetting's form back into the slots; slots the setting lacks keep their colour.
+    ''' Each comes back as a plain ARGB colour, as the colour pickers give them, since the settings
+    ''' screen compares slots with = (a named colour is not = to the same ARGB colour).
+    ''' </summary>
+    Friend Sub ColorsFromSetting(ByVal setting As String, ByVal colors() As Color)
+        If String.IsNullOrEmpty(setting) Then Exit Sub
+        Dim cc As New System.Drawing.ColorConverter
+        Dim parts() As String = setting.Split("|"c)
+        For i As Integer = 0 To Math.Min(parts.Length, colors.Length) - 1
+            colors(i) = Color.FromArgb(CType(cc.ConvertFromString(parts(i)), Color).ToArgb)
+        Next
     End Sub
 
 

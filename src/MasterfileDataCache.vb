@@ -196,10 +196,13 @@ Public Class MasterfileDataCache
             Next
             If UseFlagField <> "" Then dt.Columns.Add("UseFlag", GetType(String))
             dt.PrimaryKey = New DataColumn() {dt.Columns("ComboCode")}
+            ' Codes keep their record width: the selection dialog reads a code as the first
+            ' characters of "code - name" up to the code's width.
+            Dim codeWidth As Integer = TELTANORSystem.Databases.RecordCodec.Layout(RecordType).First(Function(f) f.Key.Name = CodeField).Value.Width
             For Each rec As Object In Records(key)
                 If district IsNot Nothing AndAlso DistrictField <> "" AndAlso FieldValue(rec, DistrictField) <> Trim(district) Then Continue For
                 If year IsNot Nothing AndAlso YearField <> "" AndAlso FieldValue(rec, YearField) <> Trim(year) Then Continue For
-                Dim code As String = FieldValue(rec, CodeField)
+                Dim code As String = FieldValue(rec, CodeField).PadRight(codeWidth)
                 If dt.Rows.Contains(code) Then Continue For
                 Dim name As String = FieldValue(rec, NameField)
                 Dim row As DataRow = dt.NewRow()

@@ -4,8 +4,11 @@ Imports TELTANORSystem.TELTANORNetBase
 ''' Saves and retrieves a screen's preset (a set of named values, the bulk tags) in the user's XDS
 ''' settings: application HRE, module pSystem, section pSection. The entries of one preset are keyed
 ''' by pKey1 + pKey2: that key holds the number of tags, and pKey1 + pKey2 + tag holds each value.
+''' Afterwards the program's own settings (module SELVEVEL, as EntryPoint gets them) are current
+''' again, so the screens' later settings updates go there.
 ''' </summary>
 Public Class ProcessPreset
+    Private Const PROGRAM_SETTINGS_MODULE As String = "SELVEVEL"
     Private _BulkTags As New List(Of KeyValuePair(Of String, String))
     Private _RetrievedSection As String
     Private _RetrievedKey As String
@@ -29,6 +32,7 @@ Public Class ProcessPreset
         Next
         QSSXDSProxy.UpdateSettings()
         _BulkTags.Clear()
+        LoadSettings(PROGRAM_SETTINGS_MODULE, "GENERAL")
         Return True
     End Function
 
@@ -40,6 +44,7 @@ Public Class ProcessPreset
         _RetrievedSection = pSection
         _RetrievedKey = pKey1 & pKey2
         Dim count As String = QSSXDSProxy.SettingValue(_RetrievedSection, _RetrievedKey, Nothing)
+        LoadSettings(PROGRAM_SETTINGS_MODULE, "GENERAL")
         Return Not String.IsNullOrEmpty(count) AndAlso Val(count) > 0
     End Function
 

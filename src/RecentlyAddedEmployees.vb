@@ -44,6 +44,7 @@ Public Class RecentlyAddedEmployees
         If Count >= 1 Then
             Array.Sort(Of Employee.EMP_DATA)(Employees, New Employee.EmployeeSorterByName) ' Sort After adding all employees
             f.Employees = Employees
+            f.Result = New frmRecentlyAddedEmployees.ExportResult
             f.ShowDialog(_mainForm)
 
             Dim res As frmRecentlyAddedEmployees.ExportResult = f.Result
@@ -63,6 +64,7 @@ Public Class RecentlyAddedEmployees
 
         Dim itemText As String = CStr(IIf(Count > 0, "[" & Count.ToString() & " item(s)]", "[Empty]"))
         itemText = "&View recently added employees " & itemText
+        _mainForm.SetScreenNodeText("RECADDED", itemText)
 
     End Sub
 

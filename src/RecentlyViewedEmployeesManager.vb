@@ -34,6 +34,7 @@
         Try
 
             _RecentlyViewedEmployees.Push(theEmployee)
+            _SubQueueSize = CInt(Val(SettingsNumberOfRecentlyViewedEmployees))
             UpdateSubQueue()
             RaiseEvent StackUpdated(Me, New EventArgs) 'so as not to updatesubqueue > 1 time before raiseevent
 

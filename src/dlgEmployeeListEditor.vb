@@ -10,6 +10,11 @@ Public Class dlgEmployeeListEditor
     Private Const PENDING_NODE As String = "..."
 
     Private Sub dlgEmployeeListEditor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' The list-tree colours and font of the user's settings (frmEmployeeSettings).
+        Dim cc As New ColorConverter
+        If Not String.IsNullOrEmpty(SettingsEmpListTreeBackColor) Then treeEmp.BackColor = CType(cc.ConvertFromString(SettingsEmpListTreeBackColor), Color)
+        If Not String.IsNullOrEmpty(SettingsEmpListTreeForeColor) Then treeEmp.ForeColor = CType(cc.ConvertFromString(SettingsEmpListTreeForeColor), Color)
+        treeEmp.Font = New Font(treeEmp.Font.FontFamily, GetActualFontSize(SettingsEmpListTreeFontWeight), If(SettingsEmpListTreeFontBold, FontStyle.Bold, FontStyle.Regular))
         LoadLists()
     End Sub
 

@@ -201,7 +201,7 @@ Public Class frmEmpIDMaintenance
 
     Private Function ValidateData() As Boolean
         DisplayStatus(Nothing)
-        Return Nothing
+        Return True
 
     End Function
 
@@ -850,9 +850,8 @@ Public Class frmEmpIDMaintenance
     Public Sub GetData(ByVal data As Object) Implements IDataForm.GetData
         Dim parser = TryCast(data, Employee)
         If parser IsNot Nothing Then
-            ' The key is district, then a literal "0", then SSN. It is used only to fetch the key
-            ' comments.
-            Dim DiSSN As String = parser.District & "0" & parser.SSN
+            ' The employee's DI0SSN key, used only to fetch the key comments.
+            Dim DiSSN As String = parser.DI0SSNKey
             Me.CurrentEmployee = parser
             Me.CurrentEmployee.KeyCommentsString = Employee.GetEmployeeKeyComments(_MySocketProxy, DiSSN)
             Me._MyID = parser.DI0SSNKey & Me.Header & Me.Mode.ToString
@@ -968,8 +967,7 @@ Public Class frmEmpIDMaintenance
     End Sub
 
     Public Sub SaveData(ByVal data As Object) Implements IDataForm.SaveData
-        IsSaved = False
-        ValidateData()
+        IsSaved = ValidateData()
     End Sub
 
     Public Sub ShowForm(ByVal caller As Object) Implements IDataForm.ShowForm
@@ -1413,7 +1411,7 @@ Public Class frmEmpIDMaintenance
 
         Friend Sub New(ByVal eidDef As UserSecurityManager.USERSEC_EIDEF_REC, ByVal eidCTLAccess As UserSecurityManager.USERSEC_EIDACCESS_SPEC)
             Me.EIDDef = eidDef
-            EIDCTLAccess = eidCTLAccess
+            Me.EIDCTLAccess = eidCTLAccess
             ' Each new row starts with a value object for its own ID and no code, so
             ' IsValueAssigned is False until a value table is applied.
             Me.CurrEIDCodeValue = New GlobalServerCalls.EIDCodeValue(Me.ID, Nothing)

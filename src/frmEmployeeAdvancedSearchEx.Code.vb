@@ -237,12 +237,25 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Function
 
     ''' <summary>
+    ''' The picker's non-blank codes written, in order, into the spec's blank list (whose slots
+    ''' have the code width), so the list keeps the full width the spec's record gives it.
+    ''' </summary>
+    Private Shared Function CodesOf(ByVal picker As Object, ByVal list() As String) As String()
+        Dim codes() As String = CodesOf(picker)
+        If codes Is Nothing Then Return list
+        For i As Integer = 0 To Math.Min(codes.Length, list.Length) - 1
+            list(i) = Trim(codes(i)).PadRight(list(i).Length).Substring(0, list(i).Length)
+        Next
+        Return list
+    End Function
+
+    ''' <summary>
     ''' The operator chosen in the combo (EQ, NE, IB, NI); EQ when codes are given and none is
     ''' chosen; Undefined when neither.
     ''' </summary>
     Private Shared Function OperatorOf(ByVal op As ComboBox, ByVal codes() As String) As SearchSpec.SearchOperator
         If op.SelectedIndex >= 0 Then Return CType(op.SelectedIndex, SearchSpec.SearchOperator)
-        Return If(codes Is Nothing, SearchSpec.SearchOperator.Undefined, SearchSpec.SearchOperator.EQ)
+        Return If(codes Is Nothing OrElse Trim(Join(codes, "")) = "", SearchSpec.SearchOperator.Undefined, SearchSpec.SearchOperator.EQ)
     End Function
 
     ''' <summary>MM/DD/YYYY, or "" when the picker is blank.</summary>
@@ -319,28 +332,28 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             .TaxAuthorityExemptionStartCode_5 = Trim(mskLocalExemptionRangeFrom.Text) : .TaxAuthorityExemptionEndCode_5 = Trim(mskLocalExemptionRangeTo.Text)
             .PayNameForPayrollSelect = If(CodesOf(ucPayName) Is Nothing, "", CodesOf(ucPayName)(0))
 
-            .EmpTypes = CodesOf(ucEmpType) : .EmpTypeOperator = OperatorOf(cmbEmpTypeOP, .EmpTypes)
-            .WorkLocations = CodesOf(ucWorkLocation) : .WorkLocOperator = OperatorOf(cmbWorkLocOP, .WorkLocations)
-            .JobCodes = CodesOf(ucJobCode) : .JobCodeOperator = OperatorOf(cmbJobCodeOP, .JobCodes)
-            .JobCats = CodesOf(ucJobCategory) : .JobCatOperator = OperatorOf(cmbJobCatOP, .JobCats)
-            .PayLocs = CodesOf(ucPayLocation) : .PayLocOperator = OperatorOf(cmbPayLocOP, .PayLocs)
-            .RetSys = CodesOf(ucRetSys) : .RetSysOperator = OperatorOf(cmbRetSysOP, .RetSys)
-            .PayCodes = CodesOf(ucPayCode) : .PayCodeOperator = OperatorOf(cmbPayCodeOP, .PayCodes)
-            .CtrlGroups = CodesOf(ucControlGroup) : .CtrlGroupOperator = OperatorOf(cmbControlGrpOP, .CtrlGroups)
-            .RepCodes = CodesOf(ucRepCode) : .RepCodeOperator = OperatorOf(cmbRepCodeOP, .RepCodes)
-            .BU = CodesOf(ucBargainingUnit) : .BUOperator = OperatorOf(cmbBargainingUnitOP, .BU)
-            .EthnicCodes = CodesOf(ucEthnicCode) : .EthnicOperator = OperatorOf(cmbEthnicCodeOP, .EthnicCodes)
-            .BankTRCodes = CodesOf(ucBankTRType) : .BankTROperator = OperatorOf(cmbBankTRTypeOP, .BankTRCodes)
-            .LGCodes = CodesOf(ucLeaveGrp) : .LGOperator = OperatorOf(cmbLeaveGrpOP, .LGCodes)
-            .TermCodes = CodesOf(ucTerminationReason) : .TermOperator = OperatorOf(cmbTerminationReasonOP, .TermCodes)
-            .RaceEthnicCodes = CodesOf(ucRaceEthnic) : .RaceEthnicOperator = OperatorOf(cmbRaceEthnicOP, .RaceEthnicCodes)
-            .RaceCodes = CodesOf(ucRace) : .RaceOperator = OperatorOf(cmbRaceOP, .RaceCodes)
-            .WorkCalendars = CodesOf(ucWorkCalendar) : .WorkCalendarOperator = OperatorOf(cmbWorkCalendarOP, .WorkCalendars)
-            .SalarySchedules = CodesOf(ucSalarySchedule) : .SalaryScheduleOperator = OperatorOf(cmbSalaryScheduleOP, .SalarySchedules)
-            .PaySchedules = CodesOf(ucPaySchedule) : .PayScheduleOperator = OperatorOf(cmbPayScheduleOP, .PaySchedules)
-            .StatDeds = CodesOf(ucStatDedProfile) : .StatDedOperator = OperatorOf(cmbStatDedProfileOP, .StatDeds)
-            .DPOFlags = CodesOf(ucDPO) : .DPOFlagOperator = OperatorOf(cmbDPOOP, .DPOFlags)
-            .VolDeds = CodesOf(ucVolDed) : .VolDedOperator = OperatorOf(cmbVolDedOP, .VolDeds)
+            .EmpTypes = CodesOf(ucEmpType, .EmpTypes) : .EmpTypeOperator = OperatorOf(cmbEmpTypeOP, .EmpTypes)
+            .WorkLocations = CodesOf(ucWorkLocation, .WorkLocations) : .WorkLocOperator = OperatorOf(cmbWorkLocOP, .WorkLocations)
+            .JobCodes = CodesOf(ucJobCode, .JobCodes) : .JobCodeOperator = OperatorOf(cmbJobCodeOP, .JobCodes)
+            .JobCats = CodesOf(ucJobCategory, .JobCats) : .JobCatOperator = OperatorOf(cmbJobCatOP, .JobCats)
+            .PayLocs = CodesOf(ucPayLocation, .PayLocs) : .PayLocOperator = OperatorOf(cmbPayLocOP, .PayLocs)
+            .RetSys = CodesOf(ucRetSys, .RetSys) : .RetSysOperator = OperatorOf(cmbRetSysOP, .RetSys)
+            .PayCodes = CodesOf(ucPayCode, .PayCodes) : .PayCodeOperator = OperatorOf(cmbPayCodeOP, .PayCodes)
+            .CtrlGroups = CodesOf(ucControlGroup, .CtrlGroups) : .CtrlGroupOperator = OperatorOf(cmbControlGrpOP, .CtrlGroups)
+            .RepCodes = CodesOf(ucRepCode, .RepCodes) : .RepCodeOperator = OperatorOf(cmbRepCodeOP, .RepCodes)
+            .BU = CodesOf(ucBargainingUnit, .BU) : .BUOperator = OperatorOf(cmbBargainingUnitOP, .BU)
+            .EthnicCodes = CodesOf(ucEthnicCode, .EthnicCodes) : .EthnicOperator = OperatorOf(cmbEthnicCodeOP, .EthnicCodes)
+            .BankTRCodes = CodesOf(ucBankTRType, .BankTRCodes) : .BankTROperator = OperatorOf(cmbBankTRTypeOP, .BankTRCodes)
+            .LGCodes = CodesOf(ucLeaveGrp, .LGCodes) : .LGOperator = OperatorOf(cmbLeaveGrpOP, .LGCodes)
+            .TermCodes = CodesOf(ucTerminationReason, .TermCodes) : .TermOperator = OperatorOf(cmbTerminationReasonOP, .TermCodes)
+            .RaceEthnicCodes = CodesOf(ucRaceEthnic, .RaceEthnicCodes) : .RaceEthnicOperator = OperatorOf(cmbRaceEthnicOP, .RaceEthnicCodes)
+            .RaceCodes = CodesOf(ucRace, .RaceCodes) : .RaceOperator = OperatorOf(cmbRaceOP, .RaceCodes)
+            .WorkCalendars = CodesOf(ucWorkCalendar, .WorkCalendars) : .WorkCalendarOperator = OperatorOf(cmbWorkCalendarOP, .WorkCalendars)
+            .SalarySchedules = CodesOf(ucSalarySchedule, .SalarySchedules) : .SalaryScheduleOperator = OperatorOf(cmbSalaryScheduleOP, .SalarySchedules)
+            .PaySchedules = CodesOf(ucPaySchedule, .PaySchedules) : .PayScheduleOperator = OperatorOf(cmbPayScheduleOP, .PaySchedules)
+            .StatDeds = CodesOf(ucStatDedProfile, .StatDeds) : .StatDedOperator = OperatorOf(cmbStatDedProfileOP, .StatDeds)
+            .DPOFlags = CodesOf(ucDPO, .DPOFlags) : .DPOFlagOperator = OperatorOf(cmbDPOOP, .DPOFlags)
+            .VolDeds = CodesOf(ucVolDed, .VolDeds) : .VolDedOperator = OperatorOf(cmbVolDedOP, .VolDeds)
         End With
         Return spec
     End Function

@@ -822,6 +822,7 @@ Friend Class frmEmployeeSettings
         _HatchForeColors = _EmployeeForeColors
         _Hatch16ForeColors = _Employee16ForeColors
         SettingsMaxEmployees = CType(_MaxEmployees, String)
+        SettingsEmployeeColorMode = CInt(_EmpColorMode).ToString
 
         SettingsGridHighlightBackColor = (New System.Drawing.ColorConverter).ConvertToString(_GridHighlightBackColor)
         SettingsGridHighlightForeColor = (New System.Drawing.ColorConverter).ConvertToString(_GridHighlightForeColor)
@@ -843,6 +844,7 @@ Friend Class frmEmployeeSettings
         EmployeeLoader.SetBlinkTimer(SettingsTerminatedEmployeeBlinkSettings)
 
         SettingsEmployeePanelInfoIndentationSettings = CType(_indentationSettings.Clone, IndentationSetting)
+        EntryPoint.NewSaveSettings()
 
         'main form
         With EntryPoint._mainForm

@@ -57,6 +57,12 @@ Partial Class frmMain
         Me.lblExtRefCaption = New System.Windows.Forms.Label
         Me.chkTerminated = New System.Windows.Forms.CheckBox
         Me.chkAddToGrid = New System.Windows.Forms.CheckBox
+        Me.txtSearch = New System.Windows.Forms.TextBox
+        Me.btnByName = New System.Windows.Forms.Button
+        Me.btnBySSN = New System.Windows.Forms.Button
+        Me.btnByExtRef = New System.Windows.Forms.Button
+        Me.btnAdvancedSearch = New System.Windows.Forms.Button
+        Me.tipSearch = New System.Windows.Forms.ToolTip(Me.components)
         Me.mnuMain.SuspendLayout()
         Me.tsMain.SuspendLayout()
         Me.ssMain.SuspendLayout()
@@ -299,6 +305,11 @@ Partial Class frmMain
         Me.pnlSearch.Controls.Add(Me.lblExtRefCaption)
         Me.pnlSearch.Controls.Add(Me.chkTerminated)
         Me.pnlSearch.Controls.Add(Me.chkAddToGrid)
+        Me.pnlSearch.Controls.Add(Me.txtSearch)
+        Me.pnlSearch.Controls.Add(Me.btnByName)
+        Me.pnlSearch.Controls.Add(Me.btnBySSN)
+        Me.pnlSearch.Controls.Add(Me.btnByExtRef)
+        Me.pnlSearch.Controls.Add(Me.btnAdvancedSearch)
         Me.pnlSearch.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlSearch.Location = New System.Drawing.Point(0, 0)
         Me.pnlSearch.Name = "pnlSearch"
@@ -349,6 +360,62 @@ Partial Class frmMain
         Me.chkAddToGrid.Size = New System.Drawing.Size(82, 17)
         Me.chkAddToGrid.TabIndex = 4
         Me.chkAddToGrid.Text = "Add to Grid"
+        '
+        'txtSearch
+        '
+        Me.txtSearch.Location = New System.Drawing.Point(226, 6)
+        Me.txtSearch.Name = "txtSearch"
+        Me.txtSearch.Size = New System.Drawing.Size(200, 20)
+        Me.txtSearch.TabIndex = 5
+        Me.tipSearch.SetToolTip(Me.txtSearch, "Last name [, first name], SSN or external reference; Enter searches")
+        '
+        'btnByName
+        '
+        Me.btnByName.ImageKey = "BYNAME"
+        Me.btnByName.ImageList = Me.imgOther
+        Me.btnByName.Location = New System.Drawing.Point(250, 31)
+        Me.btnByName.Name = "btnByName"
+        Me.btnByName.Size = New System.Drawing.Size(62, 26)
+        Me.btnByName.Text = "Name"
+        Me.btnByName.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnByName.TabIndex = 6
+        Me.tipSearch.SetToolTip(Me.btnByName, "Search by name")
+        '
+        'btnBySSN
+        '
+        Me.btnBySSN.ImageKey = "BYSSN"
+        Me.btnBySSN.ImageList = Me.imgOther
+        Me.btnBySSN.Location = New System.Drawing.Point(314, 31)
+        Me.btnBySSN.Name = "btnBySSN"
+        Me.btnBySSN.Size = New System.Drawing.Size(56, 26)
+        Me.btnBySSN.Text = "SSN"
+        Me.btnBySSN.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnBySSN.TabIndex = 7
+        Me.tipSearch.SetToolTip(Me.btnBySSN, "Search by SSN")
+        '
+        'btnByExtRef
+        '
+        Me.btnByExtRef.ImageKey = "BYEXTREF"
+        Me.btnByExtRef.ImageList = Me.imgOther
+        Me.btnByExtRef.Location = New System.Drawing.Point(372, 31)
+        Me.btnByExtRef.Name = "btnByExtRef"
+        Me.btnByExtRef.Size = New System.Drawing.Size(70, 26)
+        Me.btnByExtRef.Text = "Ext Ref"
+        Me.btnByExtRef.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnByExtRef.TabIndex = 8
+        Me.tipSearch.SetToolTip(Me.btnByExtRef, "Search by external reference")
+        '
+        'btnAdvancedSearch
+        '
+        Me.btnAdvancedSearch.ImageKey = "SEARCH4PEOPLE"
+        Me.btnAdvancedSearch.ImageList = Me.imgOther
+        Me.btnAdvancedSearch.Location = New System.Drawing.Point(446, 31)
+        Me.btnAdvancedSearch.Name = "btnAdvancedSearch"
+        Me.btnAdvancedSearch.Size = New System.Drawing.Size(84, 26)
+        Me.btnAdvancedSearch.Text = "Advanced"
+        Me.btnAdvancedSearch.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.btnAdvancedSearch.TabIndex = 9
+        Me.tipSearch.SetToolTip(Me.btnAdvancedSearch, "Advanced search")
         '
         'frmMain
         '
@@ -418,4 +485,10 @@ Partial Class frmMain
     Friend WithEvents lblExtRefCaption As System.Windows.Forms.Label
     Friend WithEvents chkTerminated As System.Windows.Forms.CheckBox
     Friend WithEvents chkAddToGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents btnByName As System.Windows.Forms.Button
+    Friend WithEvents btnBySSN As System.Windows.Forms.Button
+    Friend WithEvents btnByExtRef As System.Windows.Forms.Button
+    Friend WithEvents btnAdvancedSearch As System.Windows.Forms.Button
+    Friend WithEvents tipSearch As System.Windows.Forms.ToolTip
 End Class

@@ -273,15 +273,15 @@ Public Class frmMasterfileDataCache
             allRows.Item(0)("CacheDateTime") = DirectCast(DateTime, String)
             allRows.Item(0)("OnFile") = "Y"
             allRows.Item(0)("MasterfileName") = DirectCast(MasterfileName, String)
-            allRows.Item(0)("Clear") = GetTELTANORIcon("icoTRASH24")
+            allRows.Item(0)("Clear") = GetTELTANORIcon("icoTRASH24").ToBitmap
             allRows.Item(0)("Key") = DirectCast(keys, String)
 
             ' The match test compares the raw stamps and must happen before the reformatting below
             ' overwrites both columns with display text.
             If allRows.Item(0)("CacheDateTime").ToString = allRows.Item(0)("ServerDateTime").ToString Then
-                allRows.Item(0)("Checkmark") = GetTELTANORIcon("icoCHECKSINGLE24")
+                allRows.Item(0)("Checkmark") = GetTELTANORIcon("icoCHECKSINGLE24").ToBitmap
             Else
-                allRows.Item(0)("Checkmark") = GetTELTANORIcon("icoDELETE24")
+                allRows.Item(0)("Checkmark") = GetTELTANORIcon("icoDELETE24").ToBitmap
             End If
 
             Dim strDate As String = allRows.Item(0)("CacheDateTime").ToString
@@ -603,6 +603,7 @@ Public Class frmMasterfileDataCache
         ' The handlers are attached before SendCommand so that no early reply is missed, and they
         ' are detached after the wait so that later replies do not add rows.
         AddHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
+        AddHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         AddHandler _MFSCB.NotifyServerTimeout, AddressOf HandleMasterFileTimeout
 
         Dim sti As ServerTaskInfo = New ServerTaskInfo("QSYSTEM", "QCC", "XDS")
@@ -613,6 +614,7 @@ Public Class frmMasterfileDataCache
         Loop
         Try
             RemoveHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
+            RemoveHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         Catch ex As Exception
 
         End Try
@@ -702,6 +704,7 @@ Public Class frmMasterfileDataCache
     Private Sub HandleMasterFileTimeout(sender As Object)
         Try
             RemoveHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
+            RemoveHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         Catch ex As Exception
 
         End Try

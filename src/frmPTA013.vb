@@ -157,7 +157,7 @@ too:
     End Sub
 #Region "Form Load related"
     Private Sub LoadFormDimensions()
-        SaveCustomSettings.LoadFormSettings(Me, 958, 586, "")
+        SaveCustomSettings.LoadFormSettings(Me, 958, 586, "frmPTA013")
         CoreRoutines.ValidateFormSizing(Me, 958, 586, 0, 0, -1, -1, -1, -1)
     End Sub
 
@@ -398,7 +398,7 @@ too:
                 Exit Sub
             ElseIf resp = DialogResult.Yes Then
                 SaveData(EntryPoint._MySocketProxy)
-                If Not _IsSaved Then
+                If Not _booSaveSuccessful Then
                     Me.Enabled = True
                     Exit Sub
                 End If

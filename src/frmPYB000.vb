@@ -343,8 +343,10 @@ Public Class frmPYB000
                 Return
             ElseIf response = DialogResult.Yes Then
                 Select Case tabctrlMaintenance.SelectedTab.Name
-                    Case "tbSystemID"
-                        DisplayMsg("Record update complete")
+                    Case "tbPrograms"
+                        If _Mode <> "2" Then _Mode = "1"
+                        SaveData(EntryPoint._MySocketProxy)
+                        If Not _booSaveSuccessful Then Return
                 End Select
             End If
         End If
@@ -948,7 +950,7 @@ Public Class frmPYB000
 
     Private Sub LaunchAccountLookup()
         Cursor.Current = Cursors.WaitCursor
-        frmMain.DisplayStatus("Loading account lookup")
+        EntryPoint._mainForm.DisplayStatus("Loading account lookup")
         Application.DoEvents()
 
         GLLookupWrapper.DontReturnAcct = False
@@ -963,7 +965,7 @@ Public Class frmPYB000
             MsgBox("QSSGLAccountLookup is currently in use - Please close current QSSGLAccountLookup screen")
         Else
             Try
-                frmMain.DisplayStatus("")
+                EntryPoint._mainForm.DisplayStatus("")
                 GLLookupWrapper.ShowLookUp(Nothing)
                 ' Only one polling worker runs at a time.
                 If Not BackgroundWorker2.IsBusy Then BackgroundWorker2.RunWorkerAsync()
@@ -972,7 +974,7 @@ Public Class frmPYB000
             End Try
         End If
 
-        frmMain.DisplayStatus("")
+        EntryPoint._mainForm.DisplayStatus("")
         Cursor.Current = Cursors.Default
     End Sub
 

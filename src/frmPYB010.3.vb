@@ -465,7 +465,7 @@ Partial Public Class frmPYB010
                                 ' After an add succeeds, the batch is read back for the user's
                                 ' year, and the current row index is kept before the grid is
                                 ' rebuilt. An index of -1 leaves holdrowindex unchanged.
-                                GetPayBatch(_MySocketProxy, TELTANORClass.UserYear, qgrdBatches.Item("PbcNo", qgrdBatches.RowIndex).Value.ToString)
+                                GetPayBatch(_MySocketProxy, TELTANORClass.UserYear, qgrdBatches.Item("PbcNo", i).Value.ToString)
                                 If qgrdBatches.RowIndex > -1 Then holdrowindex = qgrdBatches.RowIndex
                                 SetupGridSettingsOption2()
                             End If

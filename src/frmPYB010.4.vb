@@ -163,7 +163,7 @@ Partial Public Class frmPYB010
                 ' the number stays as set above.
                 GetOdometer(_MySocketProxy)
                 If _NextOdometer <> "" Then
-                    drTemp("PbsNo") = _NextOdometer
+                    drTemp("PbcNo") = _NextOdometer
                 End If
                 drTemp("PbcDesc") = ""
                 drTemp("PbcPaySched") = ""

@@ -135,7 +135,7 @@ Partial Public Class frmPYB010
 
     ''' <summary>
     ''' The row comes from the grid's RowIndex, not from a parameter, so the current row must be the
-    ''' site being changed. Only Close and Reopen build a command, and both are sent as transaction
+    ''' site being changed. Close, Release and Reopen each build a command, all sent as transaction
     ''' "04", message "23".
     ''' </summary>
     Public Function UpdatePayBatchSites(ByRef SearchSocket As TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy, ByVal strStatus As String) As String
@@ -146,6 +146,10 @@ Partial Public Class frmPYB010
                 udtBatchSite = udtBatchSite.FromString(Me.qgrdBatches.Item("PbsRecord", Me.qgrdBatches.RowIndex).Value.ToString, _MySocketProxy.ServerDataType)
                 udtBatchSite.PbsStatus = "C"
                 strCommand = "C" & Space(9) & udtBatchSite.AsString(_MySocketProxy.ServerDataType)
+            Case _strReleaseLiteral  'release
+                udtBatchSite = udtBatchSite.FromString(Me.qgrdBatches.Item("PbsRecord", Me.qgrdBatches.RowIndex).Value.ToString, _MySocketProxy.ServerDataType)
+                udtBatchSite.PbsStatus = "R"
+                strCommand = "R" & Space(9) & udtBatchSite.AsString(_MySocketProxy.ServerDataType)
             Case _strReOpenLiteral  'Reopen
                 udtBatchSite = udtBatchSite.FromString(Me.qgrdBatches.Item("PbsRecord", Me.qgrdBatches.RowIndex).Value.ToString, _MySocketProxy.ServerDataType)
                 udtBatchSite.PbsStatus = "O"

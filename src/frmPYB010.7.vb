@@ -104,7 +104,7 @@ Partial Public Class frmPYB010
         Dim batch As M_PAY_BATCH = Nothing
         batch = batch.FromString(rec, _MySocketProxy.ServerDataType)
         Dim existing() As DataRow = dtPayBatch.Select("PbcNo = '" & Trim(batch.PbcNo).Replace("'", "''") & "'")
-        Dim row As DataRow = IIf(existing.Length > 0, existing(0), dtPayBatch.NewRow)
+        Dim row As DataRow = If(existing.Length > 0, existing(0), dtPayBatch.NewRow)
         row("PbcRefDist") = batch.PbcRefDist
         row("PbcRefYear") = batch.PbcRefYear
         row("PbcNo") = Trim(batch.PbcNo)
@@ -139,7 +139,7 @@ Partial Public Class frmPYB010
         site = site.FromString(rec, _MySocketProxy.ServerDataType)
         Dim key As String = "PbsNo = '" & Trim(site.PbsNo).Replace("'", "''") & "' AND PbsSite = '" & Trim(site.PbsSite).Replace("'", "''") & "'"
         Dim existing() As DataRow = dtPayBatchTran.Select(key)
-        Dim row As DataRow = IIf(existing.Length > 0, existing(0), dtPayBatchTran.NewRow)
+        Dim row As DataRow = If(existing.Length > 0, existing(0), dtPayBatchTran.NewRow)
         row("PbsRefDist") = site.PbsRefDist
         row("PbsRefYear") = site.PbsRefYear
         row("PbsNo") = Trim(site.PbsNo)
@@ -180,7 +180,7 @@ Partial Public Class frmPYB010
     ''' </summary>
     Private Function SetupGridSettingsOption0() As String
         SetupGridSettingsOption1()
-        dtPayBatchTran.DefaultView.RowFilter = "PbsSite = '" & Trim(UserSite).Replace("'", "''") & "'"
+        dtPayBatchTran.DefaultView.RowFilter = "PbsSite = '" & Trim(UserSite).PadLeft(4, "0"c).Replace("'", "''") & "'"
         With qgrdBatches
             .Columns("PbsSite").ReadOnly = True
             SaveCustomSettings.LoadGridSettings(qgrdBatches, True, False, False, "frmPYB010Option0")

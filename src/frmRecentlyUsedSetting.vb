@@ -92,6 +92,7 @@ Public Class frmRecentlyUsedSetting
             Else
                 modGlobal.SettingsHistoryListEraserStyle = UserSecurityManager.EraserStyle.EraseAsk
             End If
+            EntryPoint.NewSaveSettings()
         Catch ex As Exception
 
         End Try

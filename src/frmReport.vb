@@ -455,7 +455,8 @@ Public Class frmReport
         Dim strStatus As String = "04"
         Dim strCommand As String = "01"
         ' Every job type is submitted under the same task, HRE/HRXSUB/GENERAL, with status "04"
-        ' and command "01". Only the payload s differs.
+        ' and command "01". Only the payload s differs. The shared task is put back afterwards.
+        Dim holdTask As ServerTaskInfo = _TaskInformation
         With _TaskInformation
             .Task_App = "HRE"
             .Task_Module = "HRXSUB"
@@ -476,6 +477,7 @@ Public Class frmReport
         ' These handlers are added on every submit. ProcessReport removes itself on status "03" or
         ' "04", and HandleTimeout removes both.
         AddHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+        AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         _MySocketProxy.SendCommand(New ServerCommandInfo(_MySocketProxy.TaskInfo, strStatus, strCommand, "00", "Y", s))
 
@@ -487,6 +489,8 @@ Public Class frmReport
         While _IsProcessing
             Application.DoEvents()
         End While
+        _TaskInformation = holdTask
+        _MySocketProxy.TaskInfo = holdTask
     End Sub
     ''' <summary>
     ''' The Check functions return True when an error was found. They show the message in the status
@@ -725,6 +729,7 @@ Public Class frmReport
         Select Case MH.strStatus
             Case "03"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
                 Dim msg As String = ""
                 ' The message box blocks inside the reply callback until it is dismissed. Submit's
                 ' wait flags are only cleared after that.
@@ -744,6 +749,7 @@ Public Class frmReport
 
             Case "04"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
 
                 MessageBox.Show(strInfo, "QSSNETHRXLaunch")
                 _IsProcessing = False
@@ -1391,10 +1397,11 @@ Public Class frmReport
     End Sub
 
     ''' <summary>
-    ''' Each use appends the stored lines to the job-script box again. Index i - 1 runs from 0 to
-    ''' UBound - 1.
+    ''' Shows the stored lines once: the box, which ProcessReport filled as they arrived, is
+    ''' cleared first. Index i - 1 runs from 0 to UBound - 1.
     ''' </summary>
     Private Sub ViewJobScriptToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ViewJobScriptToolStripMenuItem.Click
+        frmJobScript.RichTextBox1.Clear()
         For i = 1 To UBound(holdJobScript)
             If i = 95 Then
                 i = 95
@@ -1468,6 +1475,7 @@ Public Class frmReport
     Private Sub HandleTimeout(ByVal sender As Object)
         Try
             RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
 
         Catch ex As Exception
 

@@ -198,6 +198,10 @@ Partial Friend Module modGlobal
 
     Friend _RecentlyViewedEmployeesMgr As New RecentlyViewedEmployeesManager()
     ''' <summary>
+    ''' The employees added since the program started (the menu's "View recently added employees").
+    ''' </summary>
+    Friend _RecentlyAddedEmployees As New RecentlyAddedEmployees()
+    ''' <summary>
     ''' Each entry holds its TextBox as the key, so the box stays referenced until its entry is
     ''' removed.
     ''' </summary>
@@ -250,28 +254,31 @@ Partial Friend Module modGlobal
 #Region "Global Settings Variables"
 
     ''' <summary>
-    ''' This is a separate array with the same values as _DefaultHatchColors, so changing its
-    ''' elements leaves the defaults untouched.
+    ''' This is a separate array starting with the values of _DefaultHatchColors, so changing its
+    ''' elements leaves the defaults untouched. One entry for each of the settings screen's ten slots.
     ''' </summary>
     Friend _HatchColors As Color() = {
-        Color.LightBlue, Color.LightGreen, Color.Orange, Color.LightPink, Color.Yellow
+        Color.LightBlue, Color.LightGreen, Color.Orange, Color.LightPink, Color.Yellow,
+        Color.Plum, Color.Aquamarine, Color.Khaki, Color.LightSalmon, Color.Thistle
         }
     ''' <summary>
-    ''' This working set starts from entries 0 to 4, not from the entries that the default set
+    ''' This working set starts from entries 0 to 9, not from the entries that the default set
     ''' above uses.
     ''' </summary>
     Friend _Hatch16Colors As Color() = _
     {frm16ColorPicker.SixteenBasicColors(0), frm16ColorPicker.SixteenBasicColors(1), _
         frm16ColorPicker.SixteenBasicColors(2), _
-            frm16ColorPicker.SixteenBasicColors(3), frm16ColorPicker.SixteenBasicColors(4)}
+            frm16ColorPicker.SixteenBasicColors(3), frm16ColorPicker.SixteenBasicColors(4), _
+        frm16ColorPicker.SixteenBasicColors(5), frm16ColorPicker.SixteenBasicColors(6), frm16ColorPicker.SixteenBasicColors(7), _
+        frm16ColorPicker.SixteenBasicColors(8), frm16ColorPicker.SixteenBasicColors(9)}
     ''' <summary>
-    ''' Five entries, one for each entry of _HatchColors, and likewise for _Hatch16ForeColors
+    ''' Ten entries, one for each entry of _HatchColors, and likewise for _Hatch16ForeColors
     ''' below.
     ''' </summary>
     Friend _HatchForeColors As Color() = { _
-        Color.Black, Color.Black, Color.Black, Color.Black, Color.Black}
+        Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black}
     Friend _Hatch16ForeColors As Color() = {
-        Color.Black, Color.Black, Color.Black, Color.Black, Color.Black
+        Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black, Color.Black
         }
     ''' <summary>
     ''' The other String settings below start as Nothing, but this one starts as an empty

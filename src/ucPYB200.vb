@@ -10,7 +10,7 @@ Public Class ucPYB200
     Dim dtSort As New DataTable("dtSort")
     Dim dtOption As New DataTable("dtOption")
     Dim dtAction As New DataTable("dtAction")
-    Dim dvLoc As New DataView(_PayLocationDataTable)
+    Dim dvLoc As New DataView(_PayLocationDataTable.Copy())
     Dim _textCol1 As New DataGridViewTextBoxColumn
     Dim _textCol2 As New DataGridViewTextBoxColumn
     Dim _textCol3 As New DataGridViewTextBoxColumn
@@ -124,15 +124,14 @@ Public Class ucPYB200
         End With
 
         Try
-            ' Adds a blank entry so the site combo can show no selection. It goes into
-            ' _PayLocationDataTable itself, so each load adds one unless Add fails, and a failure
-            ' is ignored.
-            newRow = _PayLocationDataTable.NewRow
+            ' Adds a blank entry so the site combo can show no selection. It goes into this
+            ' panel's copy of _PayLocationDataTable, not the shared table, and a failure is ignored.
+            newRow = dvLoc.Table.NewRow
             newRow.Item("KeyCol") = ""
             newRow.Item("Description") = ""
             newRow.Item("ComboBoxDescription") = ""
 
-            _PayLocationDataTable.Rows.Add(newRow)
+            dvLoc.Table.Rows.Add(newRow)
         Catch ex As Exception
 
         End Try

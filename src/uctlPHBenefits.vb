@@ -289,9 +289,9 @@ Public Class uctlPHBenefits
             For Col = 0 To TheText.ColCount - 1
                 BenefitSummary.Append(TheText.ColTextRows(Row2).ColTextCell(Col).Value)
             Next
+            TotalDoc.AppendLine(BenefitSummary.ToString)
             If Row2 <> TheText.RowCount - 1 Then
                 ' If we are on the final TOTAL Row, then don't put an extra line break before the _______________________ That segments the totals from the rest of document.
-                TotalDoc.AppendLine(BenefitSummary.ToString)
                 TotalDoc.AppendLine()
             End If
             BenefitSummary = New System.Text.StringBuilder

@@ -139,8 +139,7 @@ Public Class uctlWarrantDetailsControl
 
         'Add the Account grid
         If grdPLAccounts Is Nothing OrElse grdPLAccounts.Rows.Count = 0 Then
-            ' iWidth stays 0, so this appends only a line break.
-            sSB.AppendLine("".PadRight(iWidth, "-"))
+            sSB.AppendLine("".PadRight(iColumnTotal, "-"))
             ToString = sSB.ToString
         Else
             'Size each account column by the headers.

@@ -36,11 +36,11 @@ Namespace StandInServer
 #End Region
 
 #Region "XDS: master files and settings (framework)"
-        ''' <summary>A master file: data = its name (e.g. PERPAY.DISTRICT). Reply: all its records.</summary>
+        ''' <summary>A master file: data = its name (e.g. PERPAY.DISTRICT; SYSCTL.M_MASTERFILES: Handlers.MF.vb). Reply: all its records.</summary>
         <ServerCommand("QSYSTEM", "QCC", "01", "01", Task:="XDS")>
         Public Function MasterFile(ByVal request As ServerRequest) As ServerReply
             Dim name As String = request.Data.Trim()
-            Dim lines As List(Of String) = DataStore.ReadLines("mf/" & name & ".txt")
+            Dim lines As List(Of String) = MasterFileLines(name)
             If lines.Count = 0 Then Return ServerReply.Message(request, "04", "NO RECORDS IN " & name)
             Return ServerReply.Records(request, DataStore.RecordSize(name, lines), lines)
         End Function

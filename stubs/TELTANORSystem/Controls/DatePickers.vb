@@ -123,35 +123,41 @@ Namespace TELTANORSystem.GUI.Controls
                 ElseIf value < MinDate OrElse value > MaxDate Then
                     Select Case DateOnError
                         Case TELTANORDateOnErrorSpecs.ZeroDate : ClearDate()
-                        Case TELTANORDateOnErrorSpecs.GotoToday : DateOnScreen = Date.Today
+                        Case TELTANORDateOnErrorSpecs.GotoToday : Me.Value = Date.Today
                     End Select
                 Else
-                    _isZero = False
                     Me.Value = value
-                    ApplyFormat()
                 End If
             End Set
         End Property
 
-        ''' <summary>Blanks the picker (DateOnScreen becomes ZERO_DATE); the value underneath goes back to today.</summary>
+        ''' <summary>Blanks the picker: DateOnScreen and Value become ZERO_DATE.</summary>
         Public Sub ClearDate()
             _isZero = True
             ApplyFormat()
-            _clearing = True
-            Try
-                Value = Date.Today
-            Finally
-                _clearing = False
-            End Try
+            Value = ZERO_DATE
         End Sub
 
-        ' Picking a date in the calendar or typing one ends the blank state.
+        ' The picker is blank while Value is ZERO_DATE (or earlier); any other date, set or picked, shows.
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
-            If _isZero AndAlso Focused AndAlso Not _clearing Then
-                _isZero = False
+            If Not _clearing AndAlso _isZero <> (Value.Date <= ZERO_DATE) Then
+                _isZero = Not _isZero
                 ApplyFormat()
             End If
             MyBase.OnValueChanged(e)
+        End Sub
+
+        ' A blank picker's calendar opens on today.
+        Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
+            If _isZero Then
+                _clearing = True
+                Try
+                    Value = Date.Today
+                Finally
+                    _clearing = False
+                End Try
+            End If
+            MyBase.OnDropDown(e)
         End Sub
 
         Protected Overrides Sub OnCloseUp(ByVal e As EventArgs)

@@ -313,9 +313,11 @@ Namespace TELTANORSystem.GUI.Controls
             Items.Add(New SharedClasses.TELTANORListItem(item, tag))
         End Sub
 
+        ''' <summary>Empties the list; the text stays (a drop-down list's text goes with its items).</summary>
         Public Sub Clear()
+            Dim s As String = Text
             Items.Clear()
-            Text = ""
+            If DropDownStyle <> ComboBoxStyle.DropDownList Then Text = s
         End Sub
 
         Public Function ListItemHasTag(ByVal index As Integer) As Boolean

@@ -38,7 +38,7 @@ Namespace TELTANORSystem.GUI.Controls
         Public Property ChangeBackColorOnFocus As Boolean
 
         Public Event RequestLookUp(ByVal sender As Object, ByVal e As EventArgs)
-        Public Event ValueMemberChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Public Shadows Event ValueMemberChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         Public Property FldCount As Integer
             Get
@@ -149,13 +149,13 @@ Namespace TELTANORSystem.GUI.Controls
             Return sb.ToString.TrimEnd
         End Function
 
-        ''' <summary>The bare account number (no delimiters). Setting it shows it formatted.</summary>
+        ''' <summary>The bare account number (no delimiters). Setting it (bare or formatted, as the look-up returns it) shows it formatted.</summary>
         Public Property ClipText As String
             Get
                 Return Unformat(Text)
             End Get
             Set(ByVal value As String)
-                Text = If(String.IsNullOrEmpty(value), "", FormatAcct(value))
+                Text = If(String.IsNullOrEmpty(value), "", FormatAcct(Unformat(value)))
             End Set
         End Property
 

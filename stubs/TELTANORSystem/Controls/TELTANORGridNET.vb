@@ -125,6 +125,47 @@ Namespace TELTANORSystem.GUI.Controls
             End Get
         End Property
 
+        Private _rebinding As Boolean
+
+        ' A column given its DataPropertyName after the grid is bound shows its data at once under
+        ' .NET; Mono maps columns only when it binds, so the grid binds again here.
+        Protected Overrides Sub OnColumnDataPropertyNameChanged(ByVal e As DataGridViewColumnEventArgs)
+            MyBase.OnColumnDataPropertyNameChanged(e)
+            Rebind()
+        End Sub
+
+        ' Mono also keeps a bound table's rows in the grid when the list is reset (the table's
+        ' Rows.Clear), so the grid binds again then.
+        Private _boundList As CurrencyManager
+
+        Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            If _rebinding Then Exit Sub
+            If _boundList IsNot Nothing Then RemoveHandler _boundList.ListChanged, AddressOf BoundListChanged
+            _boundList = Nothing
+            If DataSource Is Nothing OrElse BindingContext Is Nothing Then Exit Sub
+            _boundList = TryCast(BindingContext(DataSource, DataMember), CurrencyManager)
+            If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf BoundListChanged
+        End Sub
+
+        Private Sub BoundListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+            ' Also when the bound table gets its columns after binding (frmPTA013 binds _TimeCardDataTable before its first load).
+            If e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse e.ListChangedType = System.ComponentModel.ListChangedType.PropertyDescriptorAdded Then Rebind()
+        End Sub
+
+        Private Sub Rebind()
+            If DataSource Is Nothing OrElse _rebinding Then Exit Sub
+            _rebinding = True
+            Try
+                Dim ds As Object = DataSource
+                DataSource = Nothing
+                Rows.Clear()
+                DataSource = ds
+            Finally
+                _rebinding = False
+            End Try
+        End Sub
+
         Public Function GetCurrentRow() As Integer
             Return RowIndex
         End Function
@@ -189,6 +230,30 @@ Namespace TELTANORSystem.GUI.Controls
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             RaiseEvent Dirty("CellValueChanged")
+        End Sub
+
+        ' Under .NET, EndEdit does not validate the cell; Mono's does, so an EndEdit called from a
+        ' CellValidating handler (frmPTA014) would raise it again without end. Not raised again here.
+        ' .NET also commits the edited value before CellValidated, Mono after it: committed here
+        ' (frmPTA013 sums the weeks in CellValidated).
+        Private _validatingCell As Boolean
+
+        ' Mono keeps the current cell on a row that a cleared (reset) list no longer has; leaving it
+        ' (e.g. when ClearGrid unbinds) would fail, and there is no cell to leave.
+        Protected Overrides Sub OnCellLeave(ByVal e As DataGridViewCellEventArgs)
+            If e.RowIndex >= Rows.Count Then Exit Sub
+            MyBase.OnCellLeave(e)
+        End Sub
+
+        Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
+            If _validatingCell Then Exit Sub
+            _validatingCell = True
+            Try
+                MyBase.OnCellValidating(e)
+                If Not e.Cancel AndAlso IsCurrentCellInEditMode Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            Finally
+                _validatingCell = False
+            End Try
         End Sub
 
         ' The Enter key moves to the next cell like Tab; AutoTabInReadOnlyCell skips read-only cells.

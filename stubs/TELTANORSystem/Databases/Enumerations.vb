@@ -6,8 +6,8 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
     Public Enum DATA_FORM_MODE
         ' Look, don't change. 0, so CBool(mode) is False only here (uctlAccountClass).
         [ReadOnly] = 0
-        READ_ONLY = 0 : DATA_MODE_READ_ONLY = 0 : DATA_READONLY = 0 : DF_MODE_READONLY = 0
-        TELTANORBrowseData = 0 : TELTANOR_NO_EDIT = 0 : INQUIRY = 0 : View_Blank_Only = 0
+        READ_ONLY = 0 : DATA_MODE_READ_ONLY = 0 : DF_MODE_READONLY = 0
+        TELTANORBrowseData = 0 : TELTANOR_NO_EDIT = 0 : INQUIRY = 0
         VIEW_MODE = 0 : VIEW_ONLY = 0 : DisplayMode = 0
         ' Change an existing record.
         Write = 1
@@ -29,6 +29,8 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
         DF_MODE_LINK = 7
         ' A menu screen.
         MenuMode = 8
+        ' Read-only modes of the time and attendance screens, which set none and are editable by default.
+        View_Blank_Only = 9 : DATA_READONLY = 10
     End Enum
 
     Public Enum GENDERINFO

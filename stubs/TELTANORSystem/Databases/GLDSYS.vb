@@ -3,7 +3,7 @@
 Namespace TELTANORSystem.Databases.GLDSYS
 
     ''' <summary>
-    ''' A district's ledger setup for one fiscal year, including its account-class scheme: up to 10
+    ''' A district's ledger setup for one fiscal year, including its account-class scheme: up to 16
     ''' fields, each with an id (a M_FIELD_MASTER key), a start position, a length, the delimiter
     ''' shown after it and a type ("N" numeric). ObjectLoc is the 1-based number of the object field.
     ''' </summary>
@@ -16,11 +16,11 @@ Namespace TELTANORSystem.Databases.GLDSYS
         <Fld(2)> Public AcctclassLen As Integer
         <Fld(2)> Public AcNoFields As Integer
         <Fld(2)> Public ObjectLoc As Integer
-        <Fld(4, Count:=10)> Public AcFieldId() As String
-        <Fld(2, Count:=10)> Public AcFieldStart() As Integer
-        <Fld(2, Count:=10)> Public AcFieldLen() As Integer
-        <Fld(1, Count:=10)> Public AcFieldDelim() As String
-        <Fld(1, Count:=10)> Public AcFieldType() As String
+        <Fld(4, Count:=16)> Public AcFieldId() As String
+        <Fld(2, Count:=16)> Public AcFieldStart() As Integer
+        <Fld(2, Count:=16)> Public AcFieldLen() As Integer
+        <Fld(1, Count:=16)> Public AcFieldDelim() As String
+        <Fld(1, Count:=16)> Public AcFieldType() As String
     End Class
 
     ''' <summary>An account-class field's name.</summary>

@@ -63,7 +63,7 @@ Namespace TELTANORSystem.Databases.PERPAY
 
     Public Class M_RACE
         Inherits FixedRecord(Of M_RACE)
-        <Fld(2)> Public Code As String
+        <Fld(3)> Public Code As String
         <Fld(30)> Public Name As String
     End Class
 
@@ -158,7 +158,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     Public Class M_JOB_CODE
         Inherits FixedRecord(Of M_JOB_CODE)
         <Fld(2, QDBI:=3)> Public District As String
-        <Fld(4)> Public Code As String
+        <Fld(6)> Public Code As String
         <Fld(30)> Public Name As String
     End Class
 
@@ -193,7 +193,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     Public Class M_PAYNAME
         Inherits FixedRecord(Of M_PAYNAME)
         <Fld(2, QDBI:=3)> Public District As String
-        <Fld(2)> Public Code As String
+        <Fld(6)> Public Code As String
         <Fld(30)> Public Name As String
     End Class
 

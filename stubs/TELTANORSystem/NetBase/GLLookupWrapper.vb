@@ -1,4 +1,5 @@
 ' Stand-in for the maker's TELTANORSystem framework: the general-ledger account lookup window.
+Imports System.Linq
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 Namespace TELTANORSystem.TELTANORNetBase
@@ -7,7 +8,8 @@ Namespace TELTANORSystem.TELTANORNetBase
     ''' Set the session and district/year, call InitLookup (0 = ready, 1 = a lookup window is already
     ''' open), then ShowLookUp; the window lists the district's accounts (from the server, task
     ''' QSYSTEM/QCC/GLLOOKUP 01/01, data = district(2) year(2): records of account(20) description(30))
-    ''' and AccountReturned holds the one the user picks (blank until then).
+    ''' and AccountReturned holds the one the user picks (blank until then), as the bare number that
+    ''' the account entry's ClipText takes (the listed account without its field delimiters).
     ''' </summary>
     Public Class GLLookupWrapper
         Public Shared Property DontReturnAcct As Boolean
@@ -57,7 +59,7 @@ Namespace TELTANORSystem.TELTANORNetBase
             _window.Controls.Add(ok)
             Dim pick As Action = Sub()
                                      If list.SelectedItems.Count = 0 Then Exit Sub
-                                     If Not DontReturnAcct Then _account = list.SelectedItems(0).Text
+                                     If Not DontReturnAcct Then _account = New String(list.SelectedItems(0).Text.Where(Function(c) Char.IsLetterOrDigit(c)).ToArray())
                                      _window.Close()
                                  End Sub
             AddHandler ok.Click, Sub(s As Object, e As EventArgs) pick()
