@@ -18,6 +18,9 @@ Public Class Session
         Dim data As String = IO.Path.Combine(IO.Path.GetTempPath(), "selvevel-data-" & Guid.NewGuid().ToString("N"))
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), data)
         DataStore.Folder = data
+        ' The program's local copies of master files from an earlier run would not match this data.
+        Dim local As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "TELTANOR", "JSMITH")
+        If IO.Directory.Exists(local) Then IO.Directory.Delete(local, True)
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
         _Port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
