@@ -1195,8 +1195,8 @@ Public Class DataEntryManager
             Return New DataEntryConstraintsInfo
         End Try
         ' This must turn the text back into exactly the bytes that ByteArrayToString encoded in
-        ' Save, or deserialisation fails.
-        Dim bytes() As Byte = System.Text.Encoding.Default.GetBytes(serVar)
+        ' Save, or deserialisation fails: Chr there uses the culture's ANSI code page.
+        Dim bytes() As Byte = System.Text.Encoding.GetEncoding(System.Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(serVar)
         Try
             fs.Write(bytes, 0, bytes.Length)
         Catch ex As Exception
@@ -1255,6 +1255,9 @@ Public Class DataEntryManager
 
             Dim sr As New SerializedObjectSaver(EntryPoint._MySocketProxy)
             sr.SaveSerializedObject("DATAEM", serVar)
+            ' Load reads the count back from GENERAL/DATAEM at the next start.
+            QSSXDSProxy.AddSettingsUpdate("GENERAL", "DATAEM", SettingsDataEntryMgrSavedBytesCount, "DATAEM", False)
+            QSSXDSProxy.UpdateSettings()
         Catch ex As Exception
 
         End Try

@@ -27,6 +27,9 @@ Partial Class DataForm
         Me.tsmOptions = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmSave = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmSaveClose = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmFieldNavigation = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmDataEntryLimits = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmScreenShot = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsmFirst = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmPrevious = New System.Windows.Forms.ToolStripMenuItem()
@@ -105,10 +108,25 @@ Partial Class DataForm
         '
         'tsmOptions
         '
-        Me.tsmOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmSave, Me.tsmSaveClose, Me.ToolStripSeparator3, Me.tsmFirst, Me.tsmPrevious, Me.tsmNext, Me.tsmLast, Me.ToolStripSeparator4, Me.tsmPrint})
+        Me.tsmOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmSave, Me.tsmSaveClose, Me.ToolStripSeparator3, Me.tsmFirst, Me.tsmPrevious, Me.tsmNext, Me.tsmLast, Me.ToolStripSeparator4, Me.tsmPrint, Me.tsmFieldNavigation, Me.tsmDataEntryLimits, Me.tsmScreenShot})
         Me.tsmOptions.Name = "tsmOptions"
         Me.tsmOptions.Size = New System.Drawing.Size(56, 20)
         Me.tsmOptions.Text = "&Options"
+        '
+        'tsmFieldNavigation
+        '
+        Me.tsmFieldNavigation.Name = "tsmFieldNavigation"
+        Me.tsmFieldNavigation.Text = "Field &Navigation..."
+        '
+        'tsmDataEntryLimits
+        '
+        Me.tsmDataEntryLimits.Name = "tsmDataEntryLimits"
+        Me.tsmDataEntryLimits.Text = "Data Entry &Limits..."
+        '
+        'tsmScreenShot
+        '
+        Me.tsmScreenShot.Name = "tsmScreenShot"
+        Me.tsmScreenShot.Text = "Screen S&hot..."
         '
         'tsmSave
         '
@@ -473,6 +491,7 @@ Partial Class DataForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(555, 466)
+        Me.KeyPreview = True
         Me.Controls.Add(Me.stStatus)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ssMessage)
@@ -545,4 +564,7 @@ Partial Class DataForm
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
     Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
     Friend WithEvents tsmPrint As ToolStripMenuItem
+    Friend WithEvents tsmFieldNavigation As ToolStripMenuItem
+    Friend WithEvents tsmDataEntryLimits As ToolStripMenuItem
+    Friend WithEvents tsmScreenShot As ToolStripMenuItem
 End Class

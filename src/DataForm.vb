@@ -96,6 +96,7 @@ Public Class DataForm
 
         SetupMenuIcons()
         SetupToolbar()
+        RegisterWithTools()
 
         ' Counted only after a successful Load, matching the decrement on a close that is not
         ' cancelled.
@@ -552,6 +553,46 @@ Public Class DataForm
 
 #End Region
 
+#Region "Tools"
+    Private Shared _NavigationLoaded As Boolean
+
+    ' Registers the form with the field navigation and data entry limit managers (the saved
+    ' navigation settings are loaded before the first registration).
+    Private Sub RegisterWithTools()
+        If Not _NavigationLoaded Then FieldNavigationManager.LoadSavedData(FieldNavigationManager.Deserialize())
+        _NavigationLoaded = True
+        Dim home As New FieldNavigationManager.DataFormFieldInfo(Button1, "Make some change")
+        FieldNavigationManager.RegisterDataForm(Me, New FieldNavigationManager.FieldNavigationInfo)
+        With FieldNavigationManager.GetFieldNavigationInfo(Me)
+            .DefaultHomeField = home
+            .AllConfigurableFields = {home}
+            If .ZoneHomeFields Is Nothing Then ReDim .ZoneHomeFields(9)
+        End With
+        Dim district As New DataEntryManager.DataEntryConstraint With {.DefaultFieldName = "District", .EditType = DataEntryManager.DataEntryEditType.AlphaNumeric, .AlphanumericCodeLength = 3}
+        DataEntryManager.RegisterDataform(Me, {New DataEntryManager.DataEntryConstraintDataFormMappingInfo(Me, picCanvas, Function(c, p) CurrentEmployee.District, district)})
+    End Sub
+
+    Private Sub DataForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        FieldNavigationManager.ProcessKeyStroke(Me, e)
+    End Sub
+
+    Private Sub tsmFieldNavigation_Click(sender As Object, e As EventArgs) Handles tsmFieldNavigation.Click
+        FieldNavigationManager.LaunchFieldNavigationInfoConfigurationDialog(Me, FieldNavigationManager.GetFieldNavigationInfo(Me), Header)
+    End Sub
+
+    Private Sub tsmDataEntryLimits_Click(sender As Object, e As EventArgs) Handles tsmDataEntryLimits.Click
+        Using dlg As New dlgConfigureDataEntryLimits
+            dlg.Launch(Me, e)
+        End Using
+    End Sub
+
+    Private Sub tsmScreenShot_Click(sender As Object, e As EventArgs) Handles tsmScreenShot.Click
+        Using dlg As New dlgScreenShot
+            dlg.DisplayScreenshot(Me, e, Me, Header)
+        End Using
+    End Sub
+#End Region
+
 #Region "IDataForm Implementations"
 
 
@@ -597,8 +638,15 @@ Public Class DataForm
 #Region "Validate"
 
 
-    ' Currently, the DataForm does not Validate data
+    ' The form's data is checked against the limits set in the data entry limits dialog.
     Public Sub ValidateData(data As Object) Implements IDataForm.ValidateData
+        Dim info As DataEntryManager.DataEntryConstraintValidationInfo = DataEntryManager.GetDataEntryConstraintValidationForDataForm(Me)
+        If info.ValidationExceptionCount = 0 Then Exit Sub
+        Dim msg As String = String.Empty
+        For Each row As DataRow In info.ValidationInfoTable.Rows
+            msg &= row("Exception") & ": " & row("FieldName") & " " & row("Value") & " - " & row("Comment") & vbCrLf
+        Next
+        MessageBox.Show(msg, "Data Entry Limits", MessageBoxButtons.OK, If(info.ErrorsOccurred, MessageBoxIcon.Error, MessageBoxIcon.Warning))
     End Sub
 
 #End Region
@@ -610,6 +658,7 @@ Public Class DataForm
         SaveData(Nothing)
     End Sub
     Public Sub SaveData(data As Object) Implements IDataForm.SaveData
+        ValidateData(data)
         ' _IsSaved is set to True and never cleared, so after the first save the navigation checks
         ' of _IsSaved always pass.
         _IsDirty = False

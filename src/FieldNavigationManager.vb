@@ -280,6 +280,7 @@ Public Class FieldNavigationManager
             If .DialogResult = System.Windows.Forms.DialogResult.OK Then
                 ' Replace the given field navigation info for the given df
                 FieldNavigationManager.SetFieldNavigationInfo(df, .CurrFieldNavigationInfo)
+                Serialize()
                 Return True
             End If
         End With

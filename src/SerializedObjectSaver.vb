@@ -8,6 +8,10 @@ Imports TELTANORSystem.TELTANORNetBase
 Public Class SerializedObjectSaver
     Private Const SECTION As String = "SERIALIZED"
     Private _Socket As TELTANORSocketProxy
+    ' Settings travel one byte per character (Latin-1), so the value's ANSI bytes (the code page Chr
+    ' uses in ByteArrayToString) are kept one per character.
+    Private Shared ReadOnly Ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage)
+    Private Shared ReadOnly Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
 
     Public Sub New(ByVal socket As TELTANORSocketProxy)
         _Socket = socket
@@ -25,11 +29,12 @@ Public Class SerializedObjectSaver
         If byteCount <= 0 Then Return Nothing
         Dim value As String = GetSaver().RetrieveLargeStringSetting(SECTION, key, Nothing)
         If value Is Nothing Then Return Nothing
+        value = Ansi.GetString(Latin1.GetBytes(value))
         If value.Length > byteCount Then value = value.Substring(0, byteCount)
         Return value
     End Function
 
     Public Sub SaveSerializedObject(ByVal key As String, ByVal value As String)
-        GetSaver().SaveLargeStringSetting(SECTION, key, value, key)
+        GetSaver().SaveLargeStringSetting(SECTION, key, Latin1.GetString(Ansi.GetBytes(value)), key)
     End Sub
 End Class

@@ -328,9 +328,8 @@ Public Class dlgConfigureDataEntryLimits
                 Next rowIndex
 
                 'Update the retrieved data so that we always pick up the most recent info
-                If DataEntryManager.RetrievedDataEntryLimitsInfo.DataConstraintsDictionary.ContainsKey(Me.CallingForm.Name) Then
-                    DataEntryManager.RetrievedDataEntryLimitsInfo.DataConstraintsDictionary(Me.CallingForm.Name) = Me.CurrInfo
-                End If
+                DataEntryManager.RetrievedDataEntryLimitsInfo.DataConstraintsDictionary(Me.CallingForm.Name) = Me.CurrInfo
+                DataEntryManager.Save()
             End With
         Catch
         End Try

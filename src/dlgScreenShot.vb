@@ -123,6 +123,8 @@ Public Class dlgScreenShot
 
             ReleaseDC(h, BMDC)
         Catch ex As Exception
+            ' Where the Windows DC calls are missing (not Windows), the form's area of the screen is copied.
+            If b IsNot Nothing Then Graphics.FromImage(b).CopyFromScreen(frm.Location, Point.Empty, b.Size)
 
         End Try
 

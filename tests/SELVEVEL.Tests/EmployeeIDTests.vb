@@ -235,6 +235,38 @@ Public Class EmployeeIDTests
     End Sub
 
     <Fact>
+    Public Sub LimitSavedForTheFormsDistrictIsReportedAfterTheProgramReloadsIt()
+        Dim df As DataForm = Nothing
+        Session.Ui(Sub()
+                       PickInMainWindow("01900000002")
+                       df = OpenFromMenu(Of DataForm)("DATAFORM")
+                       ' The limit as the dialog's Save leaves it: a hard error for any district but 02, saved to the server.
+                       With DataEntryManager.GetDataEntryConstraintDataFormMappingInfoForDataForm(df)(0).EntryConstraint
+                           .EnforcementType = DataEntryManager.DataEntryEditEnforcementType.HardError
+                           .ValidationScope = DataEntryManager.DataEntryValidationScope.ValueList
+                           .ValueList = New List(Of Object) From {"02"}
+                       End With
+                       DataEntryManager.Save()
+                       df.Close()
+                       ' Read back as at the next start; the data form registers again when it opens.
+                       DataEntryManager.RetrievedDataEntryLimitsInfo = DataEntryManager.Load()
+                       df = OpenFromMenu(Of DataForm)("DATAFORM")
+                   End Sub)
+        Try
+            Dim shown As List(Of String) = Session.Answering(Sub() df.SaveData(Nothing), DialogResult.OK)
+            Assert.Contains(shown, Function(t) t.StartsWith("Data Entry Limits"))
+            Session.Ui(Sub() Assert.Equal("01", CStr(DataEntryManager.GetDataEntryConstraintValidationForDataForm(df).ValidationInfoTable.Rows(0)("Value"))))
+        Finally
+            Session.Ui(Sub()
+                           DataEntryManager.ResetDataEntryConstraintDataFormMappingInfoForDataForm(df)
+                           DataEntryManager.Save()
+                           DataEntryManager.RetrievedDataEntryLimitsInfo.DataConstraintsDictionary.Remove(df.Name)
+                           df.Close()
+                       End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RecentlyViewedListKeepsAsManyEmployeesAsItsSettingSays()
         Session.Ui(Sub()
                        Dim before As String = modGlobal.SettingsNumberOfRecentlyViewedEmployees
@@ -259,11 +291,14 @@ Public Class EmployeeIDTests
                        Dim hours As New TextBox With {.Name = "txtHours"}
                        df.Controls.Add(hours)
                        Try
-                           Dim info As New FieldNavigationManager.FieldNavigationInfo
-                           Assert.True(FieldNavigationManager.RegisterDataForm(df, info))
-                           info = CType(FieldNavigationManager.GetFieldNavigationInfo(df).Clone(), FieldNavigationManager.FieldNavigationInfo)
+                           ' The form registered itself when it opened.
+                           Dim info As FieldNavigationManager.FieldNavigationInfo = CType(FieldNavigationManager.GetFieldNavigationInfo(df).Clone(), FieldNavigationManager.FieldNavigationInfo)
                            info.GoToFields(3) = New FieldNavigationManager.DataFormFieldInfo(hours, "Hours")
                            Assert.True(FieldNavigationManager.SetFieldNavigationInfo(df, info))
+                           ' Saved and read back as at the next start: the field is kept by its name.
+                           FieldNavigationManager.Serialize()
+                           FieldNavigationManager.DeRegisterDataForm(df)
+                           FieldNavigationManager.LoadSavedData(FieldNavigationManager.Deserialize())
                            df.Activate()
                            df.Button1.Focus()
 

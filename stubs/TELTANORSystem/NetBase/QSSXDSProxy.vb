@@ -94,6 +94,26 @@ Namespace TELTANORSystem.TELTANORNetBase
                     End Sub, Nothing)
         End Sub
 
+        ''' <summary>A value may hold any character: the separators and the escape itself travel as \1, \0 and \\.</summary>
+        Private Shared Function Escape(ByVal value As String) As String
+            Return If(value, "").Replace("\", "\\").Replace(US, "\1").Replace(RS, "\0")
+        End Function
+
+        Private Shared Function Unescape(ByVal value As String) As String
+            Dim sb As New System.Text.StringBuilder(value.Length)
+            Dim i As Integer = 0
+            While i < value.Length
+                If value(i) = "\"c AndAlso i + 1 < value.Length Then
+                    i += 1
+                    sb.Append(If(value(i) = "1"c, US, If(value(i) = "0"c, RS, value(i))))
+                Else
+                    sb.Append(value(i))
+                End If
+                i += 1
+            End While
+            Return sb.ToString()
+        End Function
+
         Private Shared Function UserAppModule() As String
             Return TELTANORWire.Fixed(_settingsUser, 20) & TELTANORWire.Fixed(_settingsApp, 10) & TELTANORWire.Fixed(_settingsModule, 10)
         End Function
@@ -301,7 +321,7 @@ Namespace TELTANORSystem.TELTANORNetBase
                           For Each line As String In info.Split(RS)
                               If line.Length = 0 Then Continue For
                               Dim f As String() = line.Split(US)
-                              got.Add(New SettingsEntryNET(f(0), f(1), f(2), f(3)))
+                              got.Add(New SettingsEntryNET(f(0), f(1), Unescape(f(2)), f(3)))
                           Next
                       End If
                       SyncLock _settings
@@ -350,7 +370,7 @@ Namespace TELTANORSystem.TELTANORNetBase
             If updates.Length = 0 Then Exit Sub
             Dim sb As New System.Text.StringBuilder(UserAppModule())
             For Each u As SettingsEntryNET In updates
-                sb.Append(u.Section).Append(US).Append(u.Key).Append(US).Append(u.Value).Append(US).Append(u.Description).Append(US).Append(If(u.ClearPrevious, "Y", "N")).Append(RS)
+                sb.Append(u.Section).Append(US).Append(u.Key).Append(US).Append(Escape(u.Value)).Append(US).Append(u.Description).Append(US).Append(If(u.ClearPrevious, "Y", "N")).Append(RS)
                 SyncLock _settings
                     ApplyUpdate(_settings, u)
                 End SyncLock

@@ -34,7 +34,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public ReadOnly Property TELTANORPathDataQCCUser As String
             Get
                 Dim p As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "TELTANOR", If(TELTANORClass.UserName, Environment.UserName))
-                Directory.CreateDirectory(p)
+                Directory.CreateDirectory(Path.Combine(p, "Data"))
                 Return p
             End Get
         End Property
