@@ -12,7 +12,7 @@ fi
 export MONO_IOMAP=all
 log=$(mktemp)
 set +e
-xvfb-run -a dotnet test tests/SELVEVEL.Tests/SELVEVEL.Tests.vbproj 2>&1 | tee "$log"
+xvfb-run -a dotnet test tests/SELVEVEL.Tests/SELVEVEL.Tests.vbproj --blame-hang-timeout 10m --blame-hang-dump-type none 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 set -e
 line=$(grep -E "Failed: +[0-9]+, Passed: +[0-9]+" "$log" | tail -n 1 || true)
