@@ -629,6 +629,7 @@ Public Class ApplicantManager
         End Try
 
         EntryPoint._mainForm.DisplayStatus(Nothing)
+        If ApplicantManager._AddNewHireResult IsNot Nothing AndAlso ApplicantManager._AddNewHireResult.Succeeded Then _RecentlyAddedEmployees.AddEmployee(EntryPoint._mainForm, EventArgs.Empty, Employee.ToStructure(Employee.GetEmployeeFromDiSSN(parms.Dist, parms.NewHireSSN)))
         Return ApplicantManager._AddNewHireResult
 
     End Function

@@ -105,7 +105,13 @@ Public Class EmployeeTests
                        Dim hire As New ApplicantManager.NewHireRequestParms("01", odometer.OdometerNumber) With {
                            .NewHireSSN = "900000011", .AppSexCode = ApplicantManager.NewHireRequestParms.SexCode.F, .HireDate = #8/1/2024#,
                            .BirthDate = #3/4/1990#, .EmpTypeCode = "CL", .EmpGroupCode = "1", .CommitData = True, .DeleteApplicant = True}
+                       Dim recent As RecentlyAddedEmployees = modGlobal._RecentlyAddedEmployees
+                       Dim before As Integer = recent.Count
                        Assert.True(ApplicantManager.AddNewHire(sock, hire).Succeeded)
+                       Assert.Equal(before + 1, recent.Count)
+                       Dim listed = CType(GetType(RecentlyAddedEmployees).GetField("Employees", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(recent), Employee.EMP_DATA())
+                       Assert.Equal("900000011", listed(before).SSN)
+                       recent.Clear(EntryPoint._mainForm, EventArgs.Empty)
                        Dim hired As Employee = Employee.GetEmpDemographic(sock, "010900000011")
                        Assert.Equal("TESTHIRE", Trim(hired.LastName))
                        Assert.Equal("CL", hired.EmployeeType)
