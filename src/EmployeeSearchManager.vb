@@ -47,6 +47,9 @@ Public NotInheritable Class EmployeeSearchManager
         Public Property FieldType As FieldDataType = FieldDataType.Text
         Public Property Enabled As Boolean
 
+        Public Sub New()
+        End Sub
+
         Public Sub New(ByVal id As String, ByVal name As String, ByVal length As Integer, ByVal type As FieldDataType, ByVal isEnabled As Boolean)
             FieldID = id
             FieldName = name
@@ -81,6 +84,29 @@ Public NotInheritable Class EmployeeSearchManager
             Return Trim(value)
         End Function
     End Class
+
+    ''' <summary>
+    ''' Keeps the global search fields info (its XML) in the user's settings under SEARCHFLD, and its
+    ''' length under GENERAL/SEARCHFLDLEN, which NewGetSettings reads at start.
+    ''' </summary>
+    Public Shared Sub Save()
+        Dim sw As New IO.StringWriter
+        Call New Xml.Serialization.XmlSerializer(GetType(EmployeeSearchFieldsInfo)).Serialize(sw, EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo)
+        SettingsEmployeeSearchFieldsInfoSavedBytesCount = sw.ToString.Length.ToString
+        Call New SerializedObjectSaver(EntryPoint._MySocketProxy).SaveSerializedObject("SEARCHFLD", sw.ToString)
+        TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate("GENERAL", "SEARCHFLDLEN", SettingsEmployeeSearchFieldsInfoSavedBytesCount, "SEARCHFLDLEN", False)
+        TELTANORSystem.TELTANORNetBase.QSSXDSProxy.UpdateSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Reads back what Save kept (the refresh options dialog does, as it opens); with nothing saved
+    ''' the global info stays as it is.
+    ''' </summary>
+    Public Shared Sub Load()
+        Dim saved As String = New SerializedObjectSaver(EntryPoint._MySocketProxy).RetrieveSerializedObject("SEARCHFLD", CInt(Val(SettingsEmployeeSearchFieldsInfoSavedBytesCount)))
+        If String.IsNullOrEmpty(saved) Then Exit Sub
+        EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo = CType(New Xml.Serialization.XmlSerializer(GetType(EmployeeSearchFieldsInfo)).Deserialize(New IO.StringReader(saved)), EmployeeSearchFieldsInfo)
+    End Sub
 
     Public Class EmployeeSearchFieldsInfo
         Public Shared Property GlobalEmployeeSearchFieldsInfo As New EmployeeSearchFieldsInfo

@@ -13,6 +13,7 @@ Public Class dlgSearchRefreshOptions
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Try
             SaveData()
+            EmployeeSearchManager.Save()
             DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
@@ -32,6 +33,7 @@ Public Class dlgSearchRefreshOptions
     Public Sub Launch()
         Try
             ' Must run before ShowDialog so the controls show the current settings.
+            EmployeeSearchManager.Load()
             DisplayData()
             Me.ShowDialog()
         Catch ex As Exception

@@ -150,6 +150,8 @@ Public Class SettingsTests
         Finally
             SettingsMaxEmployeesLimit = savedLimit
             SettingsMaxEmployees = "5"
+            ' The server keeps five too, for the tests that read the settings back as at a start.
+            Session.Ui(Sub() EntryPoint.NewSaveSettings())
         End Try
     End Sub
 
@@ -213,13 +215,19 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub TheRefreshOptionChosenIsKeptAndCancelKeepsIt()
+    Public Sub TheRefreshOptionChosenIsKeptAfterARestartAndCancelKeepsIt()
         Driving(Sub() OpenMenu("SRCHREFRSH"),
                 Handle(Of dlgSearchRefreshOptions)(Sub(d)
                                                        d.rbUpto.Checked = True
                                                        d.txtUpto.Text = "25"
                                                        d.OK_Button.PerformClick()
                                                    End Sub))
+        ' As at the next start: nothing in memory but the settings read from the server.
+        Session.Ui(Sub()
+                       EmployeeSearchManager.EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo = New EmployeeSearchManager.EmployeeSearchFieldsInfo
+                       SettingsEmployeeSearchFieldsInfoSavedBytesCount = "0"
+                       LoadSettingsAsAtStart()
+                   End Sub)
         Dim shownUpto As Boolean, shownCount As String = Nothing
         Driving(Sub() OpenMenu("SRCHREFRSH"),
                 Handle(Of dlgSearchRefreshOptions)(Sub(d)

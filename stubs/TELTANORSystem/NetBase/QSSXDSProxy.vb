@@ -58,6 +58,8 @@ Namespace TELTANORSystem.TELTANORNetBase
         Private Shared ReadOnly _settings As New List(Of SettingsEntryNET)
         Private Shared ReadOnly _pendingUpdates As New List(Of SettingsEntryNET)
         Private Shared _settingsUser, _settingsApp, _settingsModule As String
+        ' The user/application/module a section was last fetched under: its changes go back there.
+        Private Shared ReadOnly _sectionHomes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Private Shared _jobs As BlockingCollection(Of Action)
 
         Private Shared ReadOnly XDSTask As New ServerTaskInfo("QSYSTEM", "QCC", "XDS")
@@ -310,6 +312,7 @@ Namespace TELTANORSystem.TELTANORNetBase
             _settingsUser = userName
             _settingsApp = appName
             _settingsModule = moduleName
+            If Not String.IsNullOrWhiteSpace(section) Then _sectionHomes(section.Trim) = UserAppModule()
             Dim data As String = UserAppModule() & TELTANORWire.Fixed(section, 32) & key
             Dim done As Boolean = False
             Dim ui As SynchronizationContext = TELTANORWire.UIContext()
@@ -360,15 +363,24 @@ Namespace TELTANORSystem.TELTANORNetBase
             End SyncLock
         End Sub
 
-        ''' <summary>Sends the queued changes to the server (XDS_CB_DoneUpdatingSettings follows) and applies them to the fetched settings.</summary>
+        ''' <summary>
+        ''' Sends the queued changes to the server (XDS_CB_DoneUpdatingSettings follows) and applies
+        ''' them to the fetched settings. Each change goes to where its section was last fetched from
+        ''' (else to where the last fetch was made).
+        ''' </summary>
         Public Shared Sub UpdateSettings()
             Dim updates As SettingsEntryNET()
             SyncLock _pendingUpdates
                 updates = _pendingUpdates.ToArray()
                 _pendingUpdates.Clear()
             End SyncLock
-            If updates.Length = 0 Then Exit Sub
-            Dim sb As New System.Text.StringBuilder(UserAppModule())
+            For Each home As IGrouping(Of String, SettingsEntryNET) In updates.GroupBy(Function(u) If(_sectionHomes.ContainsKey(u.Section.Trim), _sectionHomes(u.Section.Trim), UserAppModule()))
+                SendUpdates(home.Key, home.ToArray())
+            Next
+        End Sub
+
+        Private Shared Sub SendUpdates(ByVal home As String, ByVal updates As SettingsEntryNET())
+            Dim sb As New System.Text.StringBuilder(home)
             For Each u As SettingsEntryNET In updates
                 sb.Append(u.Section).Append(US).Append(u.Key).Append(US).Append(Escape(u.Value)).Append(US).Append(u.Description).Append(US).Append(If(u.ClearPrevious, "Y", "N")).Append(RS)
                 SyncLock _settings
