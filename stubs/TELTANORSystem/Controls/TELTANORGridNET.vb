@@ -57,14 +57,11 @@ Namespace TELTANORSystem.GUI.Controls
         ''' <summary>The district whose account layout GlobalAccountClass holds.</summary>
         Public Property GlobalGLDSYSDistrict As TELTANORSystem.Databases.GLDSYS.DISTRICT
 
+        ''' <summary>
+        ''' Kept as set: it makes no cell read-only, since a screen whose grid is not Editable still
+        ''' lets the user edit the cells it makes editable (dlgConfigureDataEntryLimits).
+        ''' </summary>
         Public Property Editable As Boolean
-            Get
-                Return Not [ReadOnly]
-            End Get
-            Set(ByVal value As Boolean)
-                [ReadOnly] = Not value
-            End Set
-        End Property
 
         Public Property GridFont As Font
             Get
@@ -233,7 +230,8 @@ Namespace TELTANORSystem.GUI.Controls
         End Sub
 
         ' Under .NET, EndEdit does not validate the cell; Mono's does, so an EndEdit called from a
-        ' CellValidating handler (frmPTA014) would raise it again without end. Not raised again here.
+        ' CellValidating handler (frmPTA014) or a CellValidated one (dlgConfigureDataEntryLimits)
+        ' would raise it again without end. Neither is raised again here.
         ' .NET also commits the edited value before CellValidated, Mono after it: committed here
         ' (frmPTA013 sums the weeks in CellValidated).
         Private _validatingCell As Boolean
@@ -244,6 +242,17 @@ Namespace TELTANORSystem.GUI.Controls
             If e.RowIndex >= Rows.Count Then Exit Sub
             MyBase.OnCellLeave(e)
         End Sub
+
+        Protected Overrides Sub OnCellValidated(ByVal e As DataGridViewCellEventArgs)
+            If _validatedCell Then Exit Sub
+            _validatedCell = True
+            Try
+                MyBase.OnCellValidated(e)
+            Finally
+                _validatedCell = False
+            End Try
+        End Sub
+        Private _validatedCell As Boolean
 
         Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
             If _validatingCell Then Exit Sub
