@@ -234,19 +234,46 @@ Public Class EmployeeIDTests
                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Sets the form's one limit in the limits dialog as the user does (low and high typed in the
+    ''' grid, enforcement picked from its list, Save and Close).
+    ''' </summary>
+    Private Shared Sub SetLimitInDialog(ByVal df As DataForm, ByVal low As String, ByVal high As String, ByVal enforcement As Integer)
+        Session.Ui(Sub()
+                       Dim t As New Timer With {.Interval = 150}
+                       AddHandler t.Tick, Sub()
+                                              Dim dlg As dlgConfigureDataEntryLimits = Application.OpenForms.OfType(Of dlgConfigureDataEntryLimits)().FirstOrDefault()
+                                              If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
+                                              t.Stop()
+                                              With dlg.grdSettings
+                                                  For Each typed As KeyValuePair(Of DataGridViewColumn, String) In {New KeyValuePair(Of DataGridViewColumn, String)(dlg.colLowValue, low), New KeyValuePair(Of DataGridViewColumn, String)(dlg.colHighValue, high)}
+                                                      .CurrentCell = .Item(typed.Key.Index, 0)
+                                                      .BeginEdit(True)
+                                                      .EditingControl.Text = typed.Value
+                                                  Next
+                                                  ' Mono refuses the first move from an edited cell onto a list cell and
+                                                  ' takes the second, as a second click.
+                                                  .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
+                                                  .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
+                                                  CType(.EditingControl, ComboBox).SelectedIndex = enforcement
+                                              End With
+                                              dlg.tsmSaveClose.PerformClick()
+                                          End Sub
+                       t.Start()
+                       df.tsmDataEntryLimits.PerformClick()
+                   End Sub)
+    End Sub
+
     <Fact>
-    Public Sub LimitSavedForTheFormsDistrictIsReportedAfterTheProgramReloadsIt()
+    Public Sub LimitSetInTheDialogIsReportedAfterTheProgramReloadsIt()
         Dim df As DataForm = Nothing
         Session.Ui(Sub()
                        PickInMainWindow("01900000002")
                        df = OpenFromMenu(Of DataForm)("DATAFORM")
-                       ' The limit as the dialog's Save leaves it: a hard error for any district but 02, saved to the server.
-                       With DataEntryManager.GetDataEntryConstraintDataFormMappingInfoForDataForm(df)(0).EntryConstraint
-                           .EnforcementType = DataEntryManager.DataEntryEditEnforcementType.HardError
-                           .ValidationScope = DataEntryManager.DataEntryValidationScope.ValueList
-                           .ValueList = New List(Of Object) From {"02"}
-                       End With
-                       DataEntryManager.Save()
+                   End Sub)
+        ' A hard error for any district but 02.
+        SetLimitInDialog(df, "02", "02", DataEntryManager.DataEntryEditEnforcementType.HardError)
+        Session.Ui(Sub()
                        df.Close()
                        ' Read back as at the next start; the data form registers again when it opens.
                        DataEntryManager.RetrievedDataEntryLimitsInfo = DataEntryManager.Load()

@@ -265,6 +265,23 @@ Namespace TELTANORSystem.GUI.Controls
             End Try
         End Sub
 
+        ' Mono's data-bound combo cells cannot commit a choice (the item's text is parsed as the
+        ' cell's value type, and that fails): the chosen item's ValueMember value is set here, and
+        ' the edit ends without the commit.
+        Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
+            Dim cell As DataGridViewComboBoxCell = TryCast(CurrentCell, DataGridViewComboBoxCell)
+            Dim item As DataRowView = If(TypeOf EditingControl Is ComboBox, TryCast(CType(EditingControl, ComboBox).SelectedItem, DataRowView), Nothing)
+            If (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 AndAlso cell IsNot Nothing AndAlso item IsNot Nothing AndAlso Not String.IsNullOrEmpty(cell.ValueMember) Then
+                Dim picked As Object = item(cell.ValueMember), current As Object = cell.Value
+                CancelEdit()
+                ' The value keeps the type the screen gave the cell (the limits dialog's enum members).
+                cell.Value = If(current IsNot Nothing AndAlso current.GetType().IsEnum, [Enum].ToObject(current.GetType(), CInt(picked)), picked)
+                e.ThrowException = False
+                Exit Sub
+            End If
+            MyBase.OnDataError(displayErrorDialogIfNoHandler, e)
+        End Sub
+
         ' The Enter key moves to the next cell like Tab; AutoTabInReadOnlyCell skips read-only cells.
         Protected Overrides Sub OnCellEnter(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellEnter(e)
