@@ -58,10 +58,33 @@ Namespace TELTANORSystem.GUI.Controls
         Public Property GlobalGLDSYSDistrict As TELTANORSystem.Databases.GLDSYS.DISTRICT
 
         ''' <summary>
-        ''' Kept as set: it makes no cell read-only, since a screen whose grid is not Editable still
-        ''' lets the user edit the cells it makes editable (dlgConfigureDataEntryLimits).
+        ''' A grid that is not Editable takes no typed text: its text cells are read-only (those of
+        ''' rows added later too), except the cells that the screen makes editable; its list and
+        ''' check-box cells stay usable (dlgConfigureDataEntryLimits).
         ''' </summary>
         Public Property Editable As Boolean
+            Get
+                Return _editable
+            End Get
+            Set(ByVal value As Boolean)
+                _editable = value
+                If Not value Then LockTextCells(0, RowCount)
+            End Set
+        End Property
+        Private _editable As Boolean = True
+
+        Protected Overrides Sub OnRowsAdded(ByVal e As DataGridViewRowsAddedEventArgs)
+            MyBase.OnRowsAdded(e)
+            If Not _editable Then LockTextCells(e.RowIndex, e.RowCount)
+        End Sub
+
+        Private Sub LockTextCells(ByVal first As Integer, ByVal count As Integer)
+            For r As Integer = first To Math.Min(first + count, RowCount) - 1
+                For Each c As DataGridViewCell In Rows(r).Cells
+                    If TypeOf c Is DataGridViewTextBoxCell Then c.ReadOnly = True
+                Next
+            Next
+        End Sub
 
         Public Property GridFont As Font
             Get
