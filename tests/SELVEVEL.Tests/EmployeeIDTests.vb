@@ -252,9 +252,10 @@ Public Class EmployeeIDTests
                                                       .EditingControl.Text = typed.Value
                                                   Next
                                                   ' Mono refuses the first move from an edited cell onto a list cell and
-                                                  ' takes the second, as a second click.
+                                                  ' takes the second, as a second click; the list then shows the cell's value.
                                                   .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
                                                   .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
+                                                  Application.DoEvents()
                                                   CType(.EditingControl, ComboBox).SelectedIndex = enforcement
                                               End With
                                               dlg.tsmSaveClose.PerformClick()

@@ -288,17 +288,53 @@ Namespace TELTANORSystem.GUI.Controls
             End Try
         End Sub
 
+        ' Mono's list cells show their value as it is, and their editing list starts on its first
+        ' item: the value is shown as the text of the item that holds it, and the list is moved to
+        ' that item once it is filled.
+        Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
+            Dim cell As DataGridViewComboBoxCell = If(e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0, TryCast(Item(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell), Nothing)
+            Dim held As DataRowView = ItemHolding(cell, e.Value)
+            If held IsNot Nothing AndAlso Not String.IsNullOrEmpty(cell.DisplayMember) Then e.Value = held(cell.DisplayMember) : e.FormattingApplied = True
+            MyBase.OnCellFormatting(e)
+        End Sub
+
+        Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
+            MyBase.OnEditingControlShowing(e)
+            Dim cell As DataGridViewComboBoxCell = TryCast(CurrentCell, DataGridViewComboBoxCell)
+            Dim combo As ComboBox = TryCast(e.Control, ComboBox)
+            _listStart = -2
+            If cell Is Nothing OrElse combo Is Nothing OrElse Not IsHandleCreated Then Exit Sub
+            BeginInvoke(New MethodInvoker(Sub()
+                                              If EditingControl IsNot combo Then Exit Sub
+                                              Dim held As DataRowView = ItemHolding(cell, cell.Value)
+                                              If held IsNot Nothing Then combo.SelectedItem = held
+                                              _listStart = combo.SelectedIndex
+                                          End Sub))
+        End Sub
+        ' The list's item once it shows the cell's value (-2 before that): another item is a choice.
+        Private _listStart As Integer = -2
+
+        ''' <summary>The item of a list cell (bound to a DataTable) whose ValueMember holds the value.</summary>
+        Private Shared Function ItemHolding(ByVal cell As DataGridViewComboBoxCell, ByVal value As Object) As DataRowView
+            If cell Is Nothing OrElse value Is Nothing OrElse Not TypeOf cell.DataSource Is DataTable OrElse String.IsNullOrEmpty(cell.ValueMember) Then Return Nothing
+            Dim key As String = If(value.GetType().IsEnum, CInt(value).ToString, value.ToString)
+            Return CType(cell.DataSource, DataTable).DefaultView.Cast(Of DataRowView)().FirstOrDefault(Function(r) CStr(r(cell.ValueMember)) = key)
+        End Function
+
         ' Mono's data-bound combo cells cannot commit a choice (the item's text is parsed as the
-        ' cell's value type, and that fails): the chosen item's ValueMember value is set here, and
-        ' the edit ends without the commit.
+        ' cell's value type, and that fails): the item's ValueMember value that the user chose is
+        ' set here, and the edit ends without the commit.
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
             Dim cell As DataGridViewComboBoxCell = TryCast(CurrentCell, DataGridViewComboBoxCell)
-            Dim item As DataRowView = If(TypeOf EditingControl Is ComboBox, TryCast(CType(EditingControl, ComboBox).SelectedItem, DataRowView), Nothing)
+            Dim combo As ComboBox = TryCast(EditingControl, ComboBox)
+            Dim item As DataRowView = If(combo Is Nothing, Nothing, TryCast(combo.SelectedItem, DataRowView))
             If (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 AndAlso cell IsNot Nothing AndAlso item IsNot Nothing AndAlso Not String.IsNullOrEmpty(cell.ValueMember) Then
                 Dim picked As Object = item(cell.ValueMember), current As Object = cell.Value
+                Dim chosen As Boolean = _listStart <> -2 AndAlso combo.SelectedIndex <> _listStart
                 CancelEdit()
-                ' The value keeps the type the screen gave the cell (the limits dialog's enum members).
-                cell.Value = If(current IsNot Nothing AndAlso current.GetType().IsEnum, [Enum].ToObject(current.GetType(), CInt(picked)), picked)
+                ' Only a choice the user made is kept; the value keeps the type the screen gave the
+                ' cell (the limits dialog's enum members).
+                If chosen Then cell.Value = If(current IsNot Nothing AndAlso current.GetType().IsEnum, [Enum].ToObject(current.GetType(), CInt(picked)), picked)
                 e.ThrowException = False
                 Exit Sub
             End If
