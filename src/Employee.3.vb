@@ -5,8 +5,6 @@ Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports TELTANORSystem.ConstantsAndStructures
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.Databases.PERPAY
-Imports TELTANORSystem.Databases.PPEX
-Imports TELTANORSystem.Databases.PEREMERG
 
 
 Partial Public Class Employee

@@ -2,7 +2,6 @@ Option Explicit On
 
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures
-Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports System.Data
 Imports TELTANORControls.ErrComponent
 Imports SELVEVEL.modGlobal

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Public Class frmBaseForm

@@ -6,7 +6,6 @@ Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.TELTANORNetBase.GlobalInheritedFunctions
 Imports TELTANORSystem.GUI.Controls
-Imports SELVEVEL.UserSecurityManager
 
 Public Class frmEmpIDMaintenance
     Implements IDataForm

@@ -7,7 +7,6 @@ Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports TELTANORSystem.Prefs
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.ConstantsAndStructures
-Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.BusinessLogic
 Imports TELTANORSystem.Databases.PERPAY
 

@@ -3,7 +3,6 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.DateTimeAttributes
 Imports TELTANORSystem.MathHelper
 Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.Databases.PERPAY
 Imports TELTANORSystem.GUI

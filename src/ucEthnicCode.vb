@@ -1,4 +1,3 @@
-Imports SELVEVEL.frmEmployeeAdvancedSearchEx
 Imports Microsoft.VisualBasic.Interaction
 Imports TELTANORSystem.DataLayer
 Imports System.Drawing
@@ -292,7 +291,7 @@ Public Class ucEthnicCode
     ''' </summary>
     Private Sub FormatNumericTextBoxes(ByVal sender As Object, ByVal e As EventArgs)
         On Error Resume Next
-        If CurrCodeDef.Type <> MasterfileCodeDef.CodeType.Numeric Then Return
+        If CurrCodeDef.Type <> modAID.MasterfileCodeDef.CodeType.Numeric Then Return
         For i As Integer = 1 To Count
             Dim tbDataCtrl As TELTANORSystem.GUI.Controls.TELTANORTextBox
             Dim ctlName As String = "qtbCode" & i.ToString
@@ -308,7 +307,7 @@ Public Class ucEthnicCode
     Private Sub qtbCode1_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles qtbCode1.Validated, qtbCode2.Validated, qtbCode3.Validated, qtbCode4.Validated, qtbCode5.Validated, qtbCode6.Validated, qtbCode7.Validated, qtbCode8.Validated, qtbCode9.Validated, qtbCode10.Validated
         On Error Resume Next
 
-        If CurrCodeDef.Type <> MasterfileCodeDef.CodeType.Numeric Then Return
+        If CurrCodeDef.Type <> modAID.MasterfileCodeDef.CodeType.Numeric Then Return
         Dim tbDataCtrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         FormatNumericTextBox(tbDataCtrl)
     End Sub

@@ -1,7 +1,6 @@
 Imports QSSNETBase
 Imports QSSNETSHARED
 Imports QSSSYSTEM.GUI.Controls
-Imports TELTANORSystem.GUI.Controls
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ucPYB010

@@ -1,5 +1,4 @@
 Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports TELTANORSystem.GUI.Controls
 Imports System.Text
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations

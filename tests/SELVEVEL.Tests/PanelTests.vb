@@ -125,6 +125,40 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub ChangeReportNamesItsColumnsAndRightAlignsThem()
+        Dim panel As New uctlPhinspCA
+        Hosted(panel, Sub()
+                          With panel.grdPhinspDED
+                              For Each name As String In {"ChDate", "Ind", "ChCode", "ApCode", "ApDate", "Sequence"}
+                                  .Columns.Add(name, name)
+                              Next
+                              .Rows.Add("10/22/2001", "A", "NEW", "123456", "10/23/2001", " 1")
+                          End With
+                          Dim lines As String() = PanelTests.Lines(panel.ToString())
+                          ' Each column as wide as its heading or longest text; the sequence column keeps its name.
+                          Assert.EndsWith(" App Code " & "   App Date " & " Sequence ", lines(0))
+                          Assert.Equal(" 10/22/2001 " & "   A " & "  NEW " & "   123456 " & " 10/23/2001 " & "        1 ", lines(1))
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeductionReportLeftAlignsOnlyTheName()
+        ' The caller's column order: balance in the fourth column.
+        Dim panel As New uctlPhinspDED({0, 1, 2, 4, 5, 6, 7, 8, 3, 9})
+        Hosted(panel, Sub()
+                          With panel.grdPhinspDED
+                              For Each name As String In {"DS", "Code", "Name", "Balance"}
+                                  .Columns.Add(name, name)
+                              Next
+                              .Rows.Add("1", "0123", "CREDIT UNION", "1,250.00")
+                          End With
+                          Dim lines As String() = PanelTests.Lines(panel.ToString())
+                          Assert.Equal(" DS " & " Code " & " Ded Name     " & "      Bal ", lines(0))
+                          Assert.Equal("  1 " & " 0123 " & " CREDIT UNION " & " 1,250.00 ", lines(1))
+                      End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AccountLookupFillsThePanelWithThePickedAccount()
         Dim panel As uctlAccountClass = Nothing, host As Form = Nothing
         Dim shown As List(Of String) = Session.Answering(
