@@ -83,8 +83,10 @@ Public Class MySocketCallBack
         RaiseEvent NotifyProcessCommand(sender, MH, strInfo, ServerReqStatus)
     End Sub
 
+    ''' <summary>
+    ''' The final reply came to SCB_NotifyProcessCommand first, which cached its records.
+    ''' </summary>
     Public Sub SCB_NotifyReceiveComplete(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus) Implements ISocketCallBack.SCB_NotifyReceiveComplete
-        CacheRecord(MH, strInfo)
         If _Caching = CACHING_MODE.CACHE_RECORDS Then ShowStatus("Server request complete: " & _Records.Count.ToString & " block(s)")
         RaiseEvent NotifyReceiveComplete(sender, MH, strInfo, ServerReqStatus)
     End Sub

@@ -603,7 +603,6 @@ Public Class frmMasterfileDataCache
         ' The handlers are attached before SendCommand so that no early reply is missed, and they
         ' are detached after the wait so that later replies do not add rows.
         AddHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
-        AddHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         AddHandler _MFSCB.NotifyServerTimeout, AddressOf HandleMasterFileTimeout
 
         Dim sti As ServerTaskInfo = New ServerTaskInfo("QSYSTEM", "QCC", "XDS")
@@ -614,7 +613,6 @@ Public Class frmMasterfileDataCache
         Loop
         Try
             RemoveHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
-            RemoveHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         Catch ex As Exception
 
         End Try
@@ -704,7 +702,6 @@ Public Class frmMasterfileDataCache
     Private Sub HandleMasterFileTimeout(sender As Object)
         Try
             RemoveHandler _MFSCB.NotifyProcessCommand, AddressOf ProcessMasterfileRecords
-            RemoveHandler _MFSCB.NotifyReceiveComplete, AddressOf ProcessMasterfileRecords
         Catch ex As Exception
 
         End Try

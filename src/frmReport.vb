@@ -477,7 +477,6 @@ Public Class frmReport
         ' These handlers are added on every submit. ProcessReport removes itself on status "03" or
         ' "04", and HandleTimeout removes both.
         AddHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
-        AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         _MySocketProxy.SendCommand(New ServerCommandInfo(_MySocketProxy.TaskInfo, strStatus, strCommand, "00", "Y", s))
 
@@ -729,7 +728,6 @@ Public Class frmReport
         Select Case MH.strStatus
             Case "03"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
-                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
                 Dim msg As String = ""
                 ' The message box blocks inside the reply callback until it is dismissed. Submit's
                 ' wait flags are only cleared after that.
@@ -749,7 +747,6 @@ Public Class frmReport
 
             Case "04"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
-                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
 
                 MessageBox.Show(strInfo, "QSSNETHRXLaunch")
                 _IsProcessing = False
@@ -1475,7 +1472,6 @@ Public Class frmReport
     Private Sub HandleTimeout(ByVal sender As Object)
         Try
             RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessReport
 
         Catch ex As Exception
 

@@ -19,4 +19,14 @@ Public Class StartTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PositionLookupReturnsTheServersPositionsOfTheDistrictAndYear()
+        Session.Ui(Sub()
+                       Dim data As New SELVEVEL.GlobalServerCalls.PositionLookupData With {.District = "1", .Year = "26"}
+                       Assert.True(SELVEVEL.GlobalServerCalls.LookupPositions(data))
+                       Assert.Equal({"T0010001", "T0011001", "C0001001"}, data.PositionDataset.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Position"))))
+                       Assert.Equal("Teacher, Valley High", data.PositionDataset.Rows(0)("Title"))
+                   End Sub)
+    End Sub
+
 End Class

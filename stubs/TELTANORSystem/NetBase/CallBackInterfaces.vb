@@ -3,9 +3,9 @@ Namespace TELTANORSystem.TELTANORNetBase
 
     ''' <summary>
     ''' Receives a socket's replies. The socket proxy calls these on the UI thread, after SendCommand has returned.
-    ''' SCB_NotifyProcessCommand gets each intermediate reply (status "01" partial, "02" more to come);
-    ''' SCB_NotifyReceiveComplete gets the reply that ends the request ("03" records/success, "04" no data or
-    ''' failure with a message in strInfo, "05" and up: other endings with a message).
+    ''' SCB_NotifyProcessCommand gets every reply (status "01" partial, "02" more to come, and the final one);
+    ''' SCB_NotifyReceiveComplete then gets the reply that ends the request as well ("03" records/success, "04"
+    ''' no data or failure with a message in strInfo, "05" and up: other endings with a message).
     ''' strInfo holds the reply's records (MH.strNum_Recs records of MH.strRec_Size characters each) or its message.
     ''' </summary>
     Public Interface ISocketCallBack

@@ -157,11 +157,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             Dim final As Boolean = TELTANORWire.IsFinalStatus(mh.strStatus)
             If final Then ResetServerRespondFlag(True) Else _secondsWaiting = 0
             For Each cb As ISocketCallBack In CallBacks()
-                If final Then
-                    cb.SCB_NotifyReceiveComplete(Me, mh, info, status)
-                Else
-                    cb.SCB_NotifyProcessCommand(Me, mh, info, status)
-                End If
+                cb.SCB_NotifyProcessCommand(Me, mh, info, status)
+                If final Then cb.SCB_NotifyReceiveComplete(Me, mh, info, status)
             Next
         End Sub
 
