@@ -364,6 +364,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             Cursor = Cursors.WaitCursor
             GetData(Nothing)
             Dim results() As Employee.EMP_DATA = Employee.SearchEx(EntryPoint._MySocketProxy, CType(CurrentDataObject, SearchSpec))
+            TELTANORGlobal.CloseProgress()
             If results Is Nothing OrElse results.Length = 0 Then
                 MessageBox.Show("No employees match the search criteria.", Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 results = New Employee.EMP_DATA() {}

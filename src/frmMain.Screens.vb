@@ -6,7 +6,7 @@ Partial Public Class frmMain
 
     Private Sub AddScreens()
         AddScreen("PTA013", Sub(ln As LinkNode) Call New frmPTA013().Show())
-        AddScreen("PTA014", Sub(ln As LinkNode) Call New frmPTA014().Show())
+        AddScreen("PTA014", Sub(ln As LinkNode) Call New frmPTA014() With {.ScreenTitle = Trim(ln.TitleBarDescription)}.Show())
         ' The batching definitions of the user's year are read before the screen lists them.
         AddScreen("PYB000", Sub(ln As LinkNode)
                                 EntryPoint.GetPayBatchDefs(EntryPoint._MySocketProxy, TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear)
@@ -52,6 +52,9 @@ Partial Public Class frmMain
     Private Sub OpenReport(ByVal pKey As String)
         ' The payroll update request picks from the pay schedules of the user's year; they are read once.
         If pKey = "pyb400" AndAlso EntryPoint._PayScheduleDataTable.Rows.Count = 0 Then EntryPoint.GetPayScheduleRecords(EntryPoint._MySocketProxy)
+        ' frmReport builds its request's panel once, in Load, and submits the shared selTree: an
+        ' open window of another request is closed (keeping its place) so this request opens anew.
+        If frmReport.Visible AndAlso frmReport.selTree <> pKey Then frmReport.Close()
         frmReport.LoadSelection(pKey)
         frmReport.Show()
     End Sub

@@ -1,7 +1,7 @@
 ' Stand-in for the maker's back-end server: its data, kept as plain text files in the data folder.
 '
 ' data/server.txt           KEY=VALUE lines: SERVERTYPE (the record format, MPE or QDBI), NAME.
-' data/users.txt            who may sign in: USER(20) DISTRICT(2) YEAR(2) SITE(3); the line for
+' data/users.txt            who may sign in: USER(20) DISTRICT(2) YEAR(2) SITE(4); the line for
 '                           DEFAULT serves any user not listed.
 ' data/rights/<USER>.txt    the user's rights: ID(10) then the rights string (up to 70 characters);
 '                           DEFAULT.txt serves a user without a file.
@@ -74,7 +74,7 @@ Namespace StandInServer
             Dim lines As List(Of String) = ReadLines("users.txt")
             For Each who As String In New String() {user, "DEFAULT"}
                 For Each line As String In lines
-                    If String.Equals(line.PadRight(20).Substring(0, 20).Trim(), who, StringComparison.OrdinalIgnoreCase) Then Return line.PadRight(27)
+                    If String.Equals(line.PadRight(20).Substring(0, 20).Trim(), who, StringComparison.OrdinalIgnoreCase) Then Return line.PadRight(28)
                 Next
             Next
             Return Nothing

@@ -11,13 +11,13 @@ Namespace StandInServer
         Private Shared _sessions As Integer = 0
 
 #Region "Sign-in and rights (framework)"
-        ''' <summary>Sign-in: data = user. Reply: district(2) year(2) site(3) session(10) record format(4) district name(30).</summary>
+        ''' <summary>Sign-in: data = user. Reply: district(2) year(2) site(4) session(10) record format(4) district name(30).</summary>
         <ServerCommand("QSYSTEM", "QCC", "01", "01", Task:="LOGON")>
         Public Function Logon(ByVal request As ServerRequest) As ServerReply
             Dim line As String = DataStore.UserLine(request.Data.Trim())
             If line Is Nothing Then Return ServerReply.Message(request, "04", "USER NOT KNOWN: " & request.Data.Trim())
             Dim session As String = (Threading.Interlocked.Increment(_sessions) + Date.Now.Second * 1000).ToString("0000000000")
-            Return New ServerReply(request).Add("03", 0, 1, line.Substring(20, 7) & session & TELTANORWire.Fixed(DataStore.ServerDataType, 4) & TELTANORWire.Fixed(DistrictName(line.Substring(20, 2)), 30))
+            Return New ServerReply(request).Add("03", 0, 1, line.Substring(20, 8) & session & TELTANORWire.Fixed(DataStore.ServerDataType, 4) & TELTANORWire.Fixed(DistrictName(line.Substring(20, 2)), 30))
         End Function
 
         ''' <summary>A rights string: data = rights ID. Reply 03 with the user's string, or 04 when the user has none of that ID.</summary>

@@ -166,6 +166,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub SecondRequestOpensItsOwnPanelAndSubmitsItsOwnJob()
+        Try
+            Dim frm As frmReport = Nothing
+            Session.Ui(Sub()
+                           OpenFromMenu("pyb005")
+                           frm = OpenFromMenu("pta910")
+                           TypeInto(frm, "qtxtFrom=100|qtxtTo=200")
+                       End Sub)
+            Assert.Contains(Submit(frm), Function(t) t.Contains("Job Submission Successful"))
+            Assert.Equal("PTA910ST", QueuedJobs().Last().Substring(42, 8).Trim())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RangeIsComparedAfterZeroPadding()
         ' "5" is after "10" as text; padded to "000005" and "000010" the range is accepted and sent.
         Try

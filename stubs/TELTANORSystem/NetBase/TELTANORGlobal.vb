@@ -127,8 +127,9 @@ Namespace TELTANORSystem.TELTANORNetBase
             _progress.Refresh()
         End Sub
 
+        ''' <summary>Closes the progress window (disposed: Mono does not close a form while a modal form, such as a dialog it was shown over, is active).</summary>
         Public Sub CloseProgress()
-            If _progress IsNot Nothing AndAlso Not _progress.IsDisposed Then _progress.Close()
+            If _progress IsNot Nothing AndAlso Not _progress.IsDisposed Then _progress.Dispose()
             _progress = Nothing
         End Sub
 

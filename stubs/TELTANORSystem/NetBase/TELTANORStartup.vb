@@ -25,14 +25,14 @@ Namespace TELTANORSystem.TELTANORNetBase
             If mh.strStatus <> "03" Then
                 Throw New ApplicationException("The server refused the sign-in of " & TELTANORClass.UserName & ": " & info.Trim())
             End If
-            ' Logon reply: district(2) year(2) site(3) session(10) record format(4) district name(30)
-            info = info.PadRight(51)
+            ' Logon reply: district(2) year(2) site(4) session(10) record format(4) district name(30)
+            info = info.PadRight(52)
             TELTANORClass.UserDiNo = info.Substring(0, 2)
             TELTANORClass.UserYear = info.Substring(2, 2)
-            TELTANORClass.UserSite = info.Substring(4, 3)
-            TELTANORClass.SessionID = info.Substring(7, 10).Trim()
-            TELTANORClass.ServerDataType = info.Substring(17, 4).Trim()
-            TELTANORClass.UserDiName = info.Substring(21, 30).Trim()
+            TELTANORClass.UserSite = info.Substring(4, 4)
+            TELTANORClass.SessionID = info.Substring(8, 10).Trim()
+            TELTANORClass.ServerDataType = info.Substring(18, 4).Trim()
+            TELTANORClass.UserDiName = info.Substring(22, 30).Trim()
         End Sub
 
         ''' <summary>Points the XDS (master files and settings) service at its server.</summary>
