@@ -9,6 +9,9 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 ' The Employee's instance data and the shared helpers its callers use.
 ' Key comments: HRE/HRPPMN 04/60, request DI0SSN key (12); reply status 03 with one record
 ' holding the comments (ZA0_STR4, 60 characters), 04 = none.
+' Serializable for the recently viewed employees (RecentlyViewedEmployeesManager); as in Person, the
+' framework's records and phone are not kept.
+<Serializable()>
 Partial Public Class Employee
     Inherits Person
 
@@ -42,7 +45,16 @@ Partial Public Class Employee
     Public Property PreferredName As String
     Public Property RestrictAddress As Boolean
     Public Property RestrictPhone As Boolean
+    <NonSerialized()>
+    Private _OtherPhone As PHONEINFO
     Public Property OtherPhone As PHONEINFO
+        Get
+            Return _OtherPhone
+        End Get
+        Set(ByVal value As PHONEINFO)
+            _OtherPhone = value
+        End Set
+    End Property
     Public Property StateMail As String
     Public Property StateResi As String
     Public Property HireDate As Date
@@ -85,8 +97,27 @@ Partial Public Class Employee
     Public Property LeaveGroup As String
     Public Property WorkLocation As String
     Public Property KeyCommentsString As String
+    <NonSerialized()>
+    Private _PPPerpayData As TELTANORSystem.Databases.PERPAY.PER_PAY
     Public Property PPPerpayData As TELTANORSystem.Databases.PERPAY.PER_PAY
+        Get
+            Return _PPPerpayData
+        End Get
+        Set(ByVal value As TELTANORSystem.Databases.PERPAY.PER_PAY)
+            _PPPerpayData = value
+        End Set
+    End Property
+    <NonSerialized()>
+    Private _PPEXData As TELTANORSystem.Databases.PPEX.M_EMP_PP_EX
     Public Property PPEXData As TELTANORSystem.Databases.PPEX.M_EMP_PP_EX
+        Get
+            Return _PPEXData
+        End Get
+        Set(ByVal value As TELTANORSystem.Databases.PPEX.M_EMP_PP_EX)
+            _PPEXData = value
+        End Set
+    End Property
+    <NonSerialized()>
     Private _EmerData As TELTANORSystem.Databases.PEREMERG.M_EMP_EMER_DATA
     ' A full property: the auto-property's hidden _PEmerData would clash with the shared _PEmerData.
     Public Property PEmerData As TELTANORSystem.Databases.PEREMERG.M_EMP_EMER_DATA

@@ -4,8 +4,8 @@ Imports TELTANORSystem.TELTANORNetBase
 ''' Keeps the pool of employees that the data forms page through (first, previous, next, last),
 ''' and acts on the open data forms of one employee or of the other employees: show, close,
 ''' minimize, rearrange. A data form is any open form implementing IDataForm whose
-''' CurrentDataObject is an Employee. Also owns the timer that makes the terminated-employee
-''' text blink on the forms' status labels.
+''' CurrentDataObject is an Employee. Gives a new data form its employee's slot colour, and
+''' owns the timer that makes the terminated-employee text blink on the forms' status labels.
 ''' </summary>
 Public Class EmployeeLoader
 
@@ -173,6 +173,23 @@ Public Class EmployeeLoader
         If idx >= 0 AndAlso _Hatch16ForeColors IsNot Nothing AndAlso idx < _Hatch16ForeColors.Length Then Return _Hatch16ForeColors(idx)
         If hatchColor.GetBrightness < 0.45 Then Return Color.White
         Return Color.Black
+    End Function
+
+    ''' <summary>
+    ''' The hatch colour of a new screen for emp: that of emp's open data forms, else the first slot
+    ''' colour (of the colour mode set) that no other employee's data form has. Color.Empty when
+    ''' SettingsMaxEmployees employees already have data forms open.
+    ''' </summary>
+    Friend Shared Function GetSlotColor(emp As Employee) As Color
+        Dim same As List(Of Form) = DataForms(emp, True)
+        If same.Count > 0 Then Return CType(same(0), IDataForm).HatchColor
+        Dim others As List(Of Form) = DataForms(emp, False)
+        If others.Select(Function(f As Form) CurrentEmployeeOf(f).DI0SSNKey).Distinct.Count >= CInt(Val(SettingsMaxEmployees)) Then Return Color.Empty
+        Dim slots() As Color = If(CInt(Val(SettingsEmployeeColorMode)) = ColorMode.BasicColors, _Hatch16Colors, _HatchColors)
+        For Each c As Color In slots
+            If Not others.Any(Function(f As Form) CType(f, IDataForm).HatchColor.ToArgb = c.ToArgb) Then Return c
+        Next
+        Return slots(0)
     End Function
 
     Private Shared Function IndexOfColor(colors() As Color, clr As Color) As Integer

@@ -1,5 +1,6 @@
 <Serializable()> Public Class RecentlyViewedEmployeesManager
 
+    <NonSerialized()>
     Public Event StackUpdated(ByVal sender As Object, ByVal e As EventArgs)
 
     <NonSerialized()>

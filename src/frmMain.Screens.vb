@@ -21,11 +21,15 @@ Partial Public Class frmMain
             AddScreen(key, Sub(ln As LinkNode) OpenReport(key))
         Next
         ' The employee data forms open for the employee picked in the results grid.
-        AddScreen("EIDMNT", Sub(ln As LinkNode) OpenDataForm(Function(emp As Employee) New frmEmpIDMaintenance(ln, emp, "Employee ID Maintenance", TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.EDIT_MODE)))
-        AddScreen("DATAFORM", Sub(ln As LinkNode) OpenDataForm(Function(emp As Employee) New DataForm(ln, emp, "Employee Data Form", TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.EDIT_MODE)))
+        AddScreen("EIDMNT", Sub(ln As LinkNode) OpenDataForm(Function(emp As Employee, clr As Color) New frmEmpIDMaintenance(ln, emp, "Employee ID Maintenance", clr, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.EDIT_MODE)))
+        AddScreen("DATAFORM", Sub(ln As LinkNode) OpenDataForm(Function(emp As Employee, clr As Color) New DataForm(ln, emp, "Employee Data Form", clr, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.EDIT_MODE)))
         ' The user's settings and the employee lists.
         AddScreen("EMPSET", Sub(ln As LinkNode) Call New frmEmployeeSettings().ShowForm(Me, CType(CInt(Val(SettingsEmployeeColorMode)), ColorMode)))
-        AddScreen("RECENTSET", Sub(ln As LinkNode) Call New frmRecentlyUsedSetting().ShowDialog(Me))
+        AddScreen("RECENTSET", Sub(ln As LinkNode)
+                                   If New frmRecentlyUsedSetting().ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                                   _RecentlyViewedEmployeesMgr.SubQueueSize = CInt(Val(SettingsNumberOfRecentlyViewedEmployees))
+                                   RecentlyViewedChanged()
+                               End Sub)
         AddScreen("SRCHREFRSH", Sub(ln As LinkNode) Call New dlgSearchRefreshOptions().Launch())
         AddScreen("EMPLISTS", Sub(ln As LinkNode) dlgEmployeeListEditor.ShowDialog(Me))
         AddScreen("RECADDED", Sub(ln As LinkNode) _RecentlyAddedEmployees.ViewRecentlyAddedEmployees(Me, EventArgs.Empty))
@@ -34,8 +38,10 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Opens a data form for the employee picked in the results grid; the grid's employees, in
     ''' its order, are the pool the form's first/previous/next/last go through (EmployeeLoader).
+    ''' The form takes the employee's slot colour; an employee past the number whose screens may be
+    ''' open is refused. The employee goes on the recently viewed list.
     ''' </summary>
-    Private Sub OpenDataForm(ByVal pCreate As Func(Of Employee, Form))
+    Private Sub OpenDataForm(ByVal pCreate As Func(Of Employee, Color, Form))
         Dim picked As DataGridViewRow = grdResults.CurrentRow
         If grdResults.SelectedRows.Count > 0 Then picked = grdResults.SelectedRows(0)
         If picked Is Nothing OrElse Not TypeOf picked.Tag Is Employee.EMP_DATA Then
@@ -44,9 +50,15 @@ Partial Public Class frmMain
         End If
         EmployeeLoader.EmployeePoolArray = (From r As DataGridViewRow In grdResults.Rows Where TypeOf r.Tag Is Employee.EMP_DATA Select Employee.FromStructure(CType(r.Tag, Employee.EMP_DATA))).ToArray
         Dim emp As Employee = EmployeeLoader.GetEmployee(Me, Employee.FromStructure(CType(picked.Tag, Employee.EMP_DATA)))
-        Dim frm As Form = pCreate(emp)
+        Dim slotColor As Color = EmployeeLoader.GetSlotColor(emp)
+        If slotColor.IsEmpty Then
+            MessageBox.Show("Screens of " & Val(SettingsMaxEmployees).ToString & " employees are open, as many as the employee screen settings allow. Close one employee's screens to open " & Employee.getDisplayedName(emp) & "'s.", TELTANORSystem.TELTANORNetBase.TELTANORGlobal.ApplicationFriendlyName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Dim frm As Form = pCreate(emp, slotColor)
         frm.Show()
         CType(frm, TELTANORSystem.TELTANORNetBase.IDataForm).DisplayData(emp)
+        _RecentlyViewedEmployeesMgr.EnqueueEmployee(emp)
     End Sub
 
     Private Sub OpenReport(ByVal pKey As String)

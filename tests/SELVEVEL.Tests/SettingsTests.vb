@@ -82,6 +82,18 @@ Public Class SettingsTests
         Return found
     End Function
 
+    ''' <summary>
+    ''' With no employee's screens open, lists each employee (district and SSN) in the main window's
+    ''' grid and opens his data form from the menu, as the user does.
+    ''' </summary>
+    Private Shared Sub ViewEmployees(ByVal ParamArray keys As String())
+        EmployeeLoader.CloseAllDataFormsForOtherEmployees(Nothing)
+        For Each k As String In keys
+            EntryPoint._mainForm.ImportEmployee(Nothing, EventArgs.Empty, Employee.GetEmployeeFromDiSSN(k.Substring(0, 2), k.Substring(2)))
+            OpenMenu("DATAFORM")
+        Next
+    End Sub
+
     ''' <summary>What the next start does with the settings: fetched from the server, then loaded and put in force.</summary>
     Private Shared Sub LoadSettingsAsAtStart()
         TELTANORStartup.GetSettings(TELTANORClass.UserName, "HRE", "SELVEVEL", "GENERAL", Nothing, False, True)
@@ -211,6 +223,43 @@ Public Class SettingsTests
                        SettingsNumberOfRecentlyViewedEmployees = "10"
                        LoadSettingsAsAtStart()
                        Assert.Equal("7", SettingsNumberOfRecentlyViewedEmployees)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnEmployeePastTheOpenScreenCountIsRefusedAndTheSecondHasTheSecondSlotsColour()
+        SettingsMaxEmployees = "2"
+        Try
+            Dim said As List(Of String) = Driving(Sub() ViewEmployees("01900000001", "01900000002", "01900000004"))
+            Assert.Single(said)
+            Assert.Contains("Screens of 2 employees are open", said(0))
+            Session.Ui(Sub()
+                           Dim open As List(Of DataForm) = Application.OpenForms.OfType(Of DataForm)().ToList()
+                           Assert.Equal({"900000001", "900000002"}, open.Select(Function(f) CType(f.CurrentDataObject, Employee).SSN))
+                           Assert.Equal(_HatchColors(1).ToArgb, open(1).HatchColor.ToArgb)
+                       End Sub)
+        Finally
+            SettingsMaxEmployees = "5"
+            Session.Ui(Sub() EmployeeLoader.CloseAllDataFormsForOtherEmployees(Nothing))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ViewedEmployeesAreListedMostRecentFirstKeptForTheNextStartAndErased()
+        Driving(Sub() ViewEmployees("01900000001", "01900000002"))
+        Session.Ui(Sub()
+                       Dim main As frmMain = EntryPoint._mainForm
+                       Dim listed As TreeNode = main.treeEmp.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Recently Viewed Employees")
+                       Dim expected As String() = {"GARCIA, MARIA L", "SMITH, JOHN A"}
+                       Assert.Equal(expected, listed.Nodes.Cast(Of TreeNode)().Take(2).Select(Function(n) n.Text))
+                       LoadSettingsAsAtStart()
+                       Assert.Equal(expected, RecentlyViewedEmployeesManager.Load().GetSubQueueAsArray().Take(2).Select(Function(e) Employee.getDisplayedName(e)))
+                       SettingsHistoryListEraserStyle = UserSecurityManager.EraserStyle.EraseAll
+                       main.tsbEraseRecent.PerformClick()
+                       SettingsHistoryListEraserStyle = UserSecurityManager.EraserStyle.EraseAsk
+                       Assert.Empty(listed.Nodes)
+                       Assert.Empty(RecentlyViewedEmployeesManager.Load().GetSubQueueAsArray())
+                       EmployeeLoader.CloseAllDataFormsForOtherEmployees(Nothing)
                    End Sub)
     End Sub
 
