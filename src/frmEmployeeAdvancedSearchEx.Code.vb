@@ -102,6 +102,13 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         Next
         For Each p As Object() In Pickers()
             p(0).CurrCodeDef = New MasterfileCodeDef(MasterfileCodeDef.CodeType.Alphanumeric, CInt(p(1)))
+            ' A picker scales itself to the font (designed at 6 x 13) when made, before the designer's
+            ' CurrSelectionType places its boxes at their unscaled places: place them again unscaled,
+            ' then scale the whole picker once.
+            Dim factor As New SizeF(p(0).CurrentAutoScaleDimensions.Width / 6.0!, p(0).CurrentAutoScaleDimensions.Height / 13.0!)
+            p(0).Scale(New SizeF(1 / factor.Width, 1 / factor.Height))
+            p(0).CurrSelectionType = p(0).CurrSelectionType
+            p(0).Scale(factor)
         Next
         SetPickerDistrictYear()
         SetSortMode(SettingsGlobalMasterfileSortMode)

@@ -2,7 +2,7 @@
 Public Class ucJobCode
     Inherits ucMasterfilePicker
     Public Sub New()
-        MyBase.New("Job code :", "jobcode")
+        MyBase.New("Job code :", "jobcode", 45)
     End Sub
     Protected Overrides Function GetMasterfileTable() As DataTable
         Return MasterfileDataCache.PERPAY_M_JOB_CODE_CACHE.GetAllForDistrict(CurrDist, CType(CurrSortMode, MasterfileDataCache.MasterfileSortMode))

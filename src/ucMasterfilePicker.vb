@@ -15,6 +15,7 @@ Public MustInherit Class ucMasterfilePicker
 
     Private Const MAXBOXES As Integer = 10
     Private ReadOnly _SelectorType As String
+    Private ReadOnly _BoxWidth As Integer
     Private WithEvents btnPayCodeSelections As Button
     Private WithEvents _SelectorForm As frmMasterFileSelect
     Private lblCaption As Label
@@ -22,25 +23,30 @@ Public MustInherit Class ucMasterfilePicker
 
     ''' <summary>
     ''' caption is the label text; selectorType the frmMasterFileSelect type (its title and the
-    ''' code width it returns).
+    ''' code width it returns); boxWidth the width of a code box (30 as on ucWorkLocation, more for
+    ''' longer codes). Laid out in 6 x 13 font units and scaled to the font, as the designed
+    ''' pickers are.
     ''' </summary>
-    Protected Sub New(ByVal caption As String, ByVal selectorType As String)
+    Protected Sub New(ByVal caption As String, ByVal selectorType As String, Optional ByVal boxWidth As Integer = 30)
         _SelectorType = selectorType
+        _BoxWidth = boxWidth
         btnPayCodeSelections = New Button With {.Name = "btnPayCodeSelections", .Location = New Point(0, 0), .Size = New Size(26, 26), .UseVisualStyleBackColor = True}
-        lblCaption = New Label With {.Name = "lblCaption", .Location = New Point(22, 6), .Size = New Size(91, 13), .Text = caption, .TextAlign = ContentAlignment.MiddleRight}
+        lblCaption = New Label With {.Name = "lblCaption", .Location = New Point(22, 6), .Size = New Size(91, 13), .Text = caption, .TextAlign = ContentAlignment.TopRight}
         lblRange = New Label With {.Name = "lblRange", .Text = "-", .AutoSize = True, .Visible = False,
                                    .Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold)}
         Controls.Add(btnPayCodeSelections)
         Controls.Add(lblCaption)
         Controls.Add(lblRange)
         For i = 1 To MAXBOXES
-            Dim tb As New TELTANORTextBox With {.Name = "qtbCode" & i, .Location = New Point(117 + (i - 1) * 30, 3), .Size = New Size(21, 20), .MaxLength = 2}
+            Dim tb As New TELTANORTextBox With {.Name = "qtbCode" & i, .Location = New Point(117 + (i - 1) * (boxWidth + 9), 3), .Size = New Size(boxWidth, 20), .MaxLength = 2}
             AddHandler tb.KeyPress, AddressOf NumericKeyPressCheck
             AddHandler tb.Enter, AddressOf TextBox_Enter
             AddHandler tb.Validated, AddressOf TextBox_Validated
             Controls.Add(tb)
         Next
-        Size = New Size(409, 26)
+        Size = New Size(Box(MAXBOXES).Right + 1, 26)
+        AutoScaleDimensions = New SizeF(6.0!, 13.0!)
+        AutoScaleMode = AutoScaleMode.Font
     End Sub
 
     ''' <summary>The master file's codes for the current district, year and sort mode.</summary>
@@ -178,19 +184,19 @@ Public MustInherit Class ucMasterfilePicker
             Dim range As Boolean = (value = MasterfileCodeSelectionType.Range)
             For i = 2 To MAXBOXES
                 Dim pair As Integer = (i - 1) \ 2
-                Box(i).Left = If(range, 117 + pair * 64 + If(i Mod 2 = 0, 32, 0), 117 + (i - 1) * 30)
+                Box(i).Left = If(range, 117 + pair * (2 * _BoxWidth + 22) + If(i Mod 2 = 0, _BoxWidth + 11, 0), 117 + (i - 1) * (_BoxWidth + 9))
                 If i Mod 2 = 0 Then
                     Dim dash As Label = CType(Controls("lblRange_" & (i \ 2).ToString()), Label)
                     If dash Is Nothing AndAlso range Then
                         dash = New Label With {.Name = "lblRange_" & (i \ 2).ToString(), .Text = lblRange.Text, .Font = lblRange.Font, .AutoSize = True,
-                                               .Location = New Point(138 + 64 * (i \ 2 - 1), 7)}
+                                               .Location = New Point(117 + _BoxWidth + 2 + (2 * _BoxWidth + 22) * (i \ 2 - 1), 7)}
                         Controls.Add(dash)
                         dash.BringToFront()
                     End If
                     If dash IsNot Nothing Then dash.Visible = range
                 End If
             Next
-            Width = If(range, 454, 409)
+            Width = Box(MAXBOXES).Right + 1
         End Set
     End Property
 

@@ -9,10 +9,12 @@
 '                        SSN, so that its DI0SSN key is the district, "0" and the zero-filled
 '                        applicant number), names, phones, dates
 '                        (CCYYMMDD, zeros = none; TermDate set = terminated), TrNo = termination
-'                        reason, Group = control group, BuNo, Ethnic, Race, RcNo (report code).
+'                        reason, Group = control group, BuNo, Ethnic, RaceEthnic, Race, RcNo (report code).
 '   EMP_ASSIGN.txt       the employee's assignment, one line per employee: DISTRICT(2) SSN(9)
 '                        SITE(4, the work location) LEAVEGROUP(2) JOBCODE(6) JOBCAT(4) PAYLOC(4)
-'                        RETSYS(2) PAYCODE(2); a short line reads as blanks.
+'                        RETSYS(2) PAYCODE(2) WORKCALENDAR(4) SALARYSCHEDULE(2) PAYSCHEDULE(6)
+'                        STATDEDPROFILE(6) DPO(2) VOLDED(4) BANKTRTYPE(2) TBEXPIRES(8)
+'                        LASTCHECK(8) (dates CCYYMMDD); a short line reads as blanks.
 '   PPEX.M_EMP_PP_EX.txt, PEREMERG.M_EMP_EMER_DATA.txt, PERPAY.D_EMP_NAME_HIST.txt
 '                        the employee's extra records, in their record classes' layouts (optional).
 '   ODOMETER.txt         DISTRICT(2) NEXT(6): the next applicant number of the district.
@@ -36,13 +38,20 @@
 ' 49 gender(1; blank, A all or U unknown = any), then the code lists, each an operator(2: EQ in the list, NE not
 ' in it, IB between its first two codes, NI not between; blank = no criterion) and its codes:
 ' 50 emp types 10x2, 72 work locations 10x4, date ranges start/end MM/DD/YYYY 10 each: 114 hire,
-' 134 rehire, 154 original hire, 174 birth; 364 job codes 10x6, 426 job categories 10x4,
-' 468 pay locations 10x4, 510 retirement systems 10x2, 532 pay codes 10x2, 554 control groups
-' 10x4, 596 report codes 10x2, 618 bargaining units 10x2, 660 ethnic codes 10x2, 696 street(30)
-' 726 city(18) 744 state(2) 746 zip(10), 836 leave groups 10x2, 859 termination date range,
-' 879 termination reasons 10x2, 933 race codes 10x3. The other criteria of the spec have no data
-' here and are not applied. Reply: the matching employees' header records (297), status 04
-' "NO RECORDS FOUND" when none.
+' 134 rehire, 154 original hire, 174 birth, 194 birth month-day range MM/DD 5 each, 204 long
+' base, 224 its month-day range, 234 anniversary base, 254 its month-day range, 264 TB
+' expiration, 284 evaluation due, 304 seniority, 324 previous seniority, 344 misc; 364 job codes
+' 10x6, 426 job categories 10x4, 468 pay locations 10x4, 510 retirement systems 10x2, 532 pay
+' codes 10x2, 554 control groups 10x4, 596 report codes 10x2, 618 bargaining units 10x2,
+' 640 fingerprint date range, 660 ethnic codes 10x2, 682 bank transaction types 6x2,
+' 696 street(30) 726 city(18) 744 state(2) 746 zip(10) 756 home area code(3) 759 home phone(7)
+' 766 work area code(3) 769 work phone(7) 776 work extension(10), 786 last check date range,
+' 836 leave groups 10x2, 859 termination date range, 879 termination reasons 10x2, 911 race/ethnic
+' codes 10x2, 933 race codes 10x3, 965 work calendars 10x4, 1007 salary schedules 10x2, 1029 pay
+' schedules 10x6, 1091 stat ded profiles 10x6, 1153 DPO codes 6x2, 1202 voluntary deductions
+' 10x4. The tax, bank ABA, payroll select, employee ID and ACA criteria have no data here and
+' are not applied. Reply: the matching employees' header records (297), status 04 "NO RECORDS
+' FOUND" when none.
 '
 ' Lists (HRE/HRELSX): 03/01 data = district(2) user(8) 50 blanks, reply the user's list headers
 ' (80; the lines of LISTS.txt under DEFAULT serve a user who has none); 03/05 data = district(2)
@@ -129,10 +138,10 @@ Namespace StandInServer
         ''' <summary>The employee's EMP_ASSIGN line (padded), blanks when there is none.</summary>
         Public Function Assignment(ByVal district As String, ByVal ssn As Long) As String
             For Each line As String In DataStore.ReadLines(ASSIGN_FILE)
-                Dim l As String = line.PadRight(39)
+                Dim l As String = line.PadRight(77)
                 If SameDistrict(l.Substring(0, 2), district) AndAlso CLng(Val(l.Substring(2, 9))) = ssn Then Return l
             Next
-            Return Space(39)
+            Return Space(77)
         End Function
 
         Public Function Site(ByVal a As String) As String
@@ -282,6 +291,18 @@ Namespace StandInServer
             Return (Not hasStart OrElse d >= start) AndAlso (Not hasEnd OrElse d <= finish)
         End Function
 
+        ''' <summary>A month-day range (MM/DD, 5 each; a start after the end runs over the new year).</summary>
+        Private Shared Function MatchesMonthDay(ByVal s As String, ByVal pos As Integer, ByVal d As Date) As Boolean
+            Dim start As String = Trim(s.Substring(pos, 5)), finish As String = Trim(s.Substring(pos + 5, 5))
+            If start = "" AndAlso finish = "" Then Return True
+            If d = Date.MinValue Then Return False
+            Dim md As String = d.ToString("MM/dd", Globalization.CultureInfo.InvariantCulture)
+            If start = "" Then start = "01/01"
+            If finish = "" Then finish = "12/31"
+            If String.CompareOrdinal(start, finish) > 0 Then Return String.CompareOrdinal(md, start) >= 0 OrElse String.CompareOrdinal(md, finish) <= 0
+            Return String.CompareOrdinal(md, start) >= 0 AndAlso String.CompareOrdinal(md, finish) <= 0
+        End Function
+
         Private Shared Function MatchesText(ByVal s As String, ByVal pos As Integer, ByVal width As Integer, ByVal field As String) As Boolean
             Dim v As String = Trim(s.Substring(pos, width))
             Return v = "" OrElse StartsWith(field, v)
@@ -298,7 +319,24 @@ Namespace StandInServer
                 MatchesList(s, 596, 10, 2, p.RcNo) AndAlso MatchesList(s, 618, 10, 2, p.BuNo) AndAlso MatchesList(s, 660, 10, 2, p.Ethnic) AndAlso
                 MatchesText(s, 696, 30, p.Street) AndAlso MatchesText(s, 726, 18, p.City) AndAlso MatchesText(s, 744, 2, p.State) AndAlso MatchesText(s, 746, 10, p.ZipCode) AndAlso
                 MatchesList(s, 836, 10, 2, EmployeeStore.LeaveGroup(a)) AndAlso MatchesRange(s, 859, p.TermDate) AndAlso MatchesList(s, 879, 10, 2, p.TrNo) AndAlso
-                MatchesList(s, 933, 10, 3, p.Race)
+                MatchesList(s, 933, 10, 3, p.Race) AndAlso
+                MatchesMonthDay(s, 194, p.BirthDate) AndAlso MatchesRange(s, 204, p.LongBaseDate) AndAlso MatchesMonthDay(s, 224, p.LongBaseDate) AndAlso
+                MatchesRange(s, 234, p.AnnBaseDate) AndAlso MatchesMonthDay(s, 254, p.AnnBaseDate) AndAlso MatchesRange(s, 264, AssignDate(a, 61)) AndAlso
+                MatchesRange(s, 284, p.EvalDueDate) AndAlso MatchesRange(s, 304, p.SenDate) AndAlso MatchesRange(s, 324, p.PrevSenDate) AndAlso
+                MatchesRange(s, 344, p.MiscDate) AndAlso MatchesRange(s, 640, p.FingerprintDate) AndAlso MatchesList(s, 682, 6, 2, a.Substring(59, 2)) AndAlso
+                MatchesText(s, 756, 3, p.AreaCode.ToString("000")) AndAlso MatchesText(s, 759, 7, p.PhoneNo.ToString("0000000")) AndAlso
+                MatchesText(s, 766, 3, p.WorkAreaCode.ToString("000")) AndAlso MatchesText(s, 769, 7, p.WorkPhoneNo.ToString("0000000")) AndAlso
+                MatchesText(s, 776, 10, p.WorkPhoneExt) AndAlso MatchesRange(s, 786, AssignDate(a, 69)) AndAlso MatchesList(s, 911, 10, 2, p.RaceEthnic) AndAlso
+                MatchesList(s, 965, 10, 4, a.Substring(35, 4)) AndAlso MatchesList(s, 1007, 10, 2, a.Substring(39, 2)) AndAlso
+                MatchesList(s, 1029, 10, 6, a.Substring(41, 6)) AndAlso MatchesList(s, 1091, 10, 6, a.Substring(47, 6)) AndAlso
+                MatchesList(s, 1153, 6, 2, a.Substring(53, 2)) AndAlso MatchesList(s, 1202, 10, 4, a.Substring(55, 4))
+        End Function
+
+        ''' <summary>The CCYYMMDD date at pos of the EMP_ASSIGN line; Date.MinValue when there is none.</summary>
+        Private Shared Function AssignDate(ByVal a As String, ByVal pos As Integer) As Date
+            Dim d As Date
+            If Date.TryParseExact(a.Substring(pos, 8), "yyyyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
+            Return Date.MinValue
         End Function
 #End Region
 

@@ -92,6 +92,26 @@ Public Class EmployeeTests
     End Sub
 
     <Fact>
+    Public Sub AdvancedSearchOnPayScheduleAloneListsOnlyEmployeesOnIt()
+        Dim names As New List(Of String)
+        Session.Answering(Sub()
+                              Main.chkAddToGrid.Checked = False
+                              Main.btnAdvancedSearch.PerformClick()
+                              Dim f As frmEmployeeAdvancedSearchEx = Application.OpenForms.OfType(Of frmEmployeeAdvancedSearchEx)().Single()
+                              Try
+                                  f.ucPaySchedule.SetValues({"MONTH"})
+                                  f.tsbPerformSearch.PerformClick()
+                              Finally
+                                  f.Close()
+                              End Try
+                              For Each r As DataGridViewRow In Main.grdResults.Rows
+                                  names.Add(CStr(r.Cells(0).Value))
+                              Next
+                          End Sub)
+        Assert.Equal({"SMITH, JOHN A", "SMITHSON, PAUL R"}, names)
+    End Sub
+
+    <Fact>
     Public Sub ApplicantIsAddedHiredAndAnotherDeleted()
         Session.Ui(Sub()
                        Dim sock = EntryPoint._MySocketProxy
