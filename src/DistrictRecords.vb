@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' The districts the XDS master file PERPAY.DISTRICT holds (filled at startup by

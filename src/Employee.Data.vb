@@ -1,10 +1,8 @@
 Option Strict Off
 Option Explicit On
 
-Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.ConstantsAndStructures
-Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 ' The Employee's instance data and the shared helpers its callers use.
 ' Key comments: HRE/HRPPMN 04/60, request DI0SSN key (12); reply status 03 with one record

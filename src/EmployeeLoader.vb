@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Keeps the pool of employees that the data forms page through (first, previous, next, last),

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data
 
 ' Request and result types of GlobalServerCalls' server calls. Every request is a fixed-width
 ' string (ToString) and every reply record is parsed from fixed-width text; the layouts are:

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Client-side cache of the master files the code pickers list. Each nested *_CACHE class names

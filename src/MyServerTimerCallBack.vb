@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' The server timer callback object registered with TELTANORGlobal.RegisterServerTimerCallBack.

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' The socket callback object handed to the framework (TELTANORGlobal.RegisterSocketCallBack or

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' The XDS callback object registered with TELTANORGlobal.RegisterXDSCallBack. Each IXDSCallBack

@@ -1,9 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data
-Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 ''' <summary>
 ''' Server calls of the attendance (absence) entry screens frmPTA014 and frmPTA014Add. Each call

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Saves and retrieves a screen's preset (a set of named values, the bulk tags) in the user's XDS

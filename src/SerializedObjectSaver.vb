@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Keeps a serialized object (its bytes as a string) in the user's XDS settings, in chunks, through

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Reads the user's settings that the XDS settings request (TELTANORStartup.GetSettings) brought

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' The parameters of one QSSXDSProxy.ReturnMFAsDataTable call: which master file entries

@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ' Rights read here (each a 70-character USERSEC value):
 '   PP2UILOG  1: default event edit (0-3, ApplicationLogManager.EventEdit), 2: log erasure (0-2, LogErasure)

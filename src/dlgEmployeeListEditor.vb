@@ -1,4 +1,3 @@
-Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Shows the user's employee lists (Employee.GetEmployeeList, HRE/HRELSX 03/01) in treeEmp,

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports TELTANORSystem.ConstantsAndStructures
-Imports TELTANORSystem.TELTANORNetBase
 Imports SearchSpec = SELVEVEL.Employee.EMPLOYEE_SEARCH_SPEC_EX
 
 ''' <summary>

@@ -1,8 +1,6 @@
 Option Strict Off
 
 Imports System.ComponentModel
-Imports TELTANORSystem.GUI.Controls
-Imports TELTANORSystem.TELTANORNetBase
 Imports SELVEVEL.frmEmployeeAdvancedSearchEx
 
 ''' <summary>
