@@ -59,6 +59,13 @@ Public Class PYBTests
         grid.CurrentCell = grid(grid.Columns(column).Index + 1, row)
     End Sub
 
+    ''' <summary>Sends typed characters to the control as the keyboard does (WM_CHAR through its WndProc).</summary>
+    Private Shared Sub TypeKeys(ByVal c As Control, ByVal keys As String)
+        For Each ch As Char In keys
+            Run(c, "WndProc", Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero))
+        Next
+    End Sub
+
     ''' <summary>Clicks the row's Action button, then the menu item, as the user picks an action.</summary>
     Private Shared Sub PickAction(ByVal f As frmPYB010, ByVal row As Integer, ByVal item As ToolStripMenuItem)
         f.qgrdBatches.CurrentCell = f.qgrdBatches("Action", row)
@@ -113,6 +120,28 @@ Public Class PYBTests
                                   f.Close()
                               End Try
                           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Definitions_ARateTypedWithCentsAndAPayTypeChosenWithEnterAreSaved()
+        Session.Answering(Sub()
+                              Dim f As frmPYB000 = OpenFromMenu(Of frmPYB000)("Payroll Batching Definitions")
+                              Try
+                                  f.tlStrpBttnAdd.PerformClick()
+                                  f.txtTransactionCode.Text = "TST3"
+                                  f.cmbLocation.SelectedValue = "0010"
+                                  f.qacAccount.ClipText = "0100002200010"
+                                  TypeKeys(f.txtRegularRate, "12.5")
+                                  f.cmbPayType.SelectedValue = "REG"
+                                  TypeKeys(f.cmbPayType, vbCr)
+                                  f.tlStrpBttnSave.PerformClick()
+                                  Assert.Equal("Record Added", Msg(f))
+                                  Assert.Equal(12.5, ServerDefs("TST3")(0).PbdRegularRate)
+                                  Assert.Equal("REG", Trim(ServerDefs("TST3")(0).PbdPayType))
+                              Finally
+                                  f.Close()
+                              End Try
+                          End Sub, DialogResult.No)
     End Sub
 
     <Fact>

@@ -160,6 +160,13 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnDropDown(e)
         End Sub
 
+        ' Mono drops the calendar from its own mouse and key handlers (the arrow, F4), after these
+        ' overrides and without OnDropDown or OnCloseUp: a blank picker takes today just before.
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            If _isZero AndAlso e.Button = MouseButtons.Left AndAlso e.X >= ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 2 Then Value = Date.Today
+            MyBase.OnMouseDown(e)
+        End Sub
+
         Protected Overrides Sub OnCloseUp(ByVal e As EventArgs)
             If _isZero Then
                 _isZero = False
@@ -195,6 +202,7 @@ Namespace TELTANORSystem.GUI.Controls
                 ClearDate()
                 e.Handled = True
             End If
+            If e.KeyCode = Keys.F4 AndAlso Not e.Alt AndAlso _isZero AndAlso _editable Then Value = Date.Today
             MyBase.OnKeyDown(e)
         End Sub
 

@@ -10,13 +10,15 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
         [Default] = 0 : AllCharacters = 0 : AnyTextNumbersAuthorized = 0
         ' Digits only.
         Numeric = 1
-        Number = 1 : [Integer] = 1 : Integers = 1 : NumbersOnly = 1 : csNumeric = 1 : ValidateNumericOnly = 1
+        Number = 1 : [Integer] = 1 : Integers = 1 : csNumeric = 1 : ValidateNumericOnly = 1
         QSSTEXT_INTEGER = 1 : APPLICANTID = 1
         ' Letters, digits and spaces.
         AlphaNumeric = 2
         MixedNumberandText = 2 : CharactersAndNumbers = 2 : AlphaNumericOnly = 2 : ALPHA_NUMERIC = 2
         ' A money amount: digits, one decimal point (MoneyPrecision places), a leading minus if allowed.
         Money = 3
+        ' The program's NumbersOnly boxes hold rates and hours with cents.
+        NumbersOnly = 3
     End Enum
 
     Public Enum TELTANORCaptionlabelPosition

@@ -356,9 +356,10 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnLeave(e)
         End Sub
 
-        ' A read-only box ignores typing, the wheel and the drop-down keys.
+        ' A read-only box ignores typing, the wheel and the drop-down keys. Enter is kept from Mono's
+        ' text part, which takes any key press for typing and drops the choice (the list's Enter too).
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
-            If Not _editable Then e.Handled = True
+            If Not _editable OrElse e.KeyChar = ChrW(Keys.Return) Then e.Handled = True
             MyBase.OnKeyPress(e)
         End Sub
 

@@ -123,7 +123,16 @@ Namespace TELTANORSystem.TELTANORNetBase
             _progress.Text = title
             _progress.SetStatus(text)
             _progress.SetPercent(percent)
-            If Not _progress.Visible Then _progress.Show()
+            If Not _progress.Visible Then
+                ' Mono gives a form it shows the keyboard focus: the control that had it (in a modal
+                ' dialog too, which takes no keys from other windows) gets it back.
+                Dim had As Control = Form.ActiveForm
+                Do While TypeOf had Is ContainerControl AndAlso CType(had, ContainerControl).ActiveControl IsNot Nothing
+                    had = CType(had, ContainerControl).ActiveControl
+                Loop
+                _progress.Show()
+                If had IsNot Nothing Then had.Focus()
+            End If
             _progress.Refresh()
         End Sub
 
