@@ -195,8 +195,12 @@ Partial Public Class frmPYB010
     ''' Profile 2: the district's batches from dtPayBatch. Number, description, pay schedule and
     ''' payroll period are typed in; the status and its dates are the server's; the Action button
     ''' offers the row's status changes; RowChanged (hidden) marks the rows that Save sends.
+    ''' Like LoadProfile2, it sets _booLoadingOption while the grid is built, so the Action captions
+    ''' it writes mark no row changed.
     ''' </summary>
     Private Function SetupGridSettingsOption2() As String
+        Dim loading As Boolean = _booLoadingOption
+        _booLoadingOption = True
         dtPayBatchTran.DefaultView.RowFilter = String.Empty
         With qgrdBatches
             Try
@@ -280,6 +284,7 @@ Partial Public Class frmPYB010
         tlStrpBttnCopy.Enabled = True
         tsmCopy.Enabled = True
 
+        _booLoadingOption = loading
         Return ""
     End Function
 

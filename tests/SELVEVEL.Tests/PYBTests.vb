@@ -185,6 +185,12 @@ Public Class PYBTests
                                   PickAction(f, RowOf(f.qgrdBatches, "PbcNo", "0007"), f.mnuActionRelease)
                                   Assert.Equal("Released", Status(f, "0007"))
                                   PickAction(f, RowOf(f.qgrdBatches, "PbcNo", "0007"), f.mnuActionReOpen)
+                                  ' After the actions, a cell only visited and one changed: Save sends the changed row only.
+                                  f.qgrdBatches.CurrentCell = f.qgrdBatches("PbcDesc", RowOf(f.qgrdBatches, "PbcNo", "0003"))
+                                  TypeInto(f.qgrdBatches, "PbcPaySched", RowOf(f.qgrdBatches, "PbcNo", "0007"), "SEMI")
+                                  f.tlStrpBttnSave.PerformClick()
+                                  Assert.Equal({"0007"}, StandInServer.DataStore.ReadLines("pyb/M_PAY_BATCH.txt").Select(Function(l) M_PAY_BATCH.FromString(l, "MPE")).
+                                                   Where(Function(b) Trim(b.PbcIdMod) <> "").Select(Function(b) b.PbcNo))
                                   Run(f, "LoadProfile2")
                                   Assert.Equal("Open", Status(f, "0007"))
                                   Assert.Equal("January Regular Payroll", f.qgrdBatches("PbcDesc", RowOf(f.qgrdBatches, "PbcNo", "0007")).Value)

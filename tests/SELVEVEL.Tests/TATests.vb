@@ -71,6 +71,21 @@ Public Class TATests
         Return seen
     End Function
 
+    ''' <summary>
+    ''' Types into the control as the keyboard does (Mono's SendKeys needs a window manager): each key
+    ''' goes down and types its character through the control's own message handling, unless the
+    ''' form takes it first as a dialog key (Tab).
+    ''' </summary>
+    Private Shared Sub Press(ByVal target As Control, ByVal text As String)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each ch As Char In text
+            Dim down As Message = Message.Create(target.Handle, &H100, New IntPtr(If(ch = "."c, Keys.OemPeriod, AscW(ch))), IntPtr.Zero)
+            If target.PreProcessMessage(down) Then Continue For
+            wndProc.Invoke(target, New Object() {down})
+            wndProc.Invoke(target, New Object() {Message.Create(target.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+        Next
+    End Sub
+
     Private Shared Sub PressEnter(ByVal f As Form, ByVal box As Control, ByVal text As String)
         box.Text = text
         Run(f, "txtID_KeyDown", box, New KeyEventArgs(Keys.Enter))
@@ -95,7 +110,9 @@ Public Class TATests
                        Assert.Equal(1, f.qgrdHours.RowCount)
                        Assert.Equal("JOHN SMITH", Trim(CStr(f.qgrdHours("EMP_NAME", 0).Value)))
 
-                       PressEnter(f, f.txtID, "104")
+                       ' Typed as the user does: the ID and Enter, then the hours in the week cell that Add Row opens.
+                       Press(f.txtID, "104" & vbCr)
+                       Run(f, "txtID_Validated", f.txtID, EventArgs.Empty)   ' the Tab that the screen sends for Enter leaves the box
                        Assert.Contains("NGUYEN", f.lblEmployeeName.Text)
                        Assert.Equal(2, f.qcmbPayLine.Items.Count)
                        f.qcmbPayLine.SelectedValue = "02"
@@ -103,8 +120,8 @@ Public Class TATests
                        f.btnAdd.PerformClick()
                        Assert.Equal("Add Complete", Msg(f))
                        Assert.Equal(2, f.qgrdHours.RowCount)
-                       TypeInto(f.qgrdHours, "WEEK2", 1, "12.5")
-                       Assert.Equal("12.50", f.qgrdHours("TOTAL", 1).Value)
+                       Press(f.qgrdHours.EditingControl, "7.5" & vbTab)
+                       Assert.Equal("7.50", f.qgrdHours("TOTAL", 1).Value)
                        f.tlStrpBttnSave.PerformClick()
                        Assert.Equal("Update Complete", Msg(f))
                        f.Close()
@@ -113,8 +130,8 @@ Public Class TATests
                        f.qcmbFormat.SelectedValue = "261001"
                        Dim r As Integer = RowOf(f.qgrdHours, "EMP_NO", "000104")
                        Assert.Equal("2", f.qgrdHours("SEQ", r).Value)
-                       Assert.Equal(12.5, Val(f.qgrdHours("WEEK2", r).Value))
-                       Assert.Equal(12.5, Val(f.qgrdHours("TOTAL", r).Value))
+                       Assert.Equal("07.50", f.qgrdHours("WEEK1", r).Value)   ' as the screen writes it, not "007.5"
+                       Assert.Equal(7.5, Val(f.qgrdHours("TOTAL", r).Value))
                        Assert.Equal("01-6500-1100-011", f.qgrdHours("BUDGET", r).Value)
                        f.Close()
                    End Sub)

@@ -247,17 +247,38 @@ Namespace TELTANORSystem.GUI.Controls
             Return path
         End Function
 
+        ' Mono raises CellValueChanged whenever an edit ends, changed or not (frmPYB010 would mark a
+        ' row changed that was only visited): the edited cell raises it only for a value other than
+        ' the one it held when its edit began.
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+            Dim cell As DataGridViewCell = If(e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0, Item(e.ColumnIndex, e.RowIndex), Nothing)
+            If cell IsNot Nothing AndAlso cell Is _keepCell Then
+                ' Mono's commit after CellValidated: the value that the CellValidated handler set stands.
+                _keepCell = Nothing
+                cell.Value = _keepValue
+                Exit Sub
+            End If
+            If cell IsNot Nothing AndAlso cell.IsInEditMode AndAlso Equals(cell.Value, _editStart) Then Exit Sub
             MyBase.OnCellValueChanged(e)
             RaiseEvent Dirty("CellValueChanged")
+        End Sub
+        Private _editStart As Object
+
+        Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            _editStart = Item(e.ColumnIndex, e.RowIndex).Value
+            _keepCell = Nothing
+            MyBase.OnCellBeginEdit(e)
         End Sub
 
         ' Under .NET, EndEdit does not validate the cell; Mono's does, so an EndEdit called from a
         ' CellValidating handler (frmPTA014) or a CellValidated one (dlgConfigureDataEntryLimits)
         ' would raise it again without end. Neither is raised again here.
         ' .NET also commits the edited value before CellValidated, Mono after it: committed here
-        ' (frmPTA013 sums the weeks in CellValidated).
+        ' (frmPTA013 sums the weeks in CellValidated), and CellValidated is raised once, after the
+        ' commit; a value that its handler sets stands over the edited text that Mono commits next
+        ' (frmPTA013 rewrites a week as "7.50").
         Private _validatingCell As Boolean
+        Private _keepCell As DataGridViewCell, _keepValue As Object
 
         ' Mono keeps the current cell on a row that a cleared (reset) list no longer has; leaving it
         ' (e.g. when ClearGrid unbinds) would fail, and there is no cell to leave.
@@ -267,10 +288,12 @@ Namespace TELTANORSystem.GUI.Controls
         End Sub
 
         Protected Overrides Sub OnCellValidated(ByVal e As DataGridViewCellEventArgs)
-            If _validatedCell Then Exit Sub
+            If _validatedCell OrElse _validatingCell Then Exit Sub
             _validatedCell = True
             Try
+                Dim cell As DataGridViewCell = Item(e.ColumnIndex, e.RowIndex), before As Object = cell.Value
                 MyBase.OnCellValidated(e)
+                If Not Equals(before, cell.Value) Then _keepCell = cell : _keepValue = cell.Value
             Finally
                 _validatedCell = False
             End Try
@@ -354,6 +377,20 @@ Namespace TELTANORSystem.GUI.Controls
                 Next
             End If
         End Sub
+
+        ' .NET passes a key that the cell's editor takes on to the form's KeyPreview; Mono's grid keeps
+        ' its key-down from the form, so the form's KeyDown missed it, and a key press that the form
+        ' suppressed before (frmPTA013 turns Enter into Tab) kept every later typed character from
+        ' the editor. The key-down goes on to the form here.
+        Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+            Dim editor As IDataGridViewEditingControl = TryCast(EditingControl, IDataGridViewEditingControl)
+            If m.Msg <> &H100 OrElse Not IsCurrentCellInEditMode OrElse editor Is Nothing OrElse Parent Is Nothing OrElse
+               Not editor.EditingControlWantsInputKey(CType(m.WParam.ToInt32, Keys), False) Then Return MyBase.ProcessKeyPreview(m)
+            Dim args() As Object = {m}
+            Dim handled As Boolean = CBool(GetType(Control).GetMethod("ProcessKeyPreview", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Parent, args))
+            m = CType(args(0), Message)
+            Return handled
+        End Function
 
         Protected Overrides Sub OnCellMouseDown(ByVal e As DataGridViewCellMouseEventArgs)
             If ChangeCellOnRightClick AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then CurrentCell = Item(e.ColumnIndex, e.RowIndex)
