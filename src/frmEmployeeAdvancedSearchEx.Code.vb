@@ -48,8 +48,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
 #End Region
 
-    ' The designer parts use this name for the literal 6 in some locations and sizes.
-    Private Const JOBCODE_BUFFER_LENGTH As Integer = 6
+    ' The designer parts use this name for the literal 46 in some locations and sizes (the Name and
+    ' Gender captions beside their boxes at 42, a second row 46 down in the dates' groups).
+    Private Const JOBCODE_BUFFER_LENGTH As Integer = 46
 
     ''' <summary>Raised after a search with the matching employees (none: an empty array).</summary>
     Public Event SearchCompleted(ByVal results() As Employee.EMP_DATA)
