@@ -14,7 +14,9 @@
 '                        SITE(4, the work location) LEAVEGROUP(2) JOBCODE(6) JOBCAT(4) PAYLOC(4)
 '                        RETSYS(2) PAYCODE(2) WORKCALENDAR(4) SALARYSCHEDULE(2) PAYSCHEDULE(6)
 '                        STATDEDPROFILE(6) DPO(2) VOLDED(4) BANKTRTYPE(2) TBEXPIRES(8)
-'                        LASTCHECK(8) (dates CCYYMMDD); a short line reads as blanks.
+'                        LASTCHECK(8) (dates CCYYMMDD) RACE(3) BANKABA(9) ACACLASS(4), then for
+'                        each tax authority (federal, state, county, city, local) STATUS(1)
+'                        EXEMPTIONS(2) EXEMPT(Y/N); a short line reads as blanks.
 '   PPEX.M_EMP_PP_EX.txt, PEREMERG.M_EMP_EMER_DATA.txt, PERPAY.D_EMP_NAME_HIST.txt
 '                        the employee's extra records, in their record classes' layouts (optional).
 '   ODOMETER.txt         DISTRICT(2) NEXT(6): the next applicant number of the district.
@@ -46,12 +48,15 @@
 ' 640 fingerprint date range, 660 ethnic codes 10x2, 682 bank transaction types 6x2,
 ' 696 street(30) 726 city(18) 744 state(2) 746 zip(10) 756 home area code(3) 759 home phone(7)
 ' 766 work area code(3) 769 work phone(7) 776 work extension(10), 786 last check date range,
-' 836 leave groups 10x2, 859 termination date range, 879 termination reasons 10x2, 911 race/ethnic
-' codes 10x2, 933 race codes 10x3, 965 work calendars 10x4, 1007 salary schedules 10x2, 1029 pay
-' schedules 10x6, 1091 stat ded profiles 10x6, 1153 DPO codes 6x2, 1202 voluntary deductions
-' 10x4. The tax, bank ABA, payroll select, employee ID and ACA criteria have no data here and
-' are not applied. Reply: the matching employees' header records (297), status 04 "NO RECORDS
-' FOUND" when none.
+' 806 tax authorities 5x6 (status 1, exemptions from 2 and to 2, exempt 1; blank = any),
+' 836 leave groups 10x2, 859 termination date range, 879 termination reasons 10x2, 901 bank ABA
+' number(10), 911 race/ethnic codes 10x2, 933 race codes 10x3 (the assignment's RACE),
+' 965 work calendars 10x4, 1007 salary schedules 10x2, 1029 pay schedules 10x6, 1091 stat ded
+' profiles 10x6, 1153 DPO codes 6x2, 1191 ACA class range from(4) to(4) and 1199 its assignment
+' (Y in the range, N not in it; blank = Y; no range = any class), 1202 voluntary deductions 10x4.
+' The payroll select (the form says it is not supported) and employee ID (1187; nothing fills it)
+' criteria are not applied. Reply: the matching employees' header records (297), status 04 "NO
+' RECORDS FOUND" when none.
 '
 ' Lists (HRE/HRELSX): 03/01 data = district(2) user(8) 50 blanks, reply the user's list headers
 ' (80; the lines of LISTS.txt under DEFAULT serve a user who has none); 03/05 data = district(2)
@@ -138,10 +143,10 @@ Namespace StandInServer
         ''' <summary>The employee's EMP_ASSIGN line (padded), blanks when there is none.</summary>
         Public Function Assignment(ByVal district As String, ByVal ssn As Long) As String
             For Each line As String In DataStore.ReadLines(ASSIGN_FILE)
-                Dim l As String = line.PadRight(77)
+                Dim l As String = line.PadRight(113)
                 If SameDistrict(l.Substring(0, 2), district) AndAlso CLng(Val(l.Substring(2, 9))) = ssn Then Return l
             Next
-            Return Space(77)
+            Return Space(113)
         End Function
 
         Public Function Site(ByVal a As String) As String
@@ -319,7 +324,7 @@ Namespace StandInServer
                 MatchesList(s, 596, 10, 2, p.RcNo) AndAlso MatchesList(s, 618, 10, 2, p.BuNo) AndAlso MatchesList(s, 660, 10, 2, p.Ethnic) AndAlso
                 MatchesText(s, 696, 30, p.Street) AndAlso MatchesText(s, 726, 18, p.City) AndAlso MatchesText(s, 744, 2, p.State) AndAlso MatchesText(s, 746, 10, p.ZipCode) AndAlso
                 MatchesList(s, 836, 10, 2, EmployeeStore.LeaveGroup(a)) AndAlso MatchesRange(s, 859, p.TermDate) AndAlso MatchesList(s, 879, 10, 2, p.TrNo) AndAlso
-                MatchesList(s, 933, 10, 3, p.Race) AndAlso
+                MatchesList(s, 933, 10, 3, a.Substring(77, 3)) AndAlso
                 MatchesMonthDay(s, 194, p.BirthDate) AndAlso MatchesRange(s, 204, p.LongBaseDate) AndAlso MatchesMonthDay(s, 224, p.LongBaseDate) AndAlso
                 MatchesRange(s, 234, p.AnnBaseDate) AndAlso MatchesMonthDay(s, 254, p.AnnBaseDate) AndAlso MatchesRange(s, 264, AssignDate(a, 61)) AndAlso
                 MatchesRange(s, 284, p.EvalDueDate) AndAlso MatchesRange(s, 304, p.SenDate) AndAlso MatchesRange(s, 324, p.PrevSenDate) AndAlso
@@ -329,7 +334,26 @@ Namespace StandInServer
                 MatchesText(s, 776, 10, p.WorkPhoneExt) AndAlso MatchesRange(s, 786, AssignDate(a, 69)) AndAlso MatchesList(s, 911, 10, 2, p.RaceEthnic) AndAlso
                 MatchesList(s, 965, 10, 4, a.Substring(35, 4)) AndAlso MatchesList(s, 1007, 10, 2, a.Substring(39, 2)) AndAlso
                 MatchesList(s, 1029, 10, 6, a.Substring(41, 6)) AndAlso MatchesList(s, 1091, 10, 6, a.Substring(47, 6)) AndAlso
-                MatchesList(s, 1153, 6, 2, a.Substring(53, 2)) AndAlso MatchesList(s, 1202, 10, 4, a.Substring(55, 4))
+                MatchesList(s, 1153, 6, 2, a.Substring(53, 2)) AndAlso MatchesList(s, 1202, 10, 4, a.Substring(55, 4)) AndAlso
+                (Trim(s.Substring(901, 10)) = "" OrElse EmployeeStore.SameCode(s.Substring(901, 10), a.Substring(80, 9))) AndAlso
+                MatchesAca(s, a.Substring(89, 4)) AndAlso Enumerable.Range(0, 5).All(Function(n) MatchesTax(s, n, a.Substring(93 + 4 * n, 4)))
+        End Function
+
+        ''' <summary>Tax authority n (0 federal to 4 local) against the employee's STATUS(1) EXEMPTIONS(2) EXEMPT(1).</summary>
+        Private Shared Function MatchesTax(ByVal s As String, ByVal n As Integer, ByVal tax As String) As Boolean
+            Dim pos As Integer = 806 + 6 * n
+            Dim low As String = Trim(s.Substring(pos + 1, 2)), high As String = Trim(s.Substring(pos + 3, 2))
+            Return MatchesText(s, pos, 1, tax.Substring(0, 1)) AndAlso MatchesText(s, pos + 5, 1, tax.Substring(3, 1)) AndAlso
+                (low = "" OrElse Val(tax.Substring(1, 2)) >= Val(low)) AndAlso (high = "" OrElse Val(tax.Substring(1, 2)) <= Val(high))
+        End Function
+
+        ''' <summary>The ACA class criterion (layout at the top of this file) against the employee's class.</summary>
+        Private Shared Function MatchesAca(ByVal s As String, ByVal aca As String) As Boolean
+            Dim low As String = Trim(s.Substring(1191, 4)), high As String = Trim(s.Substring(1195, 4)), assigned As String = Trim(s.Substring(1199, 1)).ToUpperInvariant()
+            If low = "" AndAlso high = "" AndAlso assigned = "" Then Return True
+            aca = Trim(aca)
+            Dim inside As Boolean = aca <> "" AndAlso String.Compare(aca, low, StringComparison.OrdinalIgnoreCase) >= 0 AndAlso (high = "" OrElse String.Compare(aca, high, StringComparison.OrdinalIgnoreCase) <= 0)
+            Return inside = (assigned <> "N")
         End Function
 
         ''' <summary>The CCYYMMDD date at pos of the EMP_ASSIGN line; Date.MinValue when there is none.</summary>
