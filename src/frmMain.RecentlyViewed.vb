@@ -37,6 +37,23 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Lists a recently viewed employee in the grid and selects him, as the quick search lists him
+    ''' (by his SSN in his district, terminated or not): the full record (GetEmployee) has no work
+    ''' location, leave group or previous name for his row.
+    ''' </summary>
+    Private Sub ListRecentlyViewed(ByVal emp As Employee)
+        Dim s As New Employee.EMPLOYEE_SEARCH_SPEC With {.District = emp.District, .FiscalYear = TELTANORClass.UserYear, .Value = emp.SSN,
+            .Gender = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.GENDERINFO.All, .SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchBySSN,
+            .SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees, .SearchType = Employee.EMP_SEARCH_TYPE.Simple, .TermFlag = Employee.EMP_TERM_FLAG.Both}
+        Dim found As Employee.EMP_DATA() = Employee.Search(EntryPoint._MySocketProxy, s)
+        TELTANORGlobal.CloseProgress()
+        If found Is Nothing OrElse found.Length = 0 Then Exit Sub
+        Dim row As DataGridViewRow = AddOrUpdateEmployeeRow(found(0))
+        grdResults.ClearSelection()
+        row.Selected = True
+    End Sub
+
+    ''' <summary>
     ''' Erases by the eraser style set (the default style when the settings say to use it): all the
     ''' recently viewed employees, the one selected in the tree, or, for any other style, as the user
     ''' chooses.

@@ -252,6 +252,8 @@ Public Class SettingsTests
                        Dim listed As TreeNode = main.treeEmp.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Recently Viewed Employees")
                        Dim expected As String() = {"GARCIA, MARIA L", "SMITH, JOHN A"}
                        Assert.Equal(expected, listed.Nodes.Cast(Of TreeNode)().Take(2).Select(Function(n) n.Text))
+                       main.OpenNode(listed.Nodes(1))
+                       Assert.Equal("0010", main.grdResults.SelectedRows(0).Cells(7).Value)
                        LoadSettingsAsAtStart()
                        Assert.Equal(expected, RecentlyViewedEmployeesManager.Load().GetSubQueueAsArray().Take(2).Select(Function(e) Employee.getDisplayedName(e)))
                        SettingsHistoryListEraserStyle = UserSecurityManager.EraserStyle.EraseAll
