@@ -72,34 +72,26 @@ Public Class EmployeeTests
 
     <Fact>
     Public Sub AdvancedSearchWithTwoCriteriaListsOnlyEmployeesMeetingBoth()
-        Dim names As New List(Of String)
-        Session.Answering(Sub()
-                              Main.chkAddToGrid.Checked = False
-                              Main.btnAdvancedSearch.PerformClick()
-                              Dim f As frmEmployeeAdvancedSearchEx = Application.OpenForms.OfType(Of frmEmployeeAdvancedSearchEx)().Single()
-                              Try
-                                  f.ucEmpType.SetValues({"CE"})
-                                  f.ucWorkLocation.SetValues({"0010"})
-                                  f.tsbPerformSearch.PerformClick()
-                              Finally
-                                  f.Close()
-                              End Try
-                              For Each r As DataGridViewRow In Main.grdResults.Rows
-                                  names.Add(CStr(r.Cells(0).Value))
-                              Next
-                          End Sub)
-        Assert.Equal({"NGUYEN, LINDA"}, names)
+        Assert.Equal({"NGUYEN, LINDA"}, AdvancedSearch(Sub(f)
+                                                           f.ucEmpType.SetValues({"CE"})
+                                                           f.ucWorkLocation.SetValues({"0010"})
+                                                       End Sub))
     End Sub
 
     <Fact>
     Public Sub AdvancedSearchOnPayScheduleAloneListsOnlyEmployeesOnIt()
+        Assert.Equal({"SMITH, JOHN A", "SMITHSON, PAUL R"}, AdvancedSearch(Sub(f) f.ucPaySchedule.SetValues({"MONTH"})))
+    End Sub
+
+    ''' <summary>The names in the main grid after an advanced search on the criteria that fill sets.</summary>
+    Private Shared Function AdvancedSearch(ByVal fill As Action(Of frmEmployeeAdvancedSearchEx)) As List(Of String)
         Dim names As New List(Of String)
         Session.Answering(Sub()
                               Main.chkAddToGrid.Checked = False
                               Main.btnAdvancedSearch.PerformClick()
                               Dim f As frmEmployeeAdvancedSearchEx = Application.OpenForms.OfType(Of frmEmployeeAdvancedSearchEx)().Single()
                               Try
-                                  f.ucPaySchedule.SetValues({"MONTH"})
+                                  fill(f)
                                   f.tsbPerformSearch.PerformClick()
                               Finally
                                   f.Close()
@@ -108,8 +100,8 @@ Public Class EmployeeTests
                                   names.Add(CStr(r.Cells(0).Value))
                               Next
                           End Sub)
-        Assert.Equal({"SMITH, JOHN A", "SMITHSON, PAUL R"}, names)
-    End Sub
+        Return names
+    End Function
 
     <Fact>
     Public Sub ApplicantIsAddedHiredAndAnotherDeleted()
