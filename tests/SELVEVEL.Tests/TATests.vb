@@ -124,6 +124,10 @@ Public Class TATests
                        Assert.Equal("7.50", f.qgrdHours("TOTAL", 1).Value)
                        f.tlStrpBttnSave.PerformClick()
                        Assert.Equal("Update Complete", Msg(f))
+                       ' Down in the week cell moves to the next card and changes nothing: closing does not ask.
+                       Dim down As Message = Message.Create(f.qgrdHours.EditingControl.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero)
+                       GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.qgrdHours.EditingControl, New Object() {down})
+                       Assert.Equal(1, f.qgrdHours.RowIndex)
                        f.Close()
 
                        f = OpenFromMenu(Of frmPTA013)("Time Card Entry")
@@ -133,9 +137,16 @@ Public Class TATests
                        Assert.Equal("07.50", f.qgrdHours("WEEK1", r).Value)   ' as the screen writes it, not "007.5"
                        Assert.Equal(7.5, Val(f.qgrdHours("TOTAL", r).Value))
                        Assert.Equal("01-6500-1100-011", f.qgrdHours("BUDGET", r).Value)
+                       Press(f.qgrdHours.EditingControl, "6")   ' typed and not saved: closing asks, and Yes saves them
                        f.Close()
-                   End Sub)
-        Assert.Empty(shown)
+
+                       f = OpenFromMenu(Of frmPTA013)("Time Card Entry")
+                       f.qcmbFormat.SelectedValue = "261001"
+                       Assert.Equal("06.00", f.qgrdHours("WEEK1", 0).Value)
+                       f.Close()
+                   End Sub, DialogResult.Yes)
+        Assert.Single(shown)
+        Assert.StartsWith("You have unsaved changes in this form.", shown(0))
     End Sub
 
     <Fact>

@@ -280,6 +280,13 @@ Namespace TELTANORSystem.GUI.Controls
         Private _validatingCell As Boolean
         Private _keepCell As DataGridViewCell, _keepValue As Object
 
+        ' .NET's grid ends the edit in progress when it is validated (ValidateChildren before a save,
+        ' a closing form); Mono's does not, so typed hours not yet left were not saved (frmPTA013).
+        Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)
+            If IsCurrentCellInEditMode AndAlso Not EndEdit() Then e.Cancel = True
+            MyBase.OnValidating(e)
+        End Sub
+
         ' Mono keeps the current cell on a row that a cleared (reset) list no longer has; leaving it
         ' (e.g. when ClearGrid unbinds) would fail, and there is no cell to leave.
         Protected Overrides Sub OnCellLeave(ByVal e As DataGridViewCellEventArgs)
@@ -413,6 +420,17 @@ Namespace TELTANORSystem.GUI.Controls
                 Return GetType(TELTANORTextBoxEditingControl)
             End Get
         End Property
+
+        ' Mono's text cell sets up a text box of its own here and makes it the grid's editor, so the
+        ' screens' EditingControlShowing handlers got Mono's box, not this cell's EditType as under
+        ' .NET: the cell sets up the editor that the grid made from its EditType.
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            Dim ctl As TextBox = TryCast(DataGridView.EditingControl, TextBox)
+            If ctl Is Nothing Then Exit Sub
+            ctl.BorderStyle = BorderStyle.None
+            ctl.MaxLength = MaxInputLength
+            ctl.Text = Convert.ToString(initialFormattedValue)
+        End Sub
     End Class
 
     ''' <summary>The text box a TELTANORTextBoxColumn edits with (content spec, case and length rules of TELTANORTextBox).</summary>
@@ -461,6 +479,9 @@ Namespace TELTANORSystem.GUI.Controls
                 Case Keys.Left : Return SelectionStart > 0 OrElse SelectionLength > 0
                 Case Keys.Right : Return SelectionStart < TextLength
                 Case Keys.Home, Keys.End, Keys.Delete : Return True
+                ' The grid's row keys (.NET asks with dataGridViewWantsInputKey True for them, Mono with False).
+                Case Keys.Up, Keys.Down : Return False
+                Case Keys.PageUp, Keys.PageDown : Return EditingControlValueChanged
                 Case Else : Return Not dataGridViewWantsInputKey
             End Select
         End Function
@@ -490,7 +511,7 @@ Namespace TELTANORSystem.GUI.Controls
 
     ''' <summary>A money cell: shown and edited per the grid's GlobalMoneyTextBox settings.</summary>
     Public Class TELTANORMoneyTextBoxCell
-        Inherits DataGridViewTextBoxCell
+        Inherits TELTANORTextBoxCell
 
         Public Overrides ReadOnly Property EditType As Type
             Get
