@@ -24,7 +24,26 @@ Namespace TELTANORSystem.GUI.Controls
         Public Sub New()
             _caption = New CaptionLabelHelper(Me)
             ApplyFormat()
+            CalendarFont = FittingFont(Font)
         End Sub
+
+        ' Mono's drop-down calendar makes each day cell as high as its font's Height and draws a
+        ' day or weekday name only when its whole line fits the cell; with some fonts (DejaVu Sans
+        ' 8.25pt, put for "Microsoft Sans Serif") the line is a pixel higher and the calendar shows
+        ' no days. The calendar takes the picker's font at the nearest size whose line fits.
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            CalendarFont = FittingFont(Font)
+        End Sub
+
+        Private Shared Function FittingFont(ByVal f As Font) As Font
+            Using b As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(b)
+                Do While f.Size > 1 AndAlso g.MeasureString("30", f, PointF.Empty, StringFormat.GenericTypographic).Height > f.Height
+                    f = New Font(f.FontFamily, f.Size - 0.25F, f.Style, f.Unit)
+                Loop
+            End Using
+            Return f
+        End Function
 
 #Region "Caption label"
         Public Property AssociateLabel As Label
