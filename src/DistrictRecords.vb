@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The districts the XDS master file PERPAY.DISTRICT holds (filled at startup by
 ''' EntryPoint._XDSCB_DoneGettingMF): one row per district, its "No" column and the parsed record

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Keeps the pool of employees that the data forms page through (first, previous, next, last),
 ''' and acts on the open data forms of one employee or of the other employees: show, close,

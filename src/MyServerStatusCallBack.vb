@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The client/server status callback object registered with
 ''' TELTANORGlobal.RegisterClientServerStatusCallBack. Each change of a connection's status is

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The server timer callback object registered with TELTANORGlobal.RegisterServerTimerCallBack.
 ''' While a socket waits for a reply the framework reports how long it has waited; each report is

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The socket callback object handed to the framework (TELTANORGlobal.RegisterSocketCallBack or
 ''' TELTANORSocketProxy.GetAdditionalSocket). Each framework notification is raised again as an

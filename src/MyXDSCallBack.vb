@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The XDS callback object registered with TELTANORGlobal.RegisterXDSCallBack. Each IXDSCallBack
 ''' method is raised again as an event of the same meaning.

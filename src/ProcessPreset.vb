@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Saves and retrieves a screen's preset (a set of named values, the bulk tags) in the user's XDS
 ''' settings: application HRE, module pSystem, section pSection. The entries of one preset are keyed

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Keeps a serialized object (its bytes as a string) in the user's XDS settings, in chunks, through
 ''' LargeStringSaver. The application is the one of the socket's task; the module is the program's

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Reads the user's settings that the XDS settings request (TELTANORStartup.GetSettings) brought
 ''' in. A setting that was not received gives the default.

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' The parameters of one QSSXDSProxy.ReturnMFAsDataTable call: which master file entries
 ''' (SelectionParms, as built with SetListDisplay/SetupMF), which record type to parse them into

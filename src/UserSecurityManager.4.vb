@@ -1,4 +1,3 @@
-
 ' Rights read here (each a 70-character USERSEC value):
 '   PP2UILOG  1: default event edit (0-3, ApplicationLogManager.EventEdit), 2: log erasure (0-2, LogErasure)
 '   PP2UILGN  one digit (0-3, EventEdit) per loggable event ID, position n = event ID n; blank = the PP2UILOG default

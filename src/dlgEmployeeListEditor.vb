@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Shows the user's employee lists (Employee.GetEmployeeList, HRE/HRELSX 03/01) in treeEmp,
 ''' each list's employees (Employee.GetEmployeesInList, 03/05) under it, read when a list is
