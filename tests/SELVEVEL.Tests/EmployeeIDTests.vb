@@ -198,6 +198,39 @@ Public Class EmployeeIDTests
                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Closing the main window first asks the data form with unsaved changes to save them; Cancel
+    ''' keeps the main window open. (A handler after the program's own keeps this run's main window
+    ''' open whatever they do.)
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingTheMainWindowAsksToSaveTheDataFormAndCancelKeepsItOpen()
+        Dim main As frmMain = EntryPoint._mainForm
+        Dim df As DataForm = Nothing
+        Dim cancelled As Boolean = False
+        Dim guard As FormClosingEventHandler = Sub(s, e)
+                                                   cancelled = e.Cancel
+                                                   e.Cancel = True
+                                               End Sub
+        Session.Ui(Sub()
+                       PickInMainWindow("01900000001")
+                       df = OpenFromMenu(Of DataForm)("DATAFORM")
+                       df.Button1.PerformClick()
+                       AddHandler main.FormClosing, guard
+                   End Sub)
+        Try
+            Assert.Contains(Session.Answering(Sub() main.Close(), DialogResult.Cancel), Function(t) t.StartsWith("Save Dialog"))
+            Assert.True(cancelled)
+            Assert.False(df.IsDisposed)
+        Finally
+            Session.Ui(Sub()
+                           RemoveHandler main.FormClosing, guard
+                           df.ResetDirtyFlag()
+                           df.Close()
+                       End Sub)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SavedLimitAppliesWhenTheFormRegistersAndIsReportedOnItsData()
         Session.Ui(Sub()

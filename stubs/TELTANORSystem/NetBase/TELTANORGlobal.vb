@@ -1,5 +1,6 @@
 ' Stand-in for the maker's TELTANORSystem framework: application-wide state (command line, registered forms and callbacks, icons, progress window).
 Imports System.IO
+Imports System.Linq
 
 Namespace TELTANORSystem.TELTANORNetBase
 
@@ -43,8 +44,22 @@ Namespace TELTANORSystem.TELTANORNetBase
             MainForm = theForm
         End Sub
 
-        ''' <summary>Closing theForm closes the server connections and ends the application.</summary>
+        ''' <summary>
+        ''' Closing theForm first closes the open data forms through their CloseForm (each may ask to
+        ''' save its changes; one whose close is cancelled keeps theForm open), then closes the server
+        ''' connections and ends the application. (Application.Exit alone would not ask them: it stops
+        ''' at the first form that cancels its closing, such as the hidden wait form.)
+        ''' </summary>
         Public Sub RegisterTerminator(ByVal theForm As Form)
+            AddHandler theForm.FormClosing, Sub(sender As Object, e As FormClosingEventArgs)
+                                                For Each df As IDataForm In Application.OpenForms.OfType(Of IDataForm)().ToList()
+                                                    df.CloseForm(theForm)
+                                                    If df.CloseCancelled Then
+                                                        e.Cancel = True
+                                                        Exit For
+                                                    End If
+                                                Next
+                                            End Sub
             AddHandler theForm.FormClosed, Sub(sender As Object, e As FormClosedEventArgs)
                                                TELTANORSocketProxy.CloseAll()
                                                Application.Exit()
