@@ -251,9 +251,7 @@ Public Class EmployeeIDTests
                                                       .BeginEdit(True)
                                                       .EditingControl.Text = typed.Value
                                                   Next
-                                                  ' Mono refuses the first move from an edited cell onto a list cell and
-                                                  ' takes the second, as a second click; the list then shows the cell's value.
-                                                  .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
+                                                  ' One move from the edited cell onto the list cell edits it, as one click does.
                                                   .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
                                                   Application.DoEvents()
                                                   CType(.EditingControl, ComboBox).SelectedIndex = enforcement

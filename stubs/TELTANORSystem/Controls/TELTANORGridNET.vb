@@ -168,6 +168,14 @@ Namespace TELTANORSystem.GUI.Controls
             If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf BoundListChanged
         End Sub
 
+        ' Mono binds the grid again whenever its BindingContext changes, bound or not, which moves an
+        ' unbound grid's current cell to its first cell and ends the edit just begun; the form makes
+        ' its BindingContext when a list cell's editor first binds its items, so the first click on
+        ' such a list cell was lost (dlgConfigureDataEntryLimits). .NET binds only a bound grid again.
+        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+            If DataSource IsNot Nothing Then MyBase.OnBindingContextChanged(e)
+        End Sub
+
         Private Sub BoundListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
             ' Also when the bound table gets its columns after binding (frmPTA013 binds _TimeCardDataTable before its first load).
             If e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse e.ListChangedType = System.ComponentModel.ListChangedType.PropertyDescriptorAdded Then Rebind()
