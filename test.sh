@@ -12,8 +12,10 @@ fi
 export MONO_IOMAP=all
 log=$(mktemp)
 set +e
-xvfb-run -a dotnet test tests/SELVEVEL.Tests/SELVEVEL.Tests.vbproj --blame-hang-timeout 10m --blame-hang-dump-type none 2>&1 | tee "$log"
-rc=${PIPESTATUS[0]}
+run() { xvfb-run -a dotnet test tests/SELVEVEL.Tests/SELVEVEL.Tests.vbproj --blame-hang-timeout 10m --blame-hang-dump-type none "$@" 2>&1 | tee "$log"; rc=${PIPESTATUS[0]}; }
+run
+# Mono's native side can, rarely, crash the test host ("double free or corruption"): run once more.
+if grep -q "Test host process crashed" "$log"; then run --no-build; fi
 set -e
 line=$(grep -E "Failed: +[0-9]+, Passed: +[0-9]+" "$log" | tail -n 1 || true)
 if [ -n "$line" ]; then
