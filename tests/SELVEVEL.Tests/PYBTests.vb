@@ -237,6 +237,7 @@ Public Class PYBTests
                                   PickAction(f, RowOf(f.qgrdBatches, "PbcNo", "0005"), f.mnuActionReleaseAll)
                                   Assert.Equal("Released", Status(f, "0005"))
                                   f.mnuProfile2.PerformClick()
+                                  Assert.Equal("Released", SiteStatus(f, "0001", "0010"))
                                   Assert.Equal("Released", SiteStatus(f, "0005", "0010"))
                                   Assert.Equal("Released", SiteStatus(f, "0005", "0011"))
 

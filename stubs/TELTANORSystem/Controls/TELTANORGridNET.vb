@@ -320,7 +320,15 @@ Namespace TELTANORSystem.GUI.Controls
             _validatingCell = True
             Try
                 MyBase.OnCellValidating(e)
-                If Not e.Cancel AndAlso IsCurrentCellInEditMode Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+                ' .NET commits only a changed edit; Mono commits a list cell's item text, or its first
+                ' item before the list is on the cell's item (frmPYB010's grid bound again in its
+                ' setup): a list cell that holds no choice keeps its value over Mono's commit.
+                Dim combo As ComboBox = TryCast(EditingControl, ComboBox)
+                If Not e.Cancel AndAlso combo IsNot Nothing AndAlso (_listStart = -2 OrElse combo.SelectedIndex = _listStart) Then
+                    _keepCell = CurrentCell : _keepValue = CurrentCell.Value
+                ElseIf Not e.Cancel AndAlso IsCurrentCellInEditMode Then
+                    CommitEdit(DataGridViewDataErrorContexts.Commit)
+                End If
             Finally
                 _validatingCell = False
             End Try
