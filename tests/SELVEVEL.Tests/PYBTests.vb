@@ -100,8 +100,18 @@ Public Class PYBTests
                                   f.qacAccount.ClipText = "0100002200010"
                                   f.txtRegularRate.Text = "21.00"
                                   f.cmbPayType.SelectedValue = "REG"
+                                  ' An account field picked from the Field list (02 - Resource) and its value.
+                                  f.qgrdFields.CurrentCell = f.qgrdFields(0, 0)
+                                  f.qgrdFields.BeginEdit(True)
+                                  Application.DoEvents()
+                                  CType(f.qgrdFields.EditingControl, ComboBox).SelectedIndex = 2
+                                  f.qgrdFields.CurrentCell = f.qgrdFields(1, 0)
+                                  f.qgrdFields.BeginEdit(True)
+                                  f.qgrdFields.EditingControl.Text = "0010"
+                                  f.qgrdFields.CurrentCell = f.qgrdFields(0, 1)
                                   f.tlStrpBttnSave.PerformClick()
                                   Assert.Equal("Record Added", Msg(f))
+                                  Assert.Equal(2, ServerDefs("TST1")(0).PbdFieldNo(0))
                                   Dim row As Integer = RowOf(f.qgrdTransactionCode, "Code", "TST1")
                                   Assert.True(row >= 0)
 

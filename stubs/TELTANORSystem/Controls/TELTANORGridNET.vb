@@ -322,10 +322,15 @@ Namespace TELTANORSystem.GUI.Controls
                 MyBase.OnCellValidating(e)
                 ' .NET commits only a changed edit; Mono commits a list cell's item text, or its first
                 ' item before the list is on the cell's item (frmPYB010's grid bound again in its
-                ' setup): a list cell that holds no choice keeps its value over Mono's commit.
-                Dim combo As ComboBox = TryCast(EditingControl, ComboBox)
+                ' setup): a list cell that holds no choice keeps its value over Mono's commit, and one
+                ' with text values gets the chosen item's ValueMember value, as under .NET (the edit
+                ' then starts from it, so CellValueChanged is raised once).
+                Dim combo As ComboBox = TryCast(EditingControl, ComboBox), list As DataGridViewComboBoxCell = TryCast(CurrentCell, DataGridViewComboBoxCell)
+                Dim item As DataRowView = If(combo Is Nothing, Nothing, TryCast(combo.SelectedItem, DataRowView))
                 If Not e.Cancel AndAlso combo IsNot Nothing AndAlso (_listStart = -2 OrElse combo.SelectedIndex = _listStart) Then
                     _keepCell = CurrentCell : _keepValue = CurrentCell.Value
+                ElseIf Not e.Cancel AndAlso item IsNot Nothing AndAlso list IsNot Nothing AndAlso Not String.IsNullOrEmpty(list.ValueMember) Then
+                    list.Value = item(list.ValueMember) : _keepCell = list : _keepValue = list.Value : _editStart = list.Value
                 ElseIf Not e.Cancel AndAlso IsCurrentCellInEditMode Then
                     CommitEdit(DataGridViewDataErrorContexts.Commit)
                 End If
