@@ -86,6 +86,14 @@ Public Class TATests
         Next
     End Sub
 
+    ''' <summary>A left click near the control's left edge, through its own message handling.</summary>
+    Private Shared Sub Click(ByVal target As Control)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each msg As Integer In {&H201, &H202}
+            wndProc.Invoke(target, New Object() {Message.Create(target.Handle, msg, New IntPtr(1), New IntPtr(&H2000A))})
+        Next
+    End Sub
+
     Private Shared Sub PressEnter(ByVal f As Form, ByVal box As Control, ByVal text As String)
         box.Text = text
         Run(f, "txtID_KeyDown", box, New KeyEventArgs(Keys.Enter))
@@ -141,8 +149,19 @@ Public Class TATests
                        f.Close()
 
                        f = OpenFromMenu(Of frmPTA013)("Time Card Entry")
+                       f.qcmbFormat.Focus()   ' the form is picked in its list, which keeps the focus
                        f.qcmbFormat.SelectedValue = "261001"
                        Assert.Equal("06.00", f.qgrdHours("WEEK1", 0).Value)
+                       ' A click on that week opens it with the week selected: 8 typed replaces the 6.
+                       Click(f.qgrdHours.EditingControl)
+                       Press(f.qgrdHours.EditingControl, "8" & vbTab)
+                       Assert.Equal("15.50", f.qgrdHours("TOTAL", 0).Value)   ' with week 2's 7.50
+                       f.tlStrpBttnSave.PerformClick()
+                       f.Close()
+
+                       f = OpenFromMenu(Of frmPTA013)("Time Card Entry")
+                       f.qcmbFormat.SelectedValue = "261001"
+                       Assert.Equal("08.00", f.qgrdHours("WEEK1", 0).Value)
                        f.Close()
                    End Sub, DialogResult.Yes)
         Assert.Single(shown)

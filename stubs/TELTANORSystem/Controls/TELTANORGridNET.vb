@@ -511,6 +511,25 @@ Namespace TELTANORSystem.GUI.Controls
             If selectAll Then Me.SelectAll() Else SelectionStart = TextLength
         End Sub
 
+        ' Mono opens the current cell's editor (EditOnEnter) while the focus is outside the grid, so
+        ' the click that brings the focus into the grid lands on the editor and places the caret,
+        ' losing the selection that the screen's EditingControlShowing handler made (frmPTA013's
+        ' SelectAll: a typed week went in front of the old one). As under .NET, that click only
+        ' opens the editor and leaves its selection; a later click places the caret.
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If m.Msg = &H201 AndAlso EditingControlDataGridView IsNot Nothing AndAlso Not EditingControlDataGridView.ContainsFocus Then
+                _enteringClick = True
+                Me.Select()
+                Exit Sub
+            End If
+            If _enteringClick AndAlso m.Msg = &H202 Then
+                _enteringClick = False
+                Exit Sub
+            End If
+            MyBase.WndProc(m)
+        End Sub
+        Private _enteringClick As Boolean
+
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
             If EditingControlDataGridView IsNot Nothing AndAlso Focused Then
