@@ -645,7 +645,7 @@ Public Class ApplicantManager
                                 buffer = EntryPoint._SCB.Records
                                 ' Exit Select still falls through to the detach and the flag reset
                                 ' below, so the caller returns with the Nothing result.
-                                If buffer(LBound(buffer)) Is Nothing Then Exit Select
+                                If buffer Is Nothing OrElse buffer(LBound(buffer)) Is Nothing Then Exit Select
 
                                 ' Cached records are cut into 135-character pieces before parsing.
                                 Dim theInfos As NewHireRequestInfo() =
@@ -894,6 +894,10 @@ Public Class ApplicantManager
 
     Public Shared Function DeleteApplicant(ByRef SearchSocket As TELTANORNetBase.TELTANORSocketProxy, parms As DeleteApplicantRequestParms) As DeleteApplicantRequestResult
 
+        While ApplicantManager._IsProcessing = True
+            Application.DoEvents()
+        End While
+
         Dim aParm As String = parms.ToString
 
         With EntryPoint._SCB
@@ -906,7 +910,7 @@ Public Class ApplicantManager
 
         ' The reply handler clears this flag only for command 17 option 04 replies.
         ApplicantManager._IsProcessing = True
-        ApplicantManager._AddNewHireResult = Nothing
+        ApplicantManager._DeleteApplicantResult = Nothing
 
         SearchSocket.TaskInfo = New ServerTaskInfo("HRE", "HRPPMN", "GENERAL")
         SearchSocket.SendCommand(New ServerCommandInfo(SearchSocket.TaskInfo, "17", "04", "00", "N", aParm))
@@ -938,8 +942,8 @@ Public Class ApplicantManager
                             Case "03"
                                 buffer = EntryPoint._SCB.Records
                                 ' Exit Select still falls through to the detach and the flag reset
-                                ' below, so the caller returns whatever result was stored before.
-                                If buffer(LBound(buffer)) Is Nothing Then Exit Select
+                                ' below, so the caller returns with the Nothing result.
+                                If buffer Is Nothing OrElse buffer(LBound(buffer)) Is Nothing Then Exit Select
 
                                 Dim theInfos As DeleteApplicantRequestInfo() =
                                     DeleteApplicantRequestInfo.FromStringArray(modGlobal.SplitRecords(buffer, DeleteApplicantRequestInfo.BUFFERSIZE))
@@ -976,6 +980,7 @@ Public Class ApplicantManager
             RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         Catch ex As Exception
         End Try
+        ApplicantManager._IsProcessing = False
     End Sub
 
 End Class
