@@ -364,9 +364,9 @@ Partial Public Class Employee
                 .LongBaseDate = _PerPay.LongBaseDate
                 .AnnBaseDate = _PerPay.AnnBaseDate
 
-                ' EVIDX stays 0 when no immunization code is "TB", so TBExDate then takes
-                ' ImmuDates(0). ImmuDates is indexed by the same position as ImmunizeCodes.
-                Dim EVIDX As Integer = 0
+                ' EVIDX stays -1 when no immunization code is "TB", so TBExDate is then left
+                ' empty. ImmuDates is indexed by the same position as ImmunizeCodes.
+                Dim EVIDX As Integer = -1
                 For IDX As Integer = LBound(_PEmerData.ImmunizeCodes) To UBound(_PEmerData.ImmunizeCodes)
                     If Not _PEmerData.ImmunizeCodes(IDX) Is Nothing Then
                         If Trim(UCase(_PEmerData.ImmunizeCodes(IDX))) = "TB" Then
@@ -382,7 +382,11 @@ Partial Public Class Employee
                 .ElligibleForRehire = _PerPay.EligibleForRehire
                 .SEIDFlag = _PerPay.SeidFlag
                 .SEID = _PerPay.Seid
-                .TBExDate = _PEmerData.ImmuDates(EVIDX)
+                If EVIDX >= 0 Then
+                    .TBExDate = _PEmerData.ImmuDates(EVIDX)
+                Else
+                    .TBExDate = Nothing
+                End If
                 .EVDueDate = _PerPay.EvalDueDate
                 .FingerPrintDate = _PerPay.FingerprintDate
                 .FingerPrintFlag = _PerPay.FingerprintFlag
