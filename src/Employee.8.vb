@@ -221,7 +221,7 @@ Partial Public Class Employee
             sb.Append(Space(1))
             sb.Append(Trim(FName)) ' Firstname
             ' Only the first character of the middle name is used, as an initial.
-            If Not String.IsNullOrEmpty(MName) Then
+            If Not String.IsNullOrEmpty(Trim(MName)) Then
                 sb.Append(Space(1))
                 sb.Append(Trim(MName.Substring(0, 1))) ' Middlename initial
             End If
