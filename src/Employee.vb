@@ -377,6 +377,7 @@ Partial Public Class Employee
     Private Shared Sub ProcessEmployeeSearchEx(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessEmployeeSearchEx
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsProcessing = True
         _IsSearching = False
@@ -543,7 +544,7 @@ Partial Public Class Employee
                     ' giving ***-**-6789.
                     strValue = "***-**-" & strValue.Substring(7)
                 Catch ex As Exception
-
+                    strValue = "***-**-****"
                 End Try
             End If
 
