@@ -389,6 +389,8 @@ Module EntryPoint
             If records(LBound(records)) Is Nothing Then
 
                 _JobCodes = New M_JOB_CODE(0) {}
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessPayScheduleRecord
+                remDatabaseEventHandles()
                 _IsProcessing = False
                 Exit Sub
             End If
@@ -438,6 +440,7 @@ Module EntryPoint
             End Try
 
             ' The wait ends for every status that reaches here, including when parsing has thrown.
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessPayScheduleRecord
             _IsProcessing = False
 
         End If
@@ -628,6 +631,11 @@ Module EntryPoint
 
                                 _IsProcessing = False
                                 Exit Select
+
+                            Case Else
+                                remDatabaseEventHandles()
+
+                                _IsProcessing = False
 
                         End Select
                 End Select
@@ -1444,12 +1452,14 @@ Module EntryPoint
             Case "03"
 
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessInit
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
             Case "04"
 
                 'This is for a simple non-complex task where only one response is needed to end the routine.
 
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessInit
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
                 _IsProcessing = False
                 _IsSearching = False
 
@@ -1475,12 +1485,14 @@ Module EntryPoint
             Case "03"
 
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessMasterFile
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
             Case "04"
 
                 'This is for a simple non-complex task where only one response is needed to end the routine.
 
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessMasterFile
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
                 _IsProcessing = False
                 _IsSearching = False
 
@@ -1594,6 +1606,9 @@ Module EntryPoint
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessInit
 
             End If
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessPayScheduleRecord
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessPYBReturn
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessPYBReturn
         Catch ex As Exception
             'probably just did not exist for the removal
         End Try
