@@ -307,6 +307,7 @@ Public Class FieldNavigationManager
 
         Finally
             Try
+                If fileStream IsNot Nothing Then fileStream.Close()
                 ' File.Encrypt uses Windows file-system encryption for the current account. Where
                 ' that is unavailable the error is ignored and the file stays unencrypted.
                 File.Encrypt(fileName)
@@ -395,7 +396,8 @@ Public Class FieldNavigationManager
                 Dim tsmGoTos As ToolStripMenuItem = CType(tsm.DropDownItems("tsmQuikTabFields"), ToolStripMenuItem)
                 ' Slots with no field are hidden rather than shown as unassigned.
                 For idx As Integer = 0 To 9
-                    Dim field As DataFormFieldInfo = .ZoneHomeFields(idx)
+                    Dim field As DataFormFieldInfo = Nothing
+                    If .ZoneHomeFields IsNot Nothing Then field = .ZoneHomeFields(idx)
                     With tsmZones.DropDownItems(idx)
                         If field IsNot Nothing Then
                             .Text = field.ToString
