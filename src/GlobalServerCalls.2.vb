@@ -97,11 +97,15 @@ Partial Public NotInheritable Class GlobalServerCalls
         Dim strDataRequest As String = ""
 
         Try
-            ' The request is 8 characters: district in 1-3, year in 4-7.
+            ' The request is 8 characters: district in 1-3, year in 4-7. A position, when given,
+            ' widens it to 13 characters with the position in 8-13.
             strDataRequest = strDataRequest.PadRight(8, " "c)
             Mid(strDataRequest, 1, 3) = District.PadLeft(3, "0"c)
             Mid(strDataRequest, 4, 4) = Year
-            If Position.Trim <> "" Then Mid(strDataRequest, 8, 6) = Position
+            If Position.Trim <> "" Then
+                strDataRequest = strDataRequest.PadRight(13, " "c)
+                Mid(strDataRequest, 8, 6) = Position
+            End If
 
         Catch ex As Exception
 
@@ -309,6 +313,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         _MySocket = _MySocketProxy
         _MySocket.TaskInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMN2", "GENERAL")
         Dim ci As New TELTANORDataStructures.ServerCommandInfo(_MySocket.TaskInfo, "05", "01", "00", "N", strDataRequest)
+        _PositionRecord = New PERPAY.D_DIST_POSITION
 
         _IsProcessing = True
         With _MySocket
@@ -321,8 +326,8 @@ Partial Public NotInheritable Class GlobalServerCalls
             Application.DoEvents()
         Loop
 
-        ' _PositionRecord is replaced only when a 01 message arrives. If none arrives, the value
-        ' held from an earlier call is returned.
+        ' _PositionRecord is reset before the request and replaced when a 01 message arrives. If
+        ' none arrives, an empty record is returned.
         Return _PositionRecord
 
     End Function
