@@ -366,7 +366,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         Try
             ' Returns the schedules already fetched for the same district, year and mode without
             ' asking the server again.
-            If _SalScheduleDist = District And _SalScheduleYear = Year And _SalScheduleMode = Mode Then
+            If _SalSchedule IsNot Nothing AndAlso _SalScheduleDist = District And _SalScheduleYear = Year And _SalScheduleMode = Mode Then
                 Return _SalSchedule
             End If
         Catch ex As Exception
@@ -395,7 +395,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         ' The cache key is stored before the reply arrives, so a later call with the same
-        ' district, year and mode returns whatever this request produced, including Nothing.
+        ' district, year and mode returns whatever this request produced, unless that is Nothing.
         _SalScheduleDist = District
         _SalScheduleYear = Year
         _SalScheduleMode = Mode
