@@ -236,6 +236,14 @@ Partial Public NotInheritable Class GlobalServerCalls
         Catch ex As Exception
         End Try
         Try
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetResolvedAcctClassFromPseudoCode
+        Catch ex As Exception
+        End Try
+        Try
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessGetResolvedAcctClassFromPseudoCode
+        Catch ex As Exception
+        End Try
+        Try
             RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         Catch ex As Exception
         End Try
@@ -256,7 +264,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             ' Empty entries are dropped unless IncludeEmptyRecords is set.
             If Not IncludeEmptyRecords And String.IsNullOrEmpty(A(lcount)) Then Continue For
             j = 1
-            For c = 0 To CInt(A(lcount).Length / reclen) - 1
+            For c = 0 To CInt(Math.Ceiling(A(lcount).Length / reclen)) - 1
                 TotalRecs += 1
                 ' Grows the result by one slot per record.
                 ReDim Preserve FinalResult(TotalRecs - 1)
