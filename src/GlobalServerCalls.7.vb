@@ -296,7 +296,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 				Exit Sub
 			End If
 			Dim strRecords() As String = SplitRecords(strInfoParts, CType(MH.strRec_Size, Integer), False)
-			' A field that cannot convert, such as a date string that does not parse, throws here.
+			' A field that cannot convert throws here.
 			' The remaining rows are skipped, but _IsProcessing is still cleared below so the
 			' caller's wait ends.
 			Try
@@ -311,8 +311,17 @@ Partial Public NotInheritable Class GlobalServerCalls
 							' batch 27-30, site 31-34, site name 35-64 and abbreviation 65-72. The
 							' combo text is form and site, for example "000123 - 0045".
 							myRow("FormNo") = Mid(strRecords(i), 1, 6)
-							myRow("FormStart") = Mid(strRecords(i), 7, 10)
-							myRow("FormEnd") = Mid(strRecords(i), 17, 10)
+							Dim dtDate As DateTime
+							If DateTime.TryParse(Mid(strRecords(i), 7, 10), dtDate) Then
+								myRow("FormStart") = dtDate
+							Else
+								myRow("FormStart") = DBNull.Value
+							End If
+							If DateTime.TryParse(Mid(strRecords(i), 17, 10), dtDate) Then
+								myRow("FormEnd") = dtDate
+							Else
+								myRow("FormEnd") = DBNull.Value
+							End If
 							myRow("FormBatchNo") = Mid(strRecords(i), 27, 4)
 							myRow("FormSiteNo") = Mid(strRecords(i), 31, 4)
 							myRow("FormSiteName") = Mid(strRecords(i), 35, 30)
