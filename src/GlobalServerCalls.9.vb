@@ -8,7 +8,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         ''' <summary>
         ''' Column names here must match STRSRecords exactly. Note "WR #" with a space, unlike "WR#"
-        ''' in the PERS table. Any failure drops the row silently.
+        ''' in the PERS table. Any failure drops the row and writes the exception to the trace output.
         ''' </summary>
         Public Sub AddRecordToDataset(ByVal dst As TELTANORSystem.Databases.RETSYS.D_STRS_TRANS)
 
@@ -65,6 +65,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                 STRSRecords.Rows.Add(row)
 
             Catch ex As Exception
+                System.Diagnostics.Trace.WriteLine("GetSTRSRecordData.AddRecordToDataset: " & ex.ToString())
 
             End Try
 
@@ -357,7 +358,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         ''' <summary>
         ''' Period, Year and Month are copied into every row, so set them before adding the records
-        ''' of one report. Any exception means the row is not added and nothing is reported.
+        ''' of one report. Any exception means the row is not added and the exception is written to the trace output.
         ''' </summary>
         Public Sub AddRecordToDataset(ByVal rec As TELTANORSystem.Databases.RETSYS.D_PERS_TRANS)
 
@@ -422,6 +423,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                 PERSRecords.Rows.Add(row)
 
             Catch ex As Exception
+                System.Diagnostics.Trace.WriteLine("GetPERSRecordData.AddRecordToDataset: " & ex.ToString())
 
             End Try
 
