@@ -144,7 +144,8 @@ Public Class Heuristics
                 End Try
 
                 'deserializes file contents to the heuristics object
-                _value = Deserialize()
+                Dim loaded As FeatureUseCounters = Deserialize()
+                If loaded IsNot Nothing Then _value = loaded
 
                 'deletes the file in the  userdata/data folder so that nobody sitting behind at the
                 'desktop can open and manipulate the file contents...not a bug at all.  Intended behavior
@@ -317,16 +318,15 @@ Public Class Heuristics
                 BFormatter.Serialize(fs, _value)
 
             Catch
-
+                Throw
             Finally
+                If fs IsNot Nothing Then fs.Close()
                 Try
                     ' File.Encrypt uses Windows file-system encryption, which needs a volume that
                     ' supports it. Any failure here is ignored and the file stays unencrypted.
                     File.Encrypt(sFile)
                 Catch
 
-                Finally
-                    fs.Close()
                 End Try
 
             End Try
