@@ -82,7 +82,11 @@ Private Sub HandleDoneGettingSettings(ByVal sender As Object, ByVal settingsEntr
         retBuffer.Append(theValue)
     Next i
 
-    _returnString = retBuffer.ToString
+    If noOfSubstrings > 0 Then
+        _returnString = retBuffer.ToString
+    Else
+        _returnString = _defaultReturnValue
+    End If
     ' Clearing this flag ends the DoEvents loop in RetrieveLargeStringSetting.
     _waitingForSettings = False
 End Sub
@@ -110,11 +114,11 @@ Public Function SaveLargeStringSetting(ByVal theSection As String, ByVal theKey 
     ' and the chunk number, so chunk 12 needs 32 characters.
     _theCompositeKey = _userDefinedSection + "." + _userDefinedKey
 
-    _theArrayofValues = SplitStringIntoFixedSizeStringArray(_value, MAXSIZE)
+    _theArrayofValues = SplitStringIntoFixedSizeStringArray(_value, MAXSIZE - 2)
     If _theArrayofValues Is Nothing Then
         _noOfSubStrings = 1
         QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey, _noOfSubStrings.ToString, theDescription, True)
-        QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _userDefinedKey + "." + _noOfSubStrings.ToString, theValue, theDescription + "_" + "1", False)
+        QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey + "." + _noOfSubStrings.ToString, MARKER_CHAR + theValue + MARKER_CHAR, theDescription + "_" + "1", False)
         QSSSystem.QSSNetBase.QSSXDSProxy.UpdateSettings()
         Return True
     Else
@@ -187,7 +191,13 @@ End Function
             Throw New ApplicationException("Key length can't be more than 14 characters")
         End If
 
-        QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate("GENERAL", Nothing, Nothing, Nothing, _clearPrevious)
+        _theCompositeKey = _userDefinedSection + "." + _userDefinedKey
+        Dim noOfSubKeys As Integer = 0
+        Int32.TryParse(QSSSystem.QSSNetBase.QSSXDSProxy.SettingValue(LARGESECTION, _theCompositeKey, "0"), noOfSubKeys)
+        QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey, "0", String.Empty, _clearPrevious)
+        For i As Integer = 1 To noOfSubKeys
+            QSSSystem.QSSNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey + "." + i.ToString, String.Empty, String.Empty, _clearPrevious)
+        Next i
         QSSSystem.QSSNetBase.QSSXDSProxy.UpdateSettings()
         Return True
     End Function
