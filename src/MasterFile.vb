@@ -94,7 +94,7 @@ Public Class MasterFile
         End Try
 
         ' A copy is returned, so the caller's table is detached from rtn.
-        Return rtn.Copy
+        Return rtn.DefaultView.ToTable()
     End Function
 
     Private Function PackageRecord(District As String, Code As String) As Databases.BENMGT.M_PACKAGE_CODE
@@ -195,7 +195,7 @@ Public Class MasterFile
             Return rtn
         End Try
 
-        Return rtn.Copy
+        Return rtn.DefaultView.ToTable()
     End Function
 
     Private Function LevelRecord(District As String, Code As String) As Databases.BENMGT.M_LEVEL_CODE
@@ -290,7 +290,7 @@ Public Class MasterFile
             Return rtn
         End Try
 
-        Return rtn.Copy
+        Return rtn.DefaultView.ToTable()
     End Function
 
     Private Function StatusRecord(District As String, Code As String) As Databases.BENMGT.M_BEN_STATUS
@@ -393,7 +393,7 @@ Public Class MasterFile
             Return rtn
         End Try
 
-        Return rtn.Copy
+        Return rtn.DefaultView.ToTable()
     End Function
 
     ''' <summary>
@@ -513,7 +513,7 @@ Public Class MasterFile
             Return rtn
         End Try
 
-        Return rtn.Copy
+        Return rtn.DefaultView.ToTable()
     End Function
 
     Private Function DependentRecord(District As String, Code As String) As Databases.BENMGT.M_DEPENDENT_CODE
