@@ -89,7 +89,7 @@
 
                 For i As Integer = 0 To emps.Length - 1
 
-                    If emps(i) Is theEmp Then
+                    If emps(i).DI0SSNKey = theEmp.DI0SSNKey Then
 
                         With emps(i)
                             .FirstName = theEmp.FirstName
@@ -322,8 +322,8 @@
 
         Finally
 
-            Try : System.IO.File.Encrypt(path) : Catch exb As Exception : End Try
             fs.Close()
+            Try : System.IO.File.Encrypt(path) : Catch exb As Exception : End Try
 
         End Try
 
