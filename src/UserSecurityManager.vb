@@ -350,6 +350,7 @@ Partial Public NotInheritable Class UserSecurityManager
             If Not _userestrictions Then Return True
             Dim foundrows() As DataRow = {}
             Dim filter As String
+            If code IsNot Nothing Then code = code.Replace("'", "''")
             Select Case type
                 Case "LG"
                     ' An empty list for a type means that type is unrestricted, not that every
