@@ -140,6 +140,12 @@ Public Class dlgConfigureDataEntryLimits
                         ' text in the Edit Type column.
                         editType = deEntryConstraint.EditType
 
+                        If editType = DataEntryManager.DataEntryEditType.AlphaNumeric OrElse editType = DataEntryManager.DataEntryEditType.FixedNumeric Then
+                            deEntryConstraint.ValidationScope = CInt(.Item(Me.colValidationScope.Index, rowIndex).Value)
+                        Else
+                            deEntryConstraint.ValidationScope = DataEntryManager.DataEntryValidationScope.Range
+                        End If
+
                         'Now check if the values entered by users are valid
                         If deEntryConstraint.ValidationScope = DataEntryManager.DataEntryValidationScope.ValueList Then
                             deEntryConstraint.ValueList = DataEntryManager.ObjectToValueList(.Item(Me.colValueList.Index, rowIndex).Value, deEntryConstraint)
@@ -152,11 +158,18 @@ Public Class dlgConfigureDataEntryLimits
                         If editType = DataEntryManager.DataEntryEditType.Numeric Then
                             Dim lowValue As Double = 0
                             Dim highValue As Double = 0
-                            ' A failed parse sets the result to 0, so empty or non-numeric text is
-                            ' judged as zero. For example, low "abc" with high "5" and Allow Zero
-                            ' Low unchecked is rejected as "Low Value can't be 0".
-                            Double.TryParse(CStr(deEntryConstraint.LowValue), lowValue)
-                            Double.TryParse(CStr(deEntryConstraint.HighValue), highValue)
+                            ' A failed parse sets the result to 0, so empty text is judged as zero.
+                            ' Non-numeric text is rejected as an invalid entry.
+                            If Not Double.TryParse(Convert.ToString(deEntryConstraint.LowValue), lowValue) AndAlso Not String.IsNullOrWhiteSpace(Convert.ToString(deEntryConstraint.LowValue)) Then
+                                .Item(Me.colLowValue.Index, rowIndex).Selected = True
+                                Me.DisplayStatus("Row: " & (rowIndex + 1).ToString & " - Invalid entry")
+                                Return False
+                            End If
+                            If Not Double.TryParse(Convert.ToString(deEntryConstraint.HighValue), highValue) AndAlso Not String.IsNullOrWhiteSpace(Convert.ToString(deEntryConstraint.HighValue)) Then
+                                .Item(Me.colHighValue.Index, rowIndex).Selected = True
+                                Me.DisplayStatus("Row: " & (rowIndex + 1).ToString & " - Invalid entry")
+                                Return False
+                            End If
                             ' CBool on an unset checkbox value yields False, so an untouched box
                             ' disallows zero or negatives.
                             deEntryConstraint.AllowZeroForLowValue = CBool(.Item(Me.colAllowZeroLowValue.Index, rowIndex).Value)
@@ -259,9 +272,9 @@ Public Class dlgConfigureDataEntryLimits
                         End If
 
                     Catch ex As Exception
-                        'Unable to validate this row so go to the next row
+                        'Unable to validate this row
                         Me.DisplayStatus("Unknown validation error")
-                        success = False
+                        Return False
                     End Try
                 Next rowIndex
 
@@ -276,8 +289,8 @@ Public Class dlgConfigureDataEntryLimits
         Return success
     End Function
     ''' <summary>
-    ''' Returns False only when ValidateData fails. Save and Close relies on that to keep the dialog
-    ''' open.
+    ''' Returns False when ValidateData fails or the save does not complete. Save and Close relies on
+    ''' that to keep the dialog open.
     ''' </summary>
     Private Function SaveData() As Boolean
         Try
@@ -323,7 +336,7 @@ Public Class dlgConfigureDataEntryLimits
                             deEntryConstraint.AllowNegativeForHighValue = CBool(.Item(Me.colAllowNegativeHighValue.Index, rowIndex).Value)
                         End If
                     Catch ex As Exception
-
+                        Return False
                     End Try
                 Next rowIndex
 
@@ -332,6 +345,7 @@ Public Class dlgConfigureDataEntryLimits
                 DataEntryManager.Save()
             End With
         Catch
+            Return False
         End Try
         Return True
     End Function
@@ -366,7 +380,7 @@ Public Class dlgConfigureDataEntryLimits
                         .Item(Me.colFieldName.Index, index).Value = deEntryConstraint.FieldName
                         .Item(Me.colEditType.Index, index).Value = deEntryConstraint.EditType.ToString
                         .Item(Me.colValidationScope.Index, index).Value = DataEntryManager.DataEntryValidationScope.Range.ToString
-                        .Item(Me.colEnforcementType.Index, index).Value = deEntryConstraint.EnforcementType
+                        .Item(Me.colEnforcementType.Index, index).Value = CInt(deEntryConstraint.EnforcementType).ToString
                         .Item(Me.colDigitsLeftOfDecimal.Index, index).Value = deEntryConstraint.DigitsLeftOfDecimal
                         .Item(Me.colDigitsRightOfDecimal.Index, index).Value = deEntryConstraint.DigitsRightOfDecimal
                         .Item(Me.colAlphaNumericCodeLength.Index, index).Value = "-"
@@ -407,7 +421,7 @@ Public Class dlgConfigureDataEntryLimits
                         .Item(Me.colFieldName.Index, index).Value = deEntryConstraint.FieldName
                         .Item(Me.colEditType.Index, index).Value = deEntryConstraint.EditType.ToString
                         .Item(Me.colValidationScope.Index, index).Value = DataEntryManager.DataEntryValidationScope.Range.ToString
-                        .Item(Me.colEnforcementType.Index, index).Value = deEntryConstraint.EnforcementType
+                        .Item(Me.colEnforcementType.Index, index).Value = CInt(deEntryConstraint.EnforcementType).ToString
                         .Item(Me.colDigitsLeftOfDecimal.Index, index).Value = "-"
                         .Item(Me.colDigitsRightOfDecimal.Index, index).Value = "-"
                         .Item(Me.colAlphaNumericCodeLength.Index, index).Value = "-"
@@ -430,7 +444,7 @@ Public Class dlgConfigureDataEntryLimits
                         .Item(Me.colAllowNegativeHighValue.Index, index).Value = "-"
                     ElseIf deEntryConstraint.EditType = DataEntryManager.DataEntryEditType.AlphaNumeric OrElse deEntryConstraint.EditType = DataEntryManager.DataEntryEditType.FixedNumeric Then
                         .Item(Me.colValidationScope.Index, index).Value = deEntryConstraint.ValidationScope
-                        .Item(Me.colEnforcementType.Index, index).Value = deEntryConstraint.EnforcementType
+                        .Item(Me.colEnforcementType.Index, index).Value = CInt(deEntryConstraint.EnforcementType).ToString
                         .Item(Me.colAlphaNumericCodeLength.Index, index).Value = deEntryConstraint.AlphanumericCodeLength
                         .Item(Me.colAlphaNumericCodeLength.Index, index).Style.Alignment = Windows.Forms.DataGridViewContentAlignment.MiddleRight
 
@@ -529,10 +543,14 @@ Public Class dlgConfigureDataEntryLimits
         Try
             If grdSettings.CurrentCell.OwningColumn Is colValidationScope Then
                 Dim ctlCombo As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+                RemoveHandler ctlCombo.SelectedIndexChanged, AddressOf ValidationScopeComboSelectedIndexChanged
+                RemoveHandler ctlCombo.DropDown, AddressOf HandleComboDropDown
                 AddHandler ctlCombo.SelectedIndexChanged, AddressOf ValidationScopeComboSelectedIndexChanged
                 AddHandler ctlCombo.DropDown, AddressOf HandleComboDropDown
             ElseIf grdSettings.CurrentCell.OwningColumn Is colEnforcementType Then
                 Dim ctlCombo As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+                RemoveHandler ctlCombo.SelectedIndexChanged, AddressOf ValidationScopeComboSelectedIndexChanged
+                RemoveHandler ctlCombo.DropDown, AddressOf HandleComboDropDown
                 AddHandler ctlCombo.DropDown, AddressOf HandleComboDropDown
             ElseIf grdSettings.CurrentCell.OwningColumn Is colHighValue OrElse grdSettings.CurrentCell.OwningColumn Is colLowValue Then
                 Try

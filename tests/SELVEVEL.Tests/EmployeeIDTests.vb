@@ -303,6 +303,25 @@ Public Class EmployeeIDTests
                        PickInMainWindow("01900000002")
                        df = OpenFromMenu(Of DataForm)("DATAFORM")
                    End Sub)
+        ' A row changed to a value list is checked as one: with no values, Save and Close keeps the dialog.
+        Dim stayed As Boolean
+        Session.Ui(Sub()
+                       Dim t As New Timer With {.Interval = 150}
+                       AddHandler t.Tick, Sub()
+                                              Dim dlg As dlgConfigureDataEntryLimits = Application.OpenForms.OfType(Of dlgConfigureDataEntryLimits)().FirstOrDefault()
+                                              If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
+                                              t.Stop()
+                                              dlg.grdSettings.CurrentCell = dlg.grdSettings.Item(dlg.colValidationScope.Index, 0)
+                                              Application.DoEvents()
+                                              CType(dlg.grdSettings.EditingControl, ComboBox).SelectedIndex = DataEntryManager.DataEntryValidationScope.ValueList
+                                              dlg.tsmSaveClose.PerformClick()
+                                              stayed = dlg.Visible
+                                              dlg.tsmClose.PerformClick()
+                                          End Sub
+                       t.Start()
+                       df.tsmDataEntryLimits.PerformClick()
+                   End Sub)
+        Assert.True(stayed)
         ' A hard error for any district but 02.
         SetLimitInDialog(df, "02", "02", DataEntryManager.DataEntryEditEnforcementType.HardError)
         Session.Ui(Sub()

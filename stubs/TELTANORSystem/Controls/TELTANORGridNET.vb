@@ -266,6 +266,13 @@ Namespace TELTANORSystem.GUI.Controls
                 cell.Value = _keepValue
                 Exit Sub
             End If
+            ' Mono's commit of a list cell with text values stores the chosen item's text (again when
+            ' a handler ends the edit during the commit): it is set to the item's ValueMember value.
+            Dim list As DataGridViewComboBoxCell = TryCast(cell, DataGridViewComboBoxCell)
+            If list IsNot Nothing AndAlso TypeOf list.DataSource Is DataTable AndAlso Not String.IsNullOrEmpty(list.DisplayMember) AndAlso list.Value IsNot Nothing AndAlso ItemHolding(list, list.Value) Is Nothing Then
+                Dim shown As DataRowView = CType(list.DataSource, DataTable).DefaultView.Cast(Of DataRowView)().FirstOrDefault(Function(r) Equals(r(list.DisplayMember), list.Value))
+                If shown IsNot Nothing Then list.Value = shown(list.ValueMember) : Exit Sub
+            End If
             If cell IsNot Nothing AndAlso cell.IsInEditMode AndAlso Equals(cell.Value, _editStart) Then Exit Sub
             MyBase.OnCellValueChanged(e)
             RaiseEvent Dirty("CellValueChanged")
