@@ -117,8 +117,8 @@ Public Class dlgFieldNavigationEditor
     Private Sub UpdateCurrFieldNavigationInfo()
         Try
             ' From here on the stored info is the clone object itself, not a copy of it. If
-            ' DisplayDialog got Nothing, the next line throws, the outer catch swallows it and
-            ' nothing is saved.
+            ' DisplayDialog got Nothing, the next line throws, the outer catch passes it on to the
+            ' caller and nothing is saved.
             Me.CurrFieldNavigationInfo = Me.CurrClonedFieldNavigationInfo
             ' The checkbox is copied only at save time. While editing, the clone's
             ' UseCustomHomeField keeps its old value.
@@ -141,6 +141,7 @@ Public Class dlgFieldNavigationEditor
             End Try
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -157,6 +158,7 @@ Public Class dlgFieldNavigationEditor
             ' store the current form into this local variable
             Me.CurrDataForm = df
             Me.CurrFieldNavigationInfo = info
+            Me.CurrDefaultFieldNavigationInfo = defaultInfo
             Me.CurrDataFormDescription = dataFormDescription
             ' create a clone or the original for work
             If (Not info Is Nothing) Then
@@ -190,11 +192,12 @@ Public Class dlgFieldNavigationEditor
         Try
             'save the changes and exit with (possibly) "OK" status
             Me.UpdateCurrFieldNavigationInfo()
-            ' The result is OK even if saving threw, because UpdateCurrFieldNavigationInfo catches
-            ' its own exceptions.
+            ' The result is set to OK only when saving did not throw; UpdateCurrFieldNavigationInfo
+            ' passes its errors on to this handler.
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
