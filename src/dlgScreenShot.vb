@@ -108,23 +108,29 @@ Public Class dlgScreenShot
 
         Try
             b = New Bitmap(w, t)
-            Dim g As Graphics = Graphics.FromImage(b)
+            Using g As Graphics = Graphics.FromImage(b)
 
-            ' The window DC covers the whole window, title bar included, so its size matches Width
-            ' and Height.
-            BMDC = GetWindowDC(h)
-            hDC = g.GetHdc
+                ' The window DC covers the whole window, title bar included, so its size matches Width
+                ' and Height.
+                BMDC = GetWindowDC(h)
+                hDC = g.GetHdc
+                Try
+                    BitBlt(hDC.ToInt32, 0, 0, w, t, BMDC, 0, 0, SRCCOPY)
+                Finally
+                    ' Each DC is released by the side that obtained it: Graphics for its own HDC,
+                    ' ReleaseDC for the window DC.
+                    g.ReleaseHdc(hDC)
 
-            BitBlt(hDC.ToInt32, 0, 0, w, t, BMDC, 0, 0, SRCCOPY)
-
-            ' Each DC is released by the side that obtained it: Graphics for its own HDC,
-            ' ReleaseDC for the window DC.
-            g.ReleaseHdc(hDC)
-
-            ReleaseDC(h, BMDC)
+                    ReleaseDC(h, BMDC)
+                End Try
+            End Using
         Catch ex As Exception
             ' Where the Windows DC calls are missing (not Windows), the form's area of the screen is copied.
-            If b IsNot Nothing Then Graphics.FromImage(b).CopyFromScreen(frm.Location, Point.Empty, b.Size)
+            If b IsNot Nothing Then
+                Using fallback As Graphics = Graphics.FromImage(b)
+                    fallback.CopyFromScreen(frm.Location, Point.Empty, b.Size)
+                End Using
+            End If
 
         End Try
 
