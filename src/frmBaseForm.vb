@@ -57,6 +57,7 @@ Public Class frmBaseForm
         ' clear dates because ranges were unreliable.
         modGlobal.ClearDates(Me)
         Me.Header = pHeader
+        Me._MyMode = mode
         Me.setUpStatusStrips()
         Me._CurrentEmployee = emp
         Me.HatchColor = System.Drawing.Color.SkyBlue
@@ -352,9 +353,11 @@ Public Class frmBaseForm
 
                 If formMode = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.DF_MODE_READONLY Then
                     'now disable all save and add buttons
-                    SetEnableComponent("tsmSaveClose", True)
-                    SetEnableComponent("tsbSaveClose", True)
-                    SetEnableComponent("tsbAdd", True)
+                    SetEnableComponent("tsmSave", False)
+                    SetEnableComponent("tsbSave", False)
+                    SetEnableComponent("tsmSaveClose", False)
+                    SetEnableComponent("tsbSaveClose", False)
+                    SetEnableComponent("tsbAdd", False)
 
                 End If
             End If
@@ -439,7 +442,9 @@ Public Class frmBaseForm
     End Sub
 
     Private Sub frmBaseForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        CloseRecord(Nothing)
+        If CloseRecord(Nothing) Then
+            e.Cancel = True
+        End If
     End Sub
     Private Sub PrintForm()
         TELTANORSystem.TELTANORNetBase.TELTANORFormPrinter.PrintForm(Me, True, True)
@@ -479,6 +484,11 @@ Public Class frmBaseForm
                     If TMI Is Nothing Then Exit Sub
                     TMI.Enabled = bEnable
                 Else
+                    Dim TSI As ToolStripItem = TryCast(_FormControlsDictionary(sName), ToolStripItem)
+                    If TSI IsNot Nothing Then
+                        TSI.Enabled = bEnable
+                        Exit Sub
+                    End If
                     Dim MC As Control = TryCast(_FormControlsDictionary(sName), Control)
                     If MC Is Nothing Then Exit Sub
                     MC.Enabled = bEnable
@@ -504,7 +514,7 @@ Public Class frmBaseForm
         sb.Append(",")
         sb.Append(Space(1))
         sb.Append(Trim(emp.FirstName))
-        If Trim(emp.MiddleInitial) Is Nothing = False Then
+        If Trim(emp.MiddleInitial) <> "" Then
             sb.Append(Space(1))
             sb.Append(Trim(emp.MiddleInitial))
         End If
@@ -710,6 +720,10 @@ Public Class frmBaseForm
                 Me.Enabled = True
                 Exit Sub
             End If
+        Else
+            'reenable your controls
+            Me.Enabled = True
+            Exit Sub
         End If
 
         If Me.Mode <> DATA_FORM_MODE.DF_MODE_READONLY AndAlso _IsDirty Then
@@ -912,6 +926,7 @@ Public Class frmBaseForm
         Me.Show()
     End Sub
     Public Overridable Sub ValidateData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ValidateData
+        RemoveHandler Me.FormClosed, AddressOf frmBaseForm_FormClosed
         AddHandler Me.FormClosed, AddressOf frmBaseForm_FormClosed
 
     End Sub
