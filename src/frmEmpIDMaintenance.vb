@@ -232,8 +232,8 @@ Public Class frmEmpIDMaintenance
 
         Dim validateReq As GlobalServerCalls.CheckDuplicateExtRefRequest = _
             New GlobalServerCalls.CheckDuplicateExtRefRequest(CurrentEmployee.District, CurrentEmployee.SSN, _extref, GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.Validate)
-        ' Any exception from this server call reaches btnAssignExtRef_Click. Its Catch is empty,
-        ' and its Finally still re-enables btnExtRef.
+        ' Any exception from this server call reaches btnAssignExtRef_Click. Its Catch shows an
+        ' error, and its Finally still re-enables btnExtRef.
         If Not GlobalServerCalls.CheckDuplicateExtRef(_MySocketProxy, validateReq).IsExtRefUsable Then
             ShowError(Me, EventArgs.Empty, "This ExtRef is already assigned to another employee")
             Return False
@@ -703,10 +703,11 @@ Public Class frmEmpIDMaintenance
             Exit Sub
         End If
 
-        ' The Assign button appears only when no ExtRef exists and the access is exactly
-        ' AssignOnly.
+        ' The Assign button appears only when no ExtRef exists and the access is AssignOnly or
+        ' AssignAndChange.
         btnExtRef.Visible = Not Employee.IsExtRefDefined(CurrentEmployee) AndAlso _
-                            USERSEC_EIDCTL.EXTREFAccess = UserSecurityManager.EIDAccess.AssignOnly
+                            (USERSEC_EIDCTL.EXTREFAccess = UserSecurityManager.EIDAccess.AssignOnly OrElse _
+                             USERSEC_EIDCTL.EXTREFAccess = UserSecurityManager.EIDAccess.AssignAndChange)
         Dim extRef As String = CurrentEmployee.ExternalRefNumber
         If Employee.IsExtRefDefined(CurrentEmployee) Then
             ' Pads the number to six digits. Val reads leading digits only, so "123" shows as
@@ -1208,7 +1209,7 @@ Public Class frmEmpIDMaintenance
                 ShowError(sender, e, "Unexpected error occurred in ExtRef assignment")
             End If
         Catch ex As Exception
-
+            ShowError(sender, e, "Unexpected error occurred in ExtRef assignment")
         Finally
             ' This runs on every exit, including the early Exit Sub after a failed validation, so
             ' btnExtRef is never left disabled by this handler.
@@ -1342,6 +1343,8 @@ Public Class frmEmpIDMaintenance
             Me.ShowRequestedEmployee(emp)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
+            DisplayStatus("Unable to load the requested employee")
             'It is possible that master files are still out-of-synch, 
             'Some DISTRICTS may have been marked INACTIVE and the display name in the WAREHOUSE data was determined to be not found.
         End Try
