@@ -336,7 +336,7 @@ Friend Class frmEmployeeSettings
 
     Private Function Validate16Colors() As Boolean
         'Purpose : make sure employee colors are distinct!
-        Dim ErrArray(_Employee16Colors.Length, 1) As Object
+        Dim ErrArray(_Employee16Colors.Length + 2, 1) As Object
         Dim iCount As Integer
         Dim HasError As Boolean = False
         Dim iMark As Integer = 0
@@ -402,11 +402,11 @@ Friend Class frmEmployeeSettings
         'repeat the test to ensure that the grid highlight colors are distinct
         If _GridHighlightBackColor = _GridHighlightForeColor Then
             Dim str As String = "RowColor"
-            If ErrArray(UBound(ErrArray) - 1, 1) IsNot Nothing AndAlso ErrArray(UBound(ErrArray) - 1, 1).ToString.Contains(str) Then
+            If ErrArray(UBound(ErrArray) - 2, 1) IsNot Nothing AndAlso ErrArray(UBound(ErrArray) - 2, 1).ToString.Contains(str) Then
                 'skip this entry, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(UBound(ErrArray) - 1, 1) = ErrArray(UBound(ErrArray) - 1, 1) & str & ", "
+                    ErrArray(UBound(ErrArray) - 2, 1) = ErrArray(UBound(ErrArray) - 2, 1) & str & ", "
                 End If
             End If
             str = "FontColor"
@@ -432,11 +432,11 @@ Friend Class frmEmployeeSettings
 
         If _EmpListTreeBackColor = _EmpListTreeForeColor Then
             Dim str As String = "Employee List Tree Background"
-            If ErrArray(UBound(ErrArray) - 1, 1) IsNot Nothing AndAlso ErrArray(UBound(ErrArray) - 1, 1).ToString.Contains(str) Then
+            If ErrArray(UBound(ErrArray) - 0, 1) IsNot Nothing AndAlso ErrArray(UBound(ErrArray) - 0, 1).ToString.Contains(str) Then
                 'skip this entry, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(UBound(ErrArray) - 1, 1) = ErrArray(UBound(ErrArray) - 1, 1) & str & ", "
+                    ErrArray(UBound(ErrArray) - 0, 1) = ErrArray(UBound(ErrArray) - 0, 1) & str & ", "
                 End If
             End If
             str = "Employee List Tree FontColor"
@@ -586,11 +586,11 @@ Friend Class frmEmployeeSettings
         Dim btnName As String
 
         If _EmpColorMode = ColorMode.WindowsColors Then
+            tmp = 0
             For Each clr In _EmployeeColors
-                If System.Array.IndexOf(_EmployeeColors, clr) > _MaxEmployees - 1 Then
-                    Exit For
-                End If
-                btnName = "btnEmp" & CStr(System.Array.IndexOf(_EmployeeColors, clr) + 1)
+                tmp = tmp + 1
+                If tmp > _MaxEmployees Then Exit For
+                btnName = "btnEmp" & CStr(tmp)
                 Me.GroupBox2.Controls.Item(btnName).BackColor = clr
             Next
 
@@ -602,11 +602,11 @@ Friend Class frmEmployeeSettings
                 Me.GroupBox2.Controls.Item(btnName).ForeColor = clr
             Next
         Else 'COLORMODE_16Colors
+            tmp = 0
             For Each clr In _Employee16Colors
-                If System.Array.IndexOf(_Employee16Colors, clr) > _MaxEmployees - 1 Then
-                    Exit For
-                End If
-                btnName = "btnEmp" & CStr(System.Array.IndexOf(_Employee16Colors, clr) + 1)
+                tmp = tmp + 1
+                If tmp > _MaxEmployees Then Exit For
+                btnName = "btnEmp" & CStr(tmp)
                 Me.GroupBox2.Controls.Item(btnName).BackColor = clr
             Next
 
@@ -1150,6 +1150,7 @@ Friend Class frmEmployeeSettings
                 ' Applicants are told apart by a bold italic name.
                 Dim sFont As Font = New Font(tsl.Font.Name, tsl.Font.Size, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
                 canvas.DrawString(sz1stLine, sFont, sbrushForeColor, xpos, (bounds.Height - szLine1.Height) / 2)
+                sFont.Dispose()
             Else
                 canvas.DrawString(sz1stLine, tsl.Font, sbrushForeColor, xpos, (bounds.Height - szLine1.Height) / 2)
             End If
@@ -1170,6 +1171,8 @@ Friend Class frmEmployeeSettings
 
             'last line
             canvas.DrawString(szComments, tsl.Font, sbrushForeColor, xpos, (bounds.Height - szLine2.Height) / 2)
+            sbrush.Dispose()
+            sbrushForeColor.Dispose()
 
         Catch ex As Exception
 
