@@ -232,7 +232,7 @@ Public Class frmMasterfileDataCache
                             Try
                                 ' "+" is the CLR separator for a nested type name. The type must
                                 ' have a public parameterless constructor, or the lookup fails and
-                                ' the exception is swallowed.
+                                ' the error is shown to the user.
                                 CallByName(Type.GetType("SELVEVEL.MasterfileDataCache+" & Member.Name).GetConstructor(Type.EmptyTypes).Invoke(New Object() {}), _
                                            "ClearMasterfiles", CallType.Method)
 
@@ -244,7 +244,9 @@ Public Class frmMasterfileDataCache
                                 LoadData()
                                 Exit Sub
                             Catch ex As Exception
-
+                                MessageBox.Show("Unable to reload " & FileName & ": " & ex.Message, _ScreenTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                LoadData()
+                                Exit Sub
                             End Try
                         End If
                     End If
