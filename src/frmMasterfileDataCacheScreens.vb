@@ -162,6 +162,7 @@ Public Class frmMasterfileDataCacheScreens
             grdMain.OutputGrid()
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Grid Output", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             ' Resetting the cursor in Finally keeps the busy check above from blocking every later
@@ -181,6 +182,7 @@ Public Class frmMasterfileDataCacheScreens
             TELTANORFormPrinter.PrintForm(Me, True, True)
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Print this Form", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Me.Cursor = Cursors.Default
