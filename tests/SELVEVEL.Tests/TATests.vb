@@ -279,6 +279,18 @@ Public Class TATests
             Assert.Equal(1, shown.Count)
             Assert.Contains("SeqNo: 1 " & c(5), shown(0))
         Next
+        ' Closing with Yes to saving, where the save is refused, keeps the screen and its edits.
+        Answer(Sub()
+                   f.grdMain("AR1", 0).Value = "ZZ"
+                   f.grdMain("Hours1", 0).Value = "2"
+                   f.Close()
+               End Sub, DialogResult.Yes)
+        Session.Ui(Sub()
+                       Assert.False(f.IsDisposed)
+                       Assert.Equal("ZZ", f.grdMain("AR1", 0).Value)
+                       f.grdMain("AR1", 0).Value = ""
+                       f.grdMain("Hours1", 0).Value = ""
+                   End Sub)
         Answer(Sub() f.Close(), DialogResult.No)
     End Sub
 
