@@ -64,9 +64,10 @@ Public Class frmPTA014Add
 
     Private Sub btnLookupEmp_Click(sender As System.Object, e As System.EventArgs) Handles btnLookupEmp.Click
 
-        _CurrEmp = Employee.GetEmployeeByID(Me, e)
+        Dim foundEmp As Employee = Employee.GetEmployeeByID(Me, e)
 
-        If Not _CurrEmp Is Nothing Then
+        If Not foundEmp Is Nothing Then
+            _CurrEmp = foundEmp
             ' Writing back ExternalRefNumber keeps the text equal to the held employee, so the
             ' Enter and Validated checks see it as unchanged.
             txtID.Text = _CurrEmp.ExternalRefNumber
@@ -98,8 +99,9 @@ Public Class frmPTA014Add
         ' Leaving the field re-runs the button's lookup only if an employee is already held and
         ' the ID was edited. With nothing held, only Enter resolves a typed ID.
         If Not _CurrEmp Is Nothing AndAlso txtID.Text <> _CurrEmp.ExternalRefNumber Then
-            _CurrEmp = Employee.GetEmployeeByID(Me, e)
-            If Not _CurrEmp Is Nothing Then
+            Dim foundEmp As Employee = Employee.GetEmployeeByID(Me, e)
+            If Not foundEmp Is Nothing Then
+                _CurrEmp = foundEmp
                 txtID.Text = _CurrEmp.ExternalRefNumber
                 lblEmployeeName.Text = Employee.getDisplayedName(_CurrEmp)
                 lblLG.Text = "LG: " & _CurrEmp.LeaveGroup
@@ -264,7 +266,7 @@ Public Class frmPTA014Add
             DisplayMsg("A valid employee must be entered")
             Return False
         End If
-        If _CurrEmp Is Nothing Then
+        If _CurrEmp Is Nothing OrElse txtID.Text <> _CurrEmp.ExternalRefNumber Then
             DisplayMsg("A valid employee must be entered")
             Return False
         End If

@@ -315,6 +315,11 @@ Public Class TATests
                                                                          messages.Add(Msg(a))
                                                                          PressEnter(a, a.txtID, "104")
                                                                          messages.Add(a.lblLG.Text)
+                                                                         ' An ID typed over the found one, and not looked up, is not saved as him.
+                                                                         a.txtID.Text = "105"
+                                                                         a.tsbSave.PerformClick()
+                                                                         messages.Add(Msg(a))
+                                                                         PressEnter(a, a.txtID, "104")
                                                                          a.tsbSave.PerformClick()
                                                                      End Sub
                                                   t.Start()
@@ -328,7 +333,7 @@ Public Class TATests
                                                   f.Close()
                                               End Sub)
         Assert.Empty(shown)
-        Assert.Equal({"A valid employee must be entered", "EMPLOYEE IS ALREADY ON FORM 262003", "LG: 02"}, messages)
+        Assert.Equal({"A valid employee must be entered", "EMPLOYEE IS ALREADY ON FORM 262003", "LG: 02", "A valid employee must be entered"}, messages)
     End Sub
 #End Region
 
