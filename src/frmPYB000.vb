@@ -221,7 +221,7 @@ Public Class frmPYB000
 
                     If EntryPoint.dctMFieldMaster.ContainsKey(EntryPoint.CurrentDistRecord.AcFieldId(i).Trim) Then
 
-                        Dim FieldMaster As M_FIELD_MASTER = CType(EntryPoint.dctMFieldMaster(EntryPoint.CurrentDistRecord.AcFieldId(i)), M_FIELD_MASTER)
+                        Dim FieldMaster As M_FIELD_MASTER = CType(EntryPoint.dctMFieldMaster(EntryPoint.CurrentDistRecord.AcFieldId(i).Trim), M_FIELD_MASTER)
 
                         Description = Description & " - " & FieldMaster.FieldName
                     End If
@@ -345,6 +345,7 @@ Public Class frmPYB000
                 Select Case tabctrlMaintenance.SelectedTab.Name
                     Case "tbPrograms"
                         If _Mode <> "2" Then _Mode = "1"
+                        _booSaveSuccessful = False
                         SaveData(EntryPoint._MySocketProxy)
                         If Not _booSaveSuccessful Then Return
                 End Select
@@ -659,8 +660,8 @@ Public Class frmPYB000
                 Select Case CInt(MH.strOption)
                     Case 21
                         ' Status 1 and 2 keep the wait loop going. Status 3 marks success and 4
-                        ' marks failure; both detach the handlers so a later save does not receive
-                        ' this reply again.
+                        ' or any other status marks failure; these detach the handlers so a later
+                        ' save does not receive this reply again.
                         Select Case CInt(MH.strStatus)
                             Case 1
                                 _IsProcessing = True
@@ -672,6 +673,9 @@ Public Class frmPYB000
                                 remDatabaseEventHandles()
                                 _IsProcessing = False
                             Case 4
+                                remDatabaseEventHandles()
+                                _IsProcessing = False
+                            Case Else
                                 remDatabaseEventHandles()
                                 _IsProcessing = False
                         End Select
@@ -803,6 +807,7 @@ Public Class frmPYB000
                 If _Mode <> "2" Then
                     _Mode = "1"
                 End If
+                _booSaveSuccessful = False
                 SaveData(EntryPoint._MySocketProxy)
                 If Not _booSaveSuccessful Then
                     Me.Enabled = True
@@ -1241,6 +1246,7 @@ Public Class frmPYB000
                     If _Mode <> "2" Then
                         _Mode = "1"
                     End If
+                    _booSaveSuccessful = False
                     SaveData(EntryPoint._MySocketProxy)
                     If Not _booSaveSuccessful Then
                         Me.Enabled = True

@@ -183,6 +183,13 @@ Public Class PYBTests
                               Dim f As frmPYB000 = OpenFromMenu(Of frmPYB000)("Payroll Batching Definitions")
                               f.qgrdTransactionCode.CurrentCell = f.qgrdTransactionCode("Code", RowOf(f.qgrdTransactionCode, "Code", "SUB1"))
                               f.tabctrlMaintenance.SelectedIndex = 1
+                              ' After a save, a close whose save the checks refuse keeps the screen open.
+                              f.tlStrpBttnSave.PerformClick()
+                              Dim rate As String = f.txtRegularRate.Text
+                              f.txtRegularRate.Text = "10000"
+                              f.tlStrpBttnClose.PerformClick()
+                              Assert.False(f.IsDisposed)
+                              f.txtRegularRate.Text = rate
 
                               Run(f, "LaunchAccountLookup")
                               Dim lookup As Form = Application.OpenForms.Cast(Of Form)().Last(Function(w) w.Text.StartsWith("Account Lookup"))
