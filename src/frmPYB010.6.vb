@@ -79,6 +79,8 @@ Partial Public Class frmPYB010
 
     Private Sub mnuActionReleaseAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuActionReleaseAll.Click
 
+        ' Release All needs a current batch row: UpdatePayBatch and the reload both read its PbcNo.
+        If qgrdBatches.RowIndex < 0 Then Exit Sub
         ' Releases every batch in one call rather than only the selected row.
         UpdatePayBatch(_MySocketProxy, _strGlobalReleaseLiteral, qgrdBatches.RowIndex)
         ' The grid is reloaded and the message shown only when the save flag is set.
