@@ -352,9 +352,8 @@ Public Class frmRecentlyAddedEmployees
 							 "TELTANOR/OASIS")
 		Catch ex1 As Exception
 			Try
-				currentDISTRICT = CType(_DistrictsDictionary(UserDiNo), DISTRICT)
 				CoreRoutines.SetupFormCaption(Me, currentText, _
-								currentDISTRICT.Name & " - " & UserDiName, _
+								UserDiNo & " - " & UserDiName, _
 								"TELTANOR/OASIS")
 			Catch ex2 As Exception
 				CoreRoutines.SetupFormCaption(Me, currentText, _
