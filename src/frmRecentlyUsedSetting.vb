@@ -11,7 +11,8 @@ Public Class frmRecentlyUsedSetting
             Exit Sub
         End If
 
-        If Not IsNumeric(Trim(txtNoOfEntries.Text)) Then
+        Dim parsedEntries As Integer
+        If Not Integer.TryParse(Trim(txtNoOfEntries.Text), parsedEntries) Then
             MsgBox("Please enter a valid number", MsgBoxStyle.Critical, "Invalid entry")
             Exit Sub
         End If
@@ -68,8 +69,9 @@ Public Class frmRecentlyUsedSetting
 
             ' The lock message shows only when the default is on and cannot be turned off; the
             ' custom group is then locked too.
-            lblIgnoreMsg.Visible = chkUseDefault.Checked AndAlso Not chkUseDefault.Enabled
-            grpCustom.Enabled = Not lblIgnoreMsg.Visible
+            Dim locked As Boolean = chkUseDefault.Checked AndAlso Not chkUseDefault.Enabled
+            lblIgnoreMsg.Visible = locked
+            grpCustom.Enabled = Not locked
         Catch ex As Exception
 
         End Try
@@ -79,7 +81,7 @@ Public Class frmRecentlyUsedSetting
         Try
             Dim no As Integer = 0
 
-            ' Text IsNumeric accepts but TryParse rejects, such as "1.5", is saved as 0.
+            ' btnOK_Click accepts only text that TryParse reads as a whole number.
             Integer.TryParse(txtNoOfEntries.Text, no)
             modGlobal.SettingsNumberOfRecentlyViewedEmployees = no.ToString()
             ' Saved as "True" or "False", which Boolean.Parse reads back on load.
