@@ -891,6 +891,7 @@ Public Class frmPYB000
 
     Private Sub tlsbReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbReport.Click
         Try
+            If frmReport.Visible AndAlso frmReport.selTree <> "pyb005" Then frmReport.Close()
             frmReport.LoadSelection("pyb005")
         Catch ex As Exception
             MsgBox("problem setting up frmreport")

@@ -212,6 +212,7 @@ Partial Public Class frmPYB010
       Handles tlsbReport.Click
         Try
             ' code for doing the report
+            If frmReport.Visible AndAlso frmReport.selTree <> "pyb100" Then frmReport.Close()
             Call frmReport.LoadSelection("pyb100")
         Catch exc As Exception
             MsgBox("problem setting up frmreport")

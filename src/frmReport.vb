@@ -17,10 +17,11 @@ Public Class frmReport
     Private usersecPRD010 As String
     Private usersecPAYEIS As String
     ''' <summary>
-    ''' Must be set through LoadSelection before the form loads. Because it is shared, every open
-    ''' frmReport sees the latest value.
+    ''' Must be set through LoadSelection before the form loads. Each form copies it when it
+    ''' loads, so a later call does not change forms that are already open.
     ''' </summary>
     Public Shared selTree As String
+    Private formTree As String
     Private Shared FormLocationX As String
     Private Shared FormLocationY As String
     Private Shared FormWidth As String = "906"
@@ -170,7 +171,8 @@ Public Class frmReport
         tsddClear.Visible = False
 
         usersecPAYEIS = _SecuritySettings("PAYEIS").ToString
-        Select Case selTree
+        formTree = selTree
+        Select Case formTree
             Case "pyb005"
                 With PYB000
                     .Left = 40
@@ -298,11 +300,11 @@ Public Class frmReport
 
         ' Settings are keyed per job, for example "pta200LocX" and "pta200Width". The same keys
         ' are written in SaveSettings.
-        FormLocationX = SettingValue("GENERAL", (selTree & "LocX"), "0")
-        FormLocationY = SettingValue("GENERAL", (selTree & "LocY"), "0")
+        FormLocationX = SettingValue("GENERAL", (formTree & "LocX"), "0")
+        FormLocationY = SettingValue("GENERAL", (formTree & "LocY"), "0")
 
-        FormWidth = SettingValue("GENERAL", (selTree & "Width"), "906")
-        FormHeight = SettingValue("GENERAL", (selTree & "Height"), "788")
+        FormWidth = SettingValue("GENERAL", (formTree & "Width"), "906")
+        FormHeight = SettingValue("GENERAL", (formTree & "Height"), "788")
 
         ' CInt throws on a non-numeric stored value, and the window then falls back to the screen
         ' origin.
@@ -342,8 +344,8 @@ Public Class frmReport
     End Sub
     ''' <summary>
     ''' The wait cursor doubles as a reentrancy guard. A click while a submit is in progress returns
-    ''' at once. Exceptions from Submit are swallowed, and Finally always restores the default
-    ''' cursor.
+    ''' at once. Exceptions from Submit are shown in a message box, and Finally always restores
+    ''' the default cursor.
     ''' </summary>
     Private Sub tlStrpBttnSubmit_Click(sender As System.Object, e As System.EventArgs) Handles tlStrpBttnSubmit.Click, SubmitToolStripMenuItem.Click
         Try
@@ -356,6 +358,7 @@ Public Class frmReport
             End If
             Submit()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "QSSNETHRXLaunch")
 
         Finally
             Me.Cursor = Cursors.Default
@@ -377,7 +380,7 @@ Public Class frmReport
         ' being edited. That lets its Validating run before ValidateChildren and before Send reads
         ' the values.
         txtfocusdummy.Focus()
-        Select Case selTree
+        Select Case formTree
             Case "pyb005"
                 If ValidateChildren() = False Then
                     Exit Sub
@@ -474,7 +477,7 @@ Public Class frmReport
         ' arrives during SendCommand can then clear it, rather than having it set again
         ' afterwards.
         _IsSearching = True
-        ' These handlers are added on every submit. ProcessReport removes itself on status "03" or
+        ' These handlers are added on every submit. ProcessReport removes both on status "03" or
         ' "04", and HandleTimeout removes both.
         AddHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
@@ -728,6 +731,7 @@ Public Class frmReport
         Select Case MH.strStatus
             Case "03"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
                 Dim msg As String = ""
                 ' The message box blocks inside the reply callback until it is dismissed. Submit's
                 ' wait flags are only cleared after that.
@@ -747,6 +751,7 @@ Public Class frmReport
 
             Case "04"
                 RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessReport
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
                 MessageBox.Show(strInfo, "QSSNETHRXLaunch")
                 _IsProcessing = False
@@ -816,7 +821,7 @@ Public Class frmReport
     ''' Clear Tab from the toolbar and from both Clear menus all clear the active job's fields.
     ''' </summary>
     Private Sub tlStrpBttnClear_Click(sender As System.Object, e As System.EventArgs) Handles tlStrpBttnClear.Click, mnuClearTab.Click, tsbClearTab.Click
-        Select Case selTree
+        Select Case formTree
             Case "pyb005"
                 PYB000.ClearField()
             Case "pyb400"
@@ -847,7 +852,7 @@ Public Class frmReport
     ''' replaces the previous preset for that job.
     ''' </summary>
     Private Sub tlStrpBttnSave_Click(sender As System.Object, e As System.EventArgs) Handles tlStrpBttnSave.Click, SavePresetsToolStripMenuItem.Click
-        Select Case selTree
+        Select Case formTree
             Case "pyb005"
                 SavePYB000()
             Case "pyb400"
@@ -875,7 +880,7 @@ Public Class frmReport
             ValidateChildren()
             Preset.AddBulkTagValue("Title", .qtxtBxRepTitle3.Text, False)
             Preset.AddBulkTagValue("Year", .qtxtBxYr.Text, False)
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
     Public Sub SavePYB010()
@@ -904,7 +909,7 @@ Public Class frmReport
                 Next
             Next
 
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
 
@@ -946,7 +951,7 @@ Public Class frmReport
                 Next
             Next
 
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
 
@@ -977,7 +982,7 @@ Public Class frmReport
                 Preset.AddBulkTagValue("PS" & i.ToString, vals(i), False)
             Next
 
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
 
@@ -988,7 +993,7 @@ Public Class frmReport
             Preset.AddBulkTagValue("Site", .qcmbSite.SelectedValue.ToString, False)
             Preset.AddBulkTagValue("Title", .txtReportTitle.Text, False)
             Preset.AddBulkTagValue("Type", .qcmbTransactionType.SelectedValue.ToString, False)
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
 
@@ -1001,7 +1006,7 @@ Public Class frmReport
             Preset.AddBulkTagValue("Title", .txtReportTitle.Text, False)
             Preset.AddBulkTagValue("Option", .qcmbReportOptions.SelectedValue.ToString, False)
 
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
     Public Sub SavePTA910()
@@ -1009,7 +1014,7 @@ Public Class frmReport
             ValidateChildren()
             Preset.AddBulkTagValue("From", .qtxtFrom.Text, False)
             Preset.AddBulkTagValue("To", .qtxtTo.Text, False)
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
 
@@ -1026,7 +1031,7 @@ Public Class frmReport
             Preset.AddBulkTagValue("W4SDP", .qchkUseW4.Checked.ToString, False)
 
 
-            Preset.SaveBulkTags(PresetSystem, selTree.ToUpper, "00", "0001")
+            Preset.SaveBulkTags(PresetSystem, formTree.ToUpper, "00", "0001")
         End With
     End Sub
     ''' <summary>
@@ -1133,7 +1138,7 @@ Public Class frmReport
     Private Sub tlStrpBttnRetrieve_Click(sender As System.Object, e As System.EventArgs) Handles tlStrpBttnRetrieve.Click, RetrievePresetsToolStripMenuItem.Click
         Try
 
-            Select Case selTree
+            Select Case formTree
                 Case "pyb005"
                     RetrievePYB000()
                 Case "pyb400"
@@ -1160,7 +1165,7 @@ Public Class frmReport
     Public Sub RetrievePYB000()
         With PYB000
 
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBxRepTitle3.Text = Preset.BulkTagsValue("Title", "")
                 .qtxtBxYr.Text = Preset.BulkTagsValue("Year", "")
             End If
@@ -1170,7 +1175,7 @@ Public Class frmReport
     Public Sub RetrievePYB400()
         With PYB400
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBxRpTitle.Text = Preset.BulkTagsValue("Title", "")
                 .txtFiscalYear.Text = Preset.BulkTagsValue("Year", "")
                 .qcmbLoadOption.SelectedValue = Preset.BulkTagsValue("Load", "")
@@ -1186,7 +1191,7 @@ Public Class frmReport
     Public Sub RetrievePYB010()
         With PYB010
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBxRepTitle3.Text = Preset.BulkTagsValue("Title", "")
                 .qtxtBxYr.Text = Preset.BulkTagsValue("Year", "")
                 .qcmbMode.SelectedValue = Preset.BulkTagsValue("Select", "")
@@ -1212,7 +1217,7 @@ Public Class frmReport
     Public Sub RetrievePYB200()
         With PYB200
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBxRepTitle3.Text = Preset.BulkTagsValue("Title", "")
                 .qtxtBxYr.Text = Preset.BulkTagsValue("Year", "")
                 .qcmbSort.SelectedValue = Preset.BulkTagsValue("Sort", "")
@@ -1251,7 +1256,7 @@ Public Class frmReport
     Public Sub RetrievePTA200()
         With PTA200
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBatch.Text = Preset.BulkTagsValue("Batch", "")
                 .qcmbSite.SelectedValue = Preset.BulkTagsValue("Site", "")
                 .qdateStart.Value = CDate(Preset.BulkTagsValue("Start", ""))
@@ -1282,7 +1287,7 @@ Public Class frmReport
     Public Sub RetrievePTA210()
         With PTA210
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBatch.Text = Preset.BulkTagsValue("Batch", "")
                 .qcmbSite.SelectedValue = Preset.BulkTagsValue("Site", "")
                 .txtReportTitle.Text = Preset.BulkTagsValue("Title", "")
@@ -1296,7 +1301,7 @@ Public Class frmReport
             ' Each failing assignment is skipped and the remaining fields still load.
             On Error Resume Next
             'load date for previous preset
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtBatch.Text = Preset.BulkTagsValue("Batch", "")
                 .txtFY.Text = Preset.BulkTagsValue("FY", "")
                 .txtReportTitle.Text = Preset.BulkTagsValue("Title", "")
@@ -1306,7 +1311,7 @@ Public Class frmReport
     End Sub
     Public Sub RetrievePTA910()
         With PTA910
-            If Preset.GetBulkTags(PresetSystem, selTree.ToUpper, "00", "0001") Then
+            If Preset.GetBulkTags(PresetSystem, formTree.ToUpper, "00", "0001") Then
                 .qtxtFrom.Text = Preset.BulkTagsValue("From", "")
                 .qtxtTo.Text = Preset.BulkTagsValue("To", "")
             End If
@@ -1365,7 +1370,7 @@ Public Class frmReport
     End Sub
 
     Private Sub ClearScreenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ClearScreenToolStripMenuItem.Click
-        Select Case selTree
+        Select Case formTree
             Case "pyb005"
                 PYB000.ClearField()
             Case "pyb400"
@@ -1454,11 +1459,11 @@ Public Class frmReport
             UpdateSettings()
         Else
 
-            AddSettingsUpdate("GENERAL", selTree & "LocX", Me.Location.X.ToString, selTree & "LocX", False)
-            AddSettingsUpdate("GENERAL", selTree & "LocY", Me.Location.Y.ToString, selTree & "LocY", False)
+            AddSettingsUpdate("GENERAL", formTree & "LocX", Me.Location.X.ToString, formTree & "LocX", False)
+            AddSettingsUpdate("GENERAL", formTree & "LocY", Me.Location.Y.ToString, formTree & "LocY", False)
 
-            AddSettingsUpdate("GENERAL", selTree & "Width", Me.Width.ToString, selTree & "Width", False)
-            AddSettingsUpdate("GENERAL", selTree & "Height", Me.Height.ToString, selTree & "Height", False)
+            AddSettingsUpdate("GENERAL", formTree & "Width", Me.Width.ToString, formTree & "Width", False)
+            AddSettingsUpdate("GENERAL", formTree & "Height", Me.Height.ToString, formTree & "Height", False)
             UpdateSettings()
 
         End If

@@ -173,6 +173,8 @@ Public Class ReportTests
                            OpenFromMenu("pyb005")
                            frm = OpenFromMenu("pta910")
                            TypeInto(frm, "qtxtFrom=100|qtxtTo=200")
+                           ' A request named while this window is open leaves the window's own request.
+                           frmReport.LoadSelection("pyb005")
                        End Sub)
             Assert.Contains(Submit(frm), Function(t) t.Contains("Job Submission Successful"))
             Assert.Equal("PTA910ST", QueuedJobs().Last().Substring(42, 8).Trim())
