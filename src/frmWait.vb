@@ -37,8 +37,8 @@ Public Class frmWait
     Private Sub frmWait_FormClosing(ByVal sender As Object, _
                                     ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Visible = False
-        ' Closing is cancelled and the form only hidden, so the same instance can be shown again.
-        e.Cancel = True
+        ' A user close is cancelled and the form only hidden, so the same instance can be shown again.
+        e.Cancel = (e.CloseReason = System.Windows.Forms.CloseReason.UserClosing)
     End Sub
 
     Private Sub frmWait_Paint(ByVal sender As Object, _
