@@ -310,6 +310,7 @@ Partial Friend Module modGlobal
 		Static allMenuItems As ArrayList = New ArrayList
 		If reset Then allMenuItems = New ArrayList
 		For Each msi As ToolStripItem In theMenuStrip.Items
+			If Not TypeOf msi Is ToolStripMenuItem Then Continue For
 			allMenuItems.AddRange(GetAllMenuItemsOnToolStripItem(msi, True))
 		Next
 		Return allMenuItems
