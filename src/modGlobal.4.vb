@@ -126,7 +126,7 @@ Partial Module modGlobal
         ' Every buffer except the last is assumed to be as long as the first. For example, 3
         ' buffers of 100, 100 and 40 chars with RecordLen 20 give 100*2+40 = 240, so the array
         ' gets 12 slots.
-        TotalRbits = CInt((RecordBuffers(0).Length * (RecordBuffers.Length - 1)) + RecordBuffers(RecordBuffers.Length - 1).Length)
+        TotalRbits = CInt((RecordBuffers(0).Length * (RecordBuffers.Length - 1)) + If(RecordBuffers(RecordBuffers.Length - 1) Is Nothing, 0, RecordBuffers(RecordBuffers.Length - 1).Length))
         ' Integer division drops any trailing partial record. Slots stay Nothing when blank
         ' buffers are skipped, so callers must allow Nothing entries at the end.
         ReDim S2C(TotalRbits \ RecordLen - 1)
@@ -135,7 +135,7 @@ Partial Module modGlobal
             ' Mid is 1-based, so each buffer starts at position 1, not 0.
             pos = 1
             Dim j As Int32
-            For j = 0 To (RecordBuffers(i).Length \ RecordLen - 1)
+            For j = 0 To (If(RecordBuffers(i) Is Nothing, 0, RecordBuffers(i).Length) \ RecordLen - 1)
                 If RecordBuffers(i) Is Nothing OrElse RecordBuffers(i).Trim = "" Then
                 Else
                     TotRecs = TotRecs + 1
@@ -213,7 +213,7 @@ Partial Module modGlobal
                 Return GENDERINFO.MALE
             Case "F", "FEMALE"
                 Return GENDERINFO.FEMALE
-            Case "X"
+            Case "X", "U"
                 Return GENDERINFO.UNSPECIFIED
             Case "N"
                 Return GENDERINFO.NONBINARY
@@ -560,14 +560,16 @@ Partial Module modGlobal
         nextDrawLoc = nextDrawLoc + ownerStatusSize.Width + 5
 
         e.Graphics.DrawString(keyComments, tsl.Font, txtBrush, nextDrawLoc, (rect.Height - empInfoSize.Height) / 2)
+        bgBrush.Dispose()
+        txtBrush.Dispose()
     End Sub
 
     Public Sub PaintMessagePanelOld2(sender As Object, e As PaintEventArgs, emp As Employee, hatchColor As Color, mode As DATA_FORM_MODE, ByRef tsl As ToolStripStatusLabel)
         If (emp Is Nothing OrElse tsl Is Nothing) Then Exit Sub
+        Dim bgBrush As SolidBrush = Nothing
+        Dim txtBrush As SolidBrush = Nothing
         Try
-            Dim bgBrush As SolidBrush = Nothing
             Dim fgColor As Color
-            Dim txtBrush As SolidBrush
             Dim empName As String
             Dim empInfo As StringBuilder
             Dim rect As Rectangle
@@ -675,6 +677,9 @@ Partial Module modGlobal
                 Application.DoEvents()
             End If
         Catch ex As Exception
+        Finally
+            If bgBrush IsNot Nothing Then bgBrush.Dispose()
+            If txtBrush IsNot Nothing Then txtBrush.Dispose()
         End Try
 
     End Sub
