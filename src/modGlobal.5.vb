@@ -43,17 +43,18 @@ Partial Module modGlobal
         End If
 
         ' Any exception ends painting silently. Whatever was already drawn stays on the label.
+        Dim hatchBrush As SolidBrush = Nothing
+        Dim textBrush As SolidBrush = Nothing
         Try
 
             'Deal with hatch colors return a new brush
-            Dim hatchBrush As SolidBrush = Nothing
             hatchBrush = New SolidBrush(hatchColor)
 
             'Get the appropriate foreColor for the hatchColor that we have
             Dim foreColor As Color = EmployeeLoader.GetForeColorForHatchColor(hatchColor)
 
             'Get a brush for the useable text.
-            Dim textBrush As New SolidBrush(foreColor)
+            textBrush = New SolidBrush(foreColor)
 
             'Get a Graphics object from the Event Argument
             Dim gr As Graphics = e.Graphics
@@ -216,7 +217,7 @@ Partial Module modGlobal
             ' each other out of phase. The first paint of a label stores True, so its termination
             ' text starts out visible. Each later paint flips that label's stored phase. The
             ' dictionary and isBlink are Static, so they live for the whole session and are shared
-            ' by every call. Entries are never removed here.
+            ' by every call. An entry is removed when its label is disposed.
             With dic_StripItIn_BlinkState
                 If .ContainsKey(tsl) Then
                     isBlink = .Item(tsl)
@@ -241,6 +242,7 @@ Partial Module modGlobal
                 Else
                     isBlink = True
                     .Add(tsl, isBlink)
+                    AddHandler tsl.Disposed, Sub(s As Object, a As EventArgs) dic_StripItIn_BlinkState.Remove(DirectCast(s, System.Windows.Forms.ToolStripStatusLabel))
                 End If
             End With
 
@@ -274,8 +276,9 @@ Partial Module modGlobal
             'Print text
             If applicantChk Then
                 ' Applicants are marked by a bold italic name. The font is created on every paint.
-                Dim fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
-                gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+                Using fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
+                    gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+                End Using
             Else
                 gr.DrawString(normTextString, tsl.Font, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
             End If
@@ -295,6 +298,9 @@ Partial Module modGlobal
 
         Catch ex As Exception
 
+        Finally
+            If textBrush IsNot Nothing Then textBrush.Dispose()
+            If hatchBrush IsNot Nothing Then hatchBrush.Dispose()
         End Try
 
     End Sub
@@ -439,8 +445,9 @@ Partial Module modGlobal
 
         'Print text
         If emp.IsApplicant Then
-            Dim fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
-            gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+            Using fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
+                gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+            End Using
         Else
             gr.DrawString(normTextString, tsl.Font, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
         End If
@@ -454,6 +461,9 @@ Partial Module modGlobal
         seird = seird + szxT.Width + 5
 
         gr.DrawString(keyCmts, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
+
+        textBrush.Dispose()
+        hatchBrush.Dispose()
 
     End Sub
 
