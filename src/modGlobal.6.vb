@@ -487,7 +487,7 @@ Partial Module modGlobal
             Dim incr As Integer = 20
             ' A DataSource that is not a DataTable throws here and nothing is resized.
             Dim dt As DataTable = CType(qdd.DataSource, DataTable)
-            Dim w As Integer = GetLongestItem(qdd, dt, ColumnName) + incr
+            Dim w As Integer = GetLongestItem(qdd, dt, ColumnName, ColumnIndex) + incr
             With qdd
                 If w > 0 AndAlso w > .Width Then
                     .DropDownWidth = w
@@ -505,7 +505,7 @@ Partial Module modGlobal
     Friend Function GetLongestItem(ByVal qdd As TELTANORSystem.GUI.Controls.TELTANORComboBox) As Integer
         ' Widths are measured in pixels in the control's own font. CInt rounds the final Single to
         ' even at halves, so 99.5 becomes 100 and 100.5 also becomes 100.
-        Dim g As Graphics = qdd.CreateGraphics()
+        Using g As Graphics = qdd.CreateGraphics()
         Dim strInput As String
         Dim sz As SizeF
         Dim LongestWidth As Single
@@ -521,12 +521,13 @@ Partial Module modGlobal
         End With
 
         Return CInt(LongestWidth)
+        End Using
     End Function
 
     'gets the dropped-down combo control items with the longest width (in pixels)
     'in other words we want to know what is the width of the longest item in the dropped list
     Friend Function GetLongestItem(ByVal cbo As ComboBox) As Integer
-        Dim g As Graphics = cbo.CreateGraphics()
+        Using g As Graphics = cbo.CreateGraphics()
         Dim strInput As String
         Dim sz As SizeF
         Dim LongestWidth As Single
@@ -542,6 +543,7 @@ Partial Module modGlobal
         End With
 
         Return CInt(LongestWidth)
+        End Using
     End Function
 
     'gets the dropped-down combo control items with the longest width (in pixels)
@@ -566,7 +568,7 @@ Partial Module modGlobal
 
             End If
 
-            Dim g As Graphics = qdd.CreateGraphics()
+            Using g As Graphics = qdd.CreateGraphics()
             Dim sz As SizeF
             Dim bar As String
             'we can change the font by changing the font style, font size
@@ -583,6 +585,7 @@ Partial Module modGlobal
                     End If
                 Next
             End With
+            End Using
 
         Catch ex As Exception
             Return 0
@@ -607,7 +610,9 @@ Partial Module modGlobal
                 ' margins are not added.
                 nLength = .MaxLength
                 strCompute = New String(ch, nLength)
-                nWidth = CInt(Math.Ceiling(.CreateGraphics.MeasureString(strCompute, .Font).Width))
+                Using g As Graphics = .CreateGraphics()
+                    nWidth = CInt(Math.Ceiling(g.MeasureString(strCompute, .Font).Width))
+                End Using
                 .Width = nWidth
             End With
         Catch ex As Exception
@@ -640,7 +645,9 @@ Partial Module modGlobal
 
                 nLength = .MaxLength
                 strCompute = New String(ch, nLength)
-                nWidth = CInt(Math.Ceiling(.CreateGraphics.MeasureString(strCompute, .Font).Width))
+                Using g As Graphics = .CreateGraphics()
+                    nWidth = CInt(Math.Ceiling(g.MeasureString(strCompute, .Font).Width))
+                End Using
                 .Width = nWidth
             End With
         Catch ex As Exception
