@@ -190,13 +190,13 @@ Partial Module modGlobal
                 For i1 = 0 To ds.Tables(i0).Rows.Count - 1
                     ' A Proposed version exists only while a row is mid-edit; EndEdit moves those
                     ' values into Current so a DataAdapter update sees the row as modified. Any
-                    ' exception is swallowed and the rest of the rows are skipped.
+                    ' exception is passed on to the caller.
                     If ds.Tables(i0).Rows(i1).HasVersion(DataRowVersion.Proposed) Then _
                     ds.Tables(i0).Rows(i1).EndEdit()
                 Next
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -207,7 +207,7 @@ Partial Module modGlobal
             If dt Is Nothing Then Exit Sub
             Dim i1 As Integer
             For i1 = 0 To dt.Rows.Count - 1
-                ' Same rule as the DataSet version: only rows still in edit are ended, and errors
+                ' As in the DataSet version, only rows still in edit are ended; here errors
                 ' are swallowed.
                 If dt.Rows(i1).HasVersion(DataRowVersion.Proposed) Then _
                 dt.Rows(i1).EndEdit()
@@ -561,7 +561,7 @@ Partial Module modGlobal
                 CType(c, TELTANORCheckBox).Checked = False
             End If
             ' ElseIf keeps an account control from also being reset as a combo box.
-            If TypeOf c Is TELTANORAccountClassEditingControl Then
+            If TypeOf c Is TELTANORAccountClass Then
                 CType(c, TELTANORAccountClass).ClipText = EntryPoint.strDefaultAcct
             ElseIf TypeOf c Is TELTANORComboBox Then
                 CType(c, TELTANORComboBox).SelectedIndex = 0
