@@ -160,7 +160,7 @@ Module modValidations
     Friend Function StatusBarGetOption(ByRef sbrStatusBar As ToolStripStatusLabel) As String
         StatusBarGetOption = ""
         Dim iOption As Integer
-        iOption = CInt(sbrStatusBar.Tag)
+        Integer.TryParse(CStr(sbrStatusBar.Tag), iOption)
         With sbrStatusBar
             ' Only trailing spaces are trimmed, so a Text of all spaces counts as blank and Tag is
             ' returned.
@@ -219,7 +219,6 @@ Module modValidations
                 ValidateAccount = False
             End If
         End If
-        ValidateAccount = True
     End Function
 
     ''' <summary>
