@@ -118,8 +118,8 @@ Public Class ucBargainingUnit
     End Sub
 
     ''' <summary>
-    ''' Returns one entry per visible box. Money entries are reformatted; every other type is made a
-    ''' fixed CurrCodeDef.Length, filled with spaces.
+    ''' Returns one entry per visible box. Money entries are reformatted; when padvalues is True every
+    ''' other type is made a fixed CurrCodeDef.Length, filled with spaces, otherwise returned as typed.
     ''' </summary>
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
         On Error Resume Next
@@ -130,8 +130,10 @@ Public Class ucBargainingUnit
                 Dim c As TELTANORTextBox = CType(Controls(Name), TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Money Then
                     values(x - 1) = modGlobal.FormatNumericTextBox(c)
-                Else
+                ElseIf padvalues Then
                     values(x - 1) = CoreRoutines.GetFixedLengthString(c.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values(x - 1) = c.Text
                 End If
             End If
         Next
@@ -161,12 +163,13 @@ Public Class ucBargainingUnit
     Private WithEvents _SelectorForm As frmMasterFileSelect
 
     ''' <summary>
-    ''' Picked codes fill boxes in order from qtbCode1. Boxes past s.Length keep their old text, and
+    ''' Picked codes fill boxes in order from qtbCode1. Boxes past s.Length are emptied, and
     ''' picks past the tenth are dropped.
     ''' </summary>
     Private Sub _SelectorForm_ReturnData(s() As String) Handles _SelectorForm.ReturnData
         On Error Resume Next
         If (s Is Nothing) Then Return
+        ClearField()
         For x = 0 To s.Length - 1
             Dim Name As String = "qtbCode" & (x + 1).ToString()
             If (Controls.ContainsKey(Name)) Then
@@ -317,6 +320,7 @@ Public Class ucBargainingUnit
                                                                               CType(CurrSortMode, frmMasterFileSelect.SortMode),
                                                                               "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -328,7 +332,10 @@ Public Class ucBargainingUnit
     ''' </summary>
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
-            Dim pxperin As Single = CreateGraphics().DpiX
+            Dim pxperin As Single
+            Using g = CreateGraphics()
+                pxperin = g.DpiX
+            End Using
             Dim large As Boolean = (pxperin >= 120)
             Dim sizeratio As Double = 1
             Dim heightratio As Double = 1
