@@ -363,6 +363,7 @@ Public Class ucControlGroup
                                          "ComboCode", "ComboName", _
                                          "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
@@ -377,7 +378,9 @@ Public Class ucControlGroup
 
             ' At 120 DPI or more (125% scaling and up), box widths grow by 1.25, the control by
             ' 1.5 and the left edge moves 40 pixels right. Below that every factor stays 1.
-            KeepAspectRatio = Me.CreateGraphics.DpiX >= 120
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                KeepAspectRatio = g.DpiX >= 120
+            End Using
             If KeepAspectRatio Then
                 factor = 1.5
                 factorlabel = 1.25
