@@ -331,6 +331,7 @@ Public Class ucEthnicCode
 
             Me._SelectorForm = New frmMasterFileSelect("useevents", "ethniccode", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             Me._SelectorForm.ShowDialog()
+            Me._SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
@@ -345,7 +346,10 @@ Public Class ucEthnicCode
             With Me
                 ' At 120 DPI or more the control widens by 1.5, boxes widen by 1.25 (28 becomes
                 ' 35) and the first box moves 40 further right, so firX becomes 157.
-                Dim hi As Boolean = .CreateGraphics.DpiX >= 120
+                Dim hi As Boolean
+                Using g As Graphics = .CreateGraphics
+                    hi = g.DpiX >= 120
+                End Using
                 Dim origsize As Drawing.Size = New Drawing.Size(479, 26)
                 Dim rangesize As Drawing.Size = New Drawing.Size(524, 26)
                 Dim pWidth As Double = 1
