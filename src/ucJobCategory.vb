@@ -369,6 +369,7 @@ Public Class ucJobCategory
 
             ' The dialog is modal. ReturnData fills the boxes before this call returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
@@ -379,7 +380,10 @@ Public Class ucJobCategory
 
             ' 120 DPI is 125% of the 96 DPI base. Any higher setting also uses the 1.5 and 1.25
             ' factors.
-            Dim bScaling125 As Boolean = (Me.CreateGraphics.DpiX >= 120)
+            Dim bScaling125 As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                bScaling125 = (g.DpiX >= 120)
+            End Using
             Dim dXScale As Double = 1D
             Dim dYScale As Double = 1D
             Dim iAdditionalRangeLabelOffset As Integer = 0
