@@ -347,6 +347,7 @@ Public Class ucLeaveGroups
             _SelectorForm = New frmMasterFileSelect("useevents", "leavegrp", CurrDataTable, False, CurrSortMode _
                                                        , "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
@@ -362,7 +363,10 @@ Public Class ucLeaveGroups
     ''' </summary>
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
-            Dim gm As Boolean = (CreateGraphics.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
+            Dim gm As Boolean
+            Using g As Graphics = CreateGraphics()
+                gm = (g.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
+            End Using
             Dim widthMultiplier, heightMultiplier As Double
             widthMultiplier = 1.0
             heightMultiplier = 1.0
