@@ -189,7 +189,7 @@ Public Class ucMFPayType
     End Sub
 
     ''' <summary>
-    ''' Unlike SetValues, this does not clear first, so boxes past s.Length keep their earlier text.
+    ''' Like SetValues, this clears first, so boxes past s.Length end up empty.
     ''' </summary>
     Private Sub _SelectorForm_ReturnData(ByVal s() As String) Handles _SelectorForm.ReturnData
         On Error Resume Next
@@ -197,6 +197,7 @@ Public Class ucMFPayType
             Return
         End If
 
+        Call Me.ClearField()
         For idx As Integer = 0 To s.Length - 1
             Dim ctlname As String = "qtbCode" & (idx + 1).ToString
             If (Me.Controls.ContainsKey(ctlname)) Then
@@ -347,6 +348,7 @@ Public Class ucMFPayType
             ' The dialog is modal; the picked codes come back through _SelectorForm_ReturnData
             ' before this returns.
             Call Me._SelectorForm.ShowDialog()
+            Me._SelectorForm.Dispose()
 
         Catch ex As Exception
 
@@ -368,7 +370,10 @@ Public Class ucMFPayType
             ' is 42, offset 51, lblOffset 53 and rangeOffset 106. At 120 DPI, CType rounds 52.5 to
             ' 52, giving offset 61, lblOffset 63 and rangeOffset 126. The range size becomes 776
             ' by 26.
-            Dim gq As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim gq As Boolean
+            Using g As Graphics = Me.CreateGraphics()
+                gq = g.DpiX >= 120
+            End Using
             Dim gfactor As Double = 1
             Dim gfactorW As Double = 1
             Dim gOffset As Integer = 0
