@@ -105,8 +105,8 @@ Public Class ucPTA200
             'Batch
             pstr.Append(TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(.qtxtBatch.Text, 4, "0"c, False))
 
-            'Site
-            pstr.Append(.qcmbSite.SelectedValue.ToString())
+            'Site: a code shorter than four is padded so the fields after it keep their places.
+            pstr.Append(.qcmbSite.SelectedValue.ToString().PadRight(4, " "c))
 
             'Start Date
             pstr.Append(getMMDDCCYYStringFromDate(.qdateStart.DateOnScreen))
