@@ -164,7 +164,7 @@ Public Class ucPYB010
             ' site area at all.
             Select Case optionStr
                 Case "0"
-                    sbString.Append(TELTANORClass.UserSite)
+                    sbString.Append(TELTANORClass.UserSite.PadLeft(4, "0"c))
                     For i As Integer = 1 To 95
                         sbString.Append(Space(4))
                     Next
