@@ -206,7 +206,7 @@ Public Class ucPYB200
                     Next
                 Next
             Else
-                TransactionString.Append(UserSite)
+                TransactionString.Append(UserSite.PadLeft(4, "0"c))
                 ' 23 * 4 + 3 is 95 blank four-character slots. With a four-character UserSite this
                 ' makes 96 slots and 384 characters, the same width as the grid branch.
                 For i = 1 To (23 * 4) + 3
