@@ -345,6 +345,7 @@ Public Class ucRaceEthnic
                 False, CType(CurrSortMode, frmMasterFileSelect.SortMode), "ComboCode", "ComboName", _
                 "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -354,7 +355,10 @@ Public Class ucRaceEthnic
             ' A DPI of 120 or more (125% scaling) multiplies the control widths by 1.5 (479
             ' becomes 718) and the spacing base by 1.25 (28 becomes 35), and shifts the first
             ' box's base x by 40.
-            Dim highDPI As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim highDPI As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                highDPI = g.DpiX >= 120
+            End Using
             Dim factorX As Double = 1
             Dim factor As Double = 1
             Dim addLeft As Integer = 0
