@@ -522,6 +522,7 @@ Public Class ucSalarySchedule
             ' ComboCode and ComboName columns. ShowDialog blocks until the form closes.
             _SelectorForm = New frmMasterFileSelect("useevents", "salaryschedule", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode), "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
@@ -545,7 +546,10 @@ Public Class ucSalarySchedule
         Try
             ' 120 DPI corresponds to 125% display scaling; any value from there up gets the larger
             ' layout.
-            Dim isHighDpi As Boolean = Me.CreateGraphics().DpiX >= 120.0F
+            Dim isHighDpi As Boolean
+            Using g As Graphics = Me.CreateGraphics()
+                isHighDpi = g.DpiX >= 120.0F
+            End Using
             Dim widthScale As Double = 1
             Dim boxScale As Double = 1
             Dim dpiOffset As Integer = 0
