@@ -398,6 +398,7 @@ Public Class ucStatDedProfile
                                     "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             ' ShowDialog blocks until the selector closes.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
@@ -413,7 +414,10 @@ Public Class ucStatDedProfile
 
             ' At 120 DPI and above the sizes grow. For example fitWidth becomes 73 * 1.25 = 91 and
             ' startOffset becomes 157.
-            Dim adjustForDPI As Boolean = Me.CreateGraphics.DpiX >= 120
+            Dim adjustForDPI As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                adjustForDPI = g.DpiX >= 120
+            End Using
 
             Dim xScaleFactor As Double = 1.0
             Dim yScaleFactor As Double = 1.0
