@@ -314,6 +314,7 @@ Public Class ucTerminationReason
             ' SetupData and ReturnData are handled here.
             _SelectorForm = New frmMasterFileSelect("useevents", "terminationreason", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
             ' do nothing...
         End Try
@@ -328,7 +329,10 @@ Public Class ucTerminationReason
         Try
             ' At 120 DPI or more, widths scale by 1.5, heights by 1.25, and boxes shift 40 to the
             ' right. 479 * 1.5 = 718.5 becomes 718, because CType rounds halves to even.
-            Dim useScaling As Boolean = CreateGraphics.DpiX >= 120
+            Dim useScaling As Boolean
+            Using g As Graphics = CreateGraphics()
+                useScaling = g.DpiX >= 120
+            End Using
             Dim scaleFactor As Double = 1.0
             Dim scaleFactorHeight As Double = 1.0
             Dim addedOffset As Integer = 0
