@@ -24,14 +24,15 @@ Public Class ucVolDed
         ' aborted.
         On Error Resume Next
         ClearField()
+        Count = _Count
 
     End Sub
 
 #Region " Custom Properties "
     ''' <summary>
     ''' Because the default is declared as 10, the designer never writes Count = 10 into a host
-    ''' form. The setter then never runs for that value, and all 20 boxes stay shown at the designed
-    ''' 500 by 52 size until Count is set in code.
+    ''' form. The constructor therefore applies the default through the setter, so only the first
+    ''' 10 boxes are shown until Count is set otherwise.
     ''' </summary>
     <System.ComponentModel.Browsable(True),
                System.ComponentModel.DefaultValue(10),
@@ -179,9 +180,8 @@ Public Class ucVolDed
 
     Public Sub ClearField()
         On Error Resume Next
-        ' Only boxes 1 to 10 are cleared, so boxes 11 to 20 keep their text, also through
-        ' SetValues.
-        For idx As Integer = 1 To 10
+        ' All boxes 1 to 20 are cleared, also through SetValues.
+        For idx As Integer = 1 To 20
             Dim tbName As String = "qtbCode" & idx.ToString()
             If Me.Controls.ContainsKey(tbName) Then
                 Dim tb As TELTANORTextBox = CType(Me.Controls(tbName), TELTANORTextBox)
@@ -326,7 +326,10 @@ Public Class ucVolDed
         Try
             ' At 120 DPI or more the box width becomes CInt(30 * 1.25) = 38, since 37.5 rounds to
             ' even, and 40 pixels are added to the start.
-            Dim RequiresResolutionScaling As Boolean = Me.CreateGraphics.DpiX >= 120
+            Dim RequiresResolutionScaling As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                RequiresResolutionScaling = g.DpiX >= 120
+            End Using
             Dim scaleWidth As Double = 1
             Dim scaleHeight As Double = 1
             Dim addLeft As Integer = 0
@@ -455,7 +458,9 @@ Public Class ucVolDed
                             CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode),
                             "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region
@@ -463,7 +468,10 @@ Public Class ucVolDed
 #Region " Event code: "
     Private Sub ChangeSelectionType()
         Try
-            Dim RequiresResolutionScaling As Boolean = Me.CreateGraphics.DpiX >= 120
+            Dim RequiresResolutionScaling As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                RequiresResolutionScaling = g.DpiX >= 120
+            End Using
             Dim scaleWidth As Double = 1
             Dim scaleHeight As Double = 1
             Dim addLeft As Integer = 0
