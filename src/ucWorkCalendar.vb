@@ -326,6 +326,7 @@ Public Class ucWorkCalendar
             _SelectorForm = New frmMasterFileSelect("useevents", "workcalendar", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode), "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
@@ -336,7 +337,9 @@ Public Class ucWorkCalendar
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
             Dim HighDpiMode As Boolean
-            HighDpiMode = CreateGraphics().DpiX >= 120
+            Using g As Graphics = CreateGraphics()
+                HighDpiMode = g.DpiX >= 120
+            End Using
 
             Dim ReSizeBox As Double = 1.0
             Dim ReSizeBoxFactor As Double = 1.0
