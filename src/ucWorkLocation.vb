@@ -130,7 +130,10 @@ Public Class ucWorkLocation
 
             ' At 120 DPI or more, widths and offsets are scaled by fixed factors and do not follow
             ' the real DPI. For example, code width CInt(30 * 1.25) = 38 and left start 157.
-            Dim isHDPI As Boolean = Me.CreateGraphics.DpiX >= 120
+            Dim isHDPI As Boolean
+            Using g As Graphics = Me.CreateGraphics
+                isHDPI = g.DpiX >= 120
+            End Using
             Dim hdpiFactor As Double = 1.0
             Dim hdpiCWFactor As Double = 1.0
             Dim hdpiLSOffset As Integer = 0
@@ -301,9 +304,9 @@ Public Class ucWorkLocation
     End Sub
 
     ''' <summary>
-    ''' Returns exactly Count entries, one per visible box. Numeric codes are formatted and other
-    ''' codes are padded to CurrCodeDef.Length with spaces. If one entry fails, it stays Nothing and
-    ''' the loop carries on.
+    ''' Returns exactly Count entries, one per visible box. Numeric codes are formatted; other codes
+    ''' are padded to CurrCodeDef.Length with spaces when padvalues is True, otherwise returned as
+    ''' typed. If one entry fails, it stays Nothing and the loop carries on.
     ''' </summary>
     Public Function GetValues(Optional padvalues As Boolean = True) As String()
 
@@ -316,7 +319,11 @@ Public Class ucWorkLocation
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     values(i - 1) = FormatNumericTextBox(curText)
                 Else
-                    values(i - 1) = GetFixedLengthString(curText.Text, CurrCodeDef.Length, " "c, True)
+                    If padvalues Then
+                        values(i - 1) = GetFixedLengthString(curText.Text, CurrCodeDef.Length, " "c, True)
+                    Else
+                        values(i - 1) = curText.Text
+                    End If
                 End If
 
             End If
@@ -464,6 +471,7 @@ Public Class ucWorkLocation
             ' handled above because it is held WithEvents.
             _SelectorForm = New frmMasterFileSelect("useevents", "workloc", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
