@@ -32,12 +32,12 @@ Public Class uctlAccountClass
 
         _district = district
         SetUp()
-        ' A blank district number or year forces browse mode. It is assigned to _mode directly, so
-        ' Editable is not recomputed here.
+        ' A blank district number or year forces browse mode. It is assigned through the Mode
+        ' property, so Editable is recomputed here.
         If district.No.Trim() = String.Empty Or district.YrNo.Trim() = String.Empty Then
             mode = TELTANOREnumerations.DATA_FORM_MODE.TELTANORBrowseData
         End If
-        _mode = mode
+        Me.Mode = mode
 
     End Sub
 
