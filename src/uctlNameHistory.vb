@@ -474,7 +474,7 @@ Public Class uctlNameHistory
         If Me.ActiveControl Is Nothing Then
             Me.txtLastName.Focus()
             Me.txtLastName.SelectAll()
-        ElseIf Me.ActiveControl.GetType Is GetType(TextBox) Then
+        ElseIf TypeOf Me.ActiveControl Is TextBox Then
             CType(Me.ActiveControl, TextBox).SelectAll()
         End If
     End Sub
