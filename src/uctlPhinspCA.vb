@@ -115,7 +115,7 @@ Public Class uctlPhinspCA
                     If "Code".Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = "Code".Length
                 Case _FLDI_AP_INDICATOR
                     Me.grdPhinspDED.Columns(iColumnToCheck).Tag = "Type"
-                    If "Ind".Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = "Ind".Length
+                    If "Type".Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = "Type".Length
                 Case _FLDI_AP_CODE
                     Me.grdPhinspDED.Columns(iColumnToCheck).Tag = "App Code"
                     If "App Code".Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = "App Code".Length
@@ -129,7 +129,7 @@ Public Class uctlPhinspCA
             ' Column width is the longest of the heading and any cell's text.
             For iRowToCheck As Integer = 0 To Me.grdPhinspDED.Rows.Count - 1
                 'check the data also
-                If Me.grdPhinspDED.Rows(iRowToCheck).Cells(iColumnToCheck).FormattedValue.ToString.Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = Me.grdPhinspDED.Rows(iRowToCheck).Cells(iColumnToCheck).FormattedValue.ToString.Trim.Length
+                If Me.grdPhinspDED.Rows(iRowToCheck).Cells(iColumnToCheck).FormattedValue.ToString.Trim.Length > Sizes(iColumnToCheck) Then Sizes(iColumnToCheck) = Me.grdPhinspDED.Rows(iRowToCheck).Cells(iColumnToCheck).FormattedValue.ToString.Trim.Length
             Next
         Next
 

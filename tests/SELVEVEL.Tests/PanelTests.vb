@@ -137,7 +137,8 @@ Public Class PanelTests
                           Dim lines As String() = PanelTests.Lines(panel.ToString())
                           ' Each column as wide as its heading or longest text; the sequence column keeps its name.
                           Assert.EndsWith(" App Code " & "   App Date " & " Sequence ", lines(0))
-                          Assert.Equal(" 10/22/2001 " & "   A " & "  NEW " & "   123456 " & " 10/23/2001 " & "        1 ", lines(1))
+                          Assert.StartsWith("    Ch Date " & " Type " & " Code ", lines(0))
+                          Assert.Equal(" 10/22/2001 " & "    A " & "  NEW " & "   123456 " & " 10/23/2001 " & "        1 ", lines(1))
                       End Sub)
     End Sub
 
