@@ -35,19 +35,19 @@ Public Class uctlTime
     Private Sub uctlTime_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try 'Crashes if Result is 0 rows
-            ' Selects the blank row again when the control is shown. _LoadingForm is False here,
-            ' so a selection change raises EventFieldChanged.
-            Me.cboHour.SelectedValue = " "
+            ' Selects the blank row when the control is shown with nothing selected. _LoadingForm
+            ' is False here, so a selection change raises EventFieldChanged.
+            If Me.cboHour.SelectedIndex < 0 Then Me.cboHour.SelectedValue = " "
         Catch ex As Exception
         End Try
 
         Try 'Crashes if Result is 0 rows
-            Me.cboMin.SelectedValue = " "
+            If Me.cboMin.SelectedIndex < 0 Then Me.cboMin.SelectedValue = " "
         Catch ex As Exception
         End Try
 
         Try 'Crashes if Result is 0 rows
-            Me.cboAMPM.SelectedValue = " "
+            If Me.cboAMPM.SelectedIndex < 0 Then Me.cboAMPM.SelectedValue = " "
         Catch ex As Exception
         End Try
 
