@@ -338,7 +338,8 @@ Public Class DataEntryManager
     ''' </summary>
     Shared Sub New()
         Try
-            RetrievedDataEntryLimitsInfo = Load()
+            Dim loaded As DataEntryConstraintsInfo = Load()
+            If loaded IsNot Nothing Then RetrievedDataEntryLimitsInfo = loaded
         Catch ex As Exception
 
         End Try
@@ -1264,7 +1265,7 @@ Public Class DataEntryManager
     End Sub
 
     ''' <summary>
-    ''' Any failure here comes out of fs.Close in the Finally block and is caught by Save. That
+    ''' Any failure here is passed on and caught by Save, which then uploads nothing. That
     ''' includes a file that could not be created, where fs is Nothing.
     ''' </summary>
     Private Shared Sub Serialize()
@@ -1283,16 +1284,15 @@ Public Class DataEntryManager
         Try
             BFormatter.Serialize(fs, ResolvedDataEntryLimitsInfo)
         Catch ex As Exception
-
+            Throw
         Finally
+            If fs IsNot Nothing Then fs.Close()
             Try
                 ' Encryption failures, for example on a volume without EFS, are ignored and the
                 ' file is left unencrypted.
                 File.Encrypt(filename)
             Catch ex As Exception
 
-            Finally
-                fs.Close()
             End Try
         End Try
 
