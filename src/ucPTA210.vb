@@ -167,10 +167,9 @@ Public Class ucPTA210
         With frmReport.PTA210
 
             sbData.Append(GetFixedLengthString(.qtxtBatch.Text, 4, "0"c, False))
-            ' The width of this field follows the selected value: four spaces for "All sites",
-            ' otherwise the trimmed key. SelectedValue must not be Nothing here, which the
-            ' Validating handler guards.
-            sbData.Append(.qcmbSite.SelectedValue.ToString)
+            ' Four spaces for "All sites", otherwise the trimmed key padded to four characters.
+            ' SelectedValue must not be Nothing here, which the Validating handler guards.
+            sbData.Append(.qcmbSite.SelectedValue.ToString.PadRight(4, " "c))
             Dim prepTitle As String = .txtReportTitle.Text
             sbData.Append(GetFixedLengthString(prepTitle, 30, " "c, True))
             sbData.Append(.qcmbTransactionType.SelectedValue.ToString)
