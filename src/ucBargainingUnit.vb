@@ -322,6 +322,7 @@ Public Class ucBargainingUnit
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

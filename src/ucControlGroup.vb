@@ -365,6 +365,7 @@ Public Class ucControlGroup
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub

@@ -333,6 +333,7 @@ Public Class ucEthnicCode
             Me._SelectorForm.ShowDialog()
             Me._SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub

@@ -371,6 +371,7 @@ Public Class ucJobCategory
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub

@@ -350,6 +350,7 @@ Public Class ucLeaveGroups
             _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 

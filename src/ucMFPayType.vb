@@ -351,6 +351,7 @@ Public Class ucMFPayType
             Me._SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 

@@ -134,7 +134,9 @@ Public MustInherit Class ucMasterfilePicker
             _SelectorForm = New frmMasterFileSelect("useevents", _SelectorType, CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode),
                                                     "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

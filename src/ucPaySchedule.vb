@@ -404,9 +404,10 @@ Public Class ucPaySchedule
             ' The selector is modal. It reads current values through SetupData and writes picks
             ' back through ReturnData before ShowDialog returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
-            'do nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -420,7 +421,10 @@ Public Class ucPaySchedule
 
             ' At 120 DPI or more, widths are scaled. For example, QTBWidth becomes 73 * 1.25,
             ' stored as the Integer 91, and the control width becomes 930 * 1.5 = 1395.
-            Dim useBiggerScreenMerge As Boolean = (Me.CreateGraphics.DpiX >= 120)
+            Dim useBiggerScreenMerge As Boolean
+            Using g As Graphics = Me.CreateGraphics()
+                useBiggerScreenMerge = (g.DpiX >= 120)
+            End Using
             Dim fmx As Double = 1
             Dim fmy As Double = 1
             Dim gapX As Integer = 0

@@ -347,6 +347,7 @@ Public Class ucRaceEthnic
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -524,6 +524,7 @@ Public Class ucSalarySchedule
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub

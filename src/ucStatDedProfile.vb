@@ -401,6 +401,7 @@ Public Class ucStatDedProfile
             _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 

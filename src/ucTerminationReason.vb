@@ -316,7 +316,7 @@ Public Class ucTerminationReason
             _SelectorForm.ShowDialog()
             _SelectorForm.Dispose()
         Catch ex As Exception
-            ' do nothing...
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>

@@ -329,6 +329,7 @@ Public Class ucWorkCalendar
             _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 

@@ -474,6 +474,7 @@ Public Class ucWorkLocation
             _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
