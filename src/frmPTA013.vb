@@ -397,8 +397,10 @@ too:
                 e.Cancel = True
                 Exit Sub
             ElseIf resp = DialogResult.Yes Then
+                _booSaveSuccessful = False
                 SaveData(EntryPoint._MySocketProxy)
                 If Not _booSaveSuccessful Then
+                    e.Cancel = True
                     Me.Enabled = True
                     Exit Sub
                 End If
