@@ -370,6 +370,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                 row("Status") = rec.Substring(32, 1)
                 RCARecords.Rows.Add(row)
             Catch ex As Exception
+                System.Diagnostics.Trace.WriteLine("GetRCARecordData.AddRecordToDataset: " & ex.ToString())
             End Try
         End Sub
     End Class
