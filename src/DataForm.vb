@@ -975,6 +975,9 @@ Public Class DataForm
 
 
             End If
+        Else
+            Me.Enabled = True
+            Exit Sub
         End If
 
         If Me.Mode <> TELTANOREnumerations.DATA_FORM_MODE.Print AndAlso _IsDirty Then

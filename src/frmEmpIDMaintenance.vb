@@ -540,6 +540,9 @@ Public Class frmEmpIDMaintenance
                 Me.Enabled = True
                 Exit Sub
             End If
+        Else
+            Me.Enabled = True
+            Exit Sub
         End If
         If Mode <> DATA_FORM_MODE.READ_ONLY Then
             If IsDirty Then
