@@ -403,6 +403,8 @@ Public Class DataForm
             ' First M".
             Me.Text = Header & " for " & strFullName
         End With
+        backBrush.Dispose()
+        forebrush.Dispose()
     End Sub
 
 #End Region
