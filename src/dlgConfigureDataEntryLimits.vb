@@ -666,15 +666,16 @@ Public Class dlgConfigureDataEntryLimits
     Private Sub tsmGridOutput_Click(sender As Object, e As EventArgs) Handles tsmGridOutput.Click, tsbGridOutput.Click
         Try
             Me.grdSettings.OutputGrid()
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Grid Output", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub tsmPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmPrint.Click, tsbPrintForm.Click
         Try
             Call TELTANORFormPrinter.PrintForm(Me, True, True)
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Print this Form", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub tsbClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmClose.Click, tsbClose.Click

@@ -1122,6 +1122,7 @@ Public Class frmEmpIDMaintenance
             Me.grdEID.OutputGrid()
             Me.grdEID.Columns(1).Visible = False
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Grid Output", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 

@@ -140,6 +140,7 @@ Public Class frmMasterfileDataCache
 
             LoadData()
         Catch ex As Exception
+            MessageBox.Show("Unable to clear the master files: " & ex.Message, _ScreenTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -186,6 +187,7 @@ Public Class frmMasterfileDataCache
 
             grdMain.OutputGrid()
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Grid Output", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -201,6 +203,7 @@ Public Class frmMasterfileDataCache
 
             TELTANORFormPrinter.PrintForm(Me, True, True)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Print this Form", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
