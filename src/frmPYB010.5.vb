@@ -346,6 +346,7 @@ Partial Public Class frmPYB010
                     Next
                 End With
             Case "2"
+                If Me.qgrdBatches.RowIndex < 0 Then Exit Sub
                 UpdatePayBatch(_MySocketProxy, _strCloseLiteral2, Me.qgrdBatches.RowIndex)
                 If _booSaveSuccessful Then
                     GetPayBatch(_MySocketProxy, UserYear, Me.qgrdBatches.Item("PbcNo", Me.qgrdBatches.RowIndex).Value.ToString)
@@ -367,6 +368,7 @@ Partial Public Class frmPYB010
                     Next
                 End With
             Case "2"
+                If Me.qgrdBatches.RowIndex < 0 Then Exit Sub
                 UpdatePayBatch(_MySocketProxy, _strReOpenLiteral, Me.qgrdBatches.RowIndex)
                 If _booSaveSuccessful Then
                     GetPayBatch(_MySocketProxy, UserYear, Me.qgrdBatches.Item("PbcNo", Me.qgrdBatches.RowIndex).Value.ToString)
@@ -388,6 +390,7 @@ Partial Public Class frmPYB010
                     Next
                 End With
             Case "2"
+                If Me.qgrdBatches.RowIndex < 0 Then Exit Sub
                 UpdatePayBatch(_MySocketProxy, _strReleaseLiteral, Me.qgrdBatches.RowIndex)
                 If _booSaveSuccessful Then
                     GetPayBatch(_MySocketProxy, UserYear, Me.qgrdBatches.Item("PbcNo", Me.qgrdBatches.RowIndex).Value.ToString)
