@@ -138,10 +138,12 @@ Public Class ucControlGroup
                 tb = Me.Controls(fName)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(i - 1) = FormatNumericTextBox(tb)
-                Else
+                ElseIf padvalues Then
                     ' Text codes are padded with spaces to CurrCodeDef.Length, the same form the
                     ' selector dialog receives in SetupData.
                     s(i - 1) = TELTANORSystem.QSSNETBase.CoreRoutines.GetFixedLengthString(tb.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    s(i - 1) = tb.Text
                 End If
 
             End If

@@ -151,7 +151,11 @@ Public Class ucEthnicCode
                         strValue(i - 1) = FormatNumericTextBox(tbDataCtrl)
 
                     Case Else
-                        strValue(i - 1) = CoreRoutines.GetFixedLengthString(tbDataCtrl.Text, CurrCodeDef.Length, " "c, True)
+                        If padvalues Then
+                            strValue(i - 1) = CoreRoutines.GetFixedLengthString(tbDataCtrl.Text, CurrCodeDef.Length, " "c, True)
+                        Else
+                            strValue(i - 1) = tbDataCtrl.Text
+                        End If
                 End Select
             End If
         Next

@@ -151,9 +151,11 @@ Public Class ucJobCategory
 
                 If (CurrCodeDef.Type = 0) Then
                     sValues(i - 1) = FormatNumericTextBox(tb)
-                Else
+                ElseIf padvalues Then
                     ' Non-type-0 codes are padded with spaces to CurrCodeDef.Length.
                     sValues(i - 1) = CoreRoutines.GetFixedLengthString(tb.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    sValues(i - 1) = tb.Text
                 End If
             End If
         Next

@@ -149,10 +149,12 @@ Public Class ucLeaveGroups
                 Dim tbx As TELTANORTextBox = CType(Me.Controls.Item(ctrlName), TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     values(x - 1) = modGlobal.FormatNumericTextBox(tbx)
-                Else
+                ElseIf padvalues Then
                     ' Non-numeric codes are returned fixed to CurrCodeDef.Length, filled with
                     ' spaces.
                     values(x - 1) = CoreRoutines.GetFixedLengthString(tbx.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values(x - 1) = tbx.Text
                 End If
             End If
         Next

@@ -138,8 +138,10 @@ Public Class ucMFPayType
                 Dim c As TELTANORTextBox = DirectCast(Me.Controls(ctlname), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     myArray(idx - 1) = FormatNumericTextBox(c)
-                Else
+                ElseIf padvalues Then
                     myArray(idx - 1) = GetFixedLengthString(c.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    myArray(idx - 1) = c.Text
                 End If
 
             End If
@@ -160,8 +162,10 @@ Public Class ucMFPayType
                 Dim c As TELTANORTextBox = DirectCast(Me.Controls(ctlname), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     myStr &= FormatNumericTextBox(c)
-                Else
+                ElseIf padvalues Then
                     myStr &= GetFixedLengthString(c.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    myStr &= c.Text
                 End If
             End If
         Next

@@ -186,9 +186,11 @@ Public Class ucPaySchedule
                 Dim ctrlItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Number Then
                     values(intIndex - 1) = FormatNumericTextBox(ctrlItem)
-                Else
+                ElseIf padvalues Then
                     ' Alphanumeric codes are padded with spaces to CurrCodeDef.Length.
                     values(intIndex - 1) = TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrlItem.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values(intIndex - 1) = ctrlItem.Text
                 End If
             End If
         Next
@@ -208,8 +210,10 @@ Public Class ucPaySchedule
                 Dim ctrlItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Number Then
                     values += FormatNumericTextBox(ctrlItem)
-                Else
+                ElseIf padvalues Then
                     values += TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrlItem.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values += ctrlItem.Text
                 End If
             End If
         Next

@@ -162,8 +162,10 @@ Public Class ucRaceEthnic
                 Dim tbox As TELTANORTextBox = CType(Me.Controls(strTmp), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     tmpArr(i - 1) = modGlobal.FormatNumericTextBox(tbox)
-                Else
+                ElseIf padvalues Then
                     tmpArr(i - 1) = CoreRoutines.GetFixedLengthString(tbox.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    tmpArr(i - 1) = tbox.Text
                 End If
             End If
         Next

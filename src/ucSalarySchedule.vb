@@ -206,8 +206,10 @@ Public Class ucSalarySchedule
 
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     str(x - 1) = modGlobal.FormatNumericTextBox(ctrl)
-                Else
+                ElseIf padvalues Then
                     str(x - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    str(x - 1) = ctrl.Text
                 End If
 
             End If

@@ -169,10 +169,12 @@ Public Class ucStatDedProfile
 
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     p(i - 1) = FormatNumericTextBox(textBox)
-                Else
+                ElseIf padvalues Then
                     ' This passes CurrCodeDef.Length and a space character, the same length
                     ' EnforceDataDefinition gives as MaxLength.
                     p(i - 1) = CoreRoutines.GetFixedLengthString(textBox.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    p(i - 1) = textBox.Text
                 End If
 
             End If

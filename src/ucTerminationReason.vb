@@ -142,8 +142,10 @@ Public Class ucTerminationReason
                 Dim t As TELTANORTextBox = Me.Controls(c)
                 If CurrCodeDef.Type = MasterfileCodeDef.CodeType.Numeric Then
                     r(i - 1) = FormatNumericTextBox(t)
-                Else
+                ElseIf padvalues Then
                     r(i - 1) = GetFixedLengthString(t.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    r(i - 1) = t.Text
                 End If
             End If
         Next i

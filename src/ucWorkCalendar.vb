@@ -112,8 +112,10 @@ Public Class ucWorkCalendar
                 With DirectCast(Me.Controls.Item(item), TELTANORTextBox)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         out(x - 1) = FormatNumericTextBox(DirectCast(Me.Controls.Item(item), TELTANORTextBox))
-                    Else
+                    ElseIf padvalues Then
                         out(x - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(.Text, CurrCodeDef.Length, " "c, True)
+                    Else
+                        out(x - 1) = .Text
                     End If
                 End With
             End If
