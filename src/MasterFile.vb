@@ -101,7 +101,7 @@ Public Class MasterFile
         Dim rtn As Databases.BENMGT.M_PACKAGE_CODE = Nothing
 
         ' The code is put into the filter exactly as passed, with no padding applied here.
-        Dim Filter As String = "BpkDist = '" & District & "' AND BpkPackage = '" & Code & "'"
+        Dim Filter As String = "BpkDist = '" & District & "' AND BpkPackage = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_PackageDataSet, Filter, "BpkDist", DataViewRowState.CurrentRows)
 
         ' Only the first matching row is used, and further duplicates are ignored. If a row's
@@ -201,7 +201,7 @@ Public Class MasterFile
     Private Function LevelRecord(District As String, Code As String) As Databases.BENMGT.M_LEVEL_CODE
         Dim rtn As Databases.BENMGT.M_LEVEL_CODE = Nothing
 
-        Dim Filter As String = "BlcDist = '" & District & "' AND BlcLevel = '" & Code & "'"
+        Dim Filter As String = "BlcDist = '" & District & "' AND BlcLevel = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_LevelDataSet, Filter, "BlcDist", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
@@ -296,7 +296,7 @@ Public Class MasterFile
     Private Function StatusRecord(District As String, Code As String) As Databases.BENMGT.M_BEN_STATUS
         Dim rtn As Databases.BENMGT.M_BEN_STATUS = Nothing
 
-        Dim Filter As String = "BbsDist = '" & District & "' AND BbsStatus = '" & Code & "'"
+        Dim Filter As String = "BbsDist = '" & District & "' AND BbsStatus = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_StatusDataSet, Filter, "BbsDist", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
@@ -422,7 +422,7 @@ Public Class MasterFile
     Private Function PlanRecord(District As String, Code As String) As Databases.BENMGT.M_PLAN_CODE
         Dim rtn As Databases.BENMGT.M_PLAN_CODE = Nothing
 
-        Dim Filter As String = "BpcDist = '" & District & "' AND BpcPlan = '" & Code & "'"
+        Dim Filter As String = "BpcDist = '" & District & "' AND BpcPlan = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_PlanDataSet, Filter, "BpcDist", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
@@ -519,7 +519,7 @@ Public Class MasterFile
     Private Function DependentRecord(District As String, Code As String) As Databases.BENMGT.M_DEPENDENT_CODE
         Dim rtn As Databases.BENMGT.M_DEPENDENT_CODE = Nothing
 
-        Dim Filter As String = "BdcDist = '" & District & "' AND BdcRelation = '" & Code & "'"
+        Dim Filter As String = "BdcDist = '" & District & "' AND BdcRelation = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_DependentDataSet, Filter, "BdcDist", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
@@ -555,7 +555,7 @@ Public Class MasterFile
 
         ' This table has no district column, so codes are matched across all districts. Stored
         ' codes are padded to two characters by AddNewFrequency.
-        Dim Filter As String = "Code = '" & Code & "'"
+        Dim Filter As String = "Code = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_FrequencyDataSet, Filter, "Code", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
@@ -667,7 +667,7 @@ Public Class MasterFile
 
         ' This table has no district column, so codes are matched across all districts. Stored
         ' codes are padded to two characters by AddNewDEDSchedule.
-        Dim Filter As String = "Code = '" & Code & "'"
+        Dim Filter As String = "Code = '" & Replace(Code, "'", "''") & "'"
         Dim dvData As DataView = New DataView(_DEDScheduleDataSet, Filter, "Code", DataViewRowState.CurrentRows)
 
         For Each dr As DataRowView In dvData
