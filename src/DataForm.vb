@@ -403,6 +403,8 @@ Public Class DataForm
             ' First M".
             Me.Text = Header & " for " & strFullName
         End With
+        backBrush.Dispose()
+        forebrush.Dispose()
     End Sub
 
 #End Region
@@ -975,6 +977,9 @@ Public Class DataForm
 
 
             End If
+        Else
+            Me.Enabled = True
+            Exit Sub
         End If
 
         If Me.Mode <> TELTANOREnumerations.DATA_FORM_MODE.Print AndAlso _IsDirty Then

@@ -140,6 +140,7 @@ Public Class frmMasterfileDataCache
 
             LoadData()
         Catch ex As Exception
+            MessageBox.Show("Unable to clear the master files: " & ex.Message, _ScreenTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -186,6 +187,7 @@ Public Class frmMasterfileDataCache
 
             grdMain.OutputGrid()
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Grid Output", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -201,6 +203,7 @@ Public Class frmMasterfileDataCache
 
             TELTANORFormPrinter.PrintForm(Me, True, True)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Print this Form", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -232,7 +235,7 @@ Public Class frmMasterfileDataCache
                             Try
                                 ' "+" is the CLR separator for a nested type name. The type must
                                 ' have a public parameterless constructor, or the lookup fails and
-                                ' the exception is swallowed.
+                                ' the error is shown to the user.
                                 CallByName(Type.GetType("SELVEVEL.MasterfileDataCache+" & Member.Name).GetConstructor(Type.EmptyTypes).Invoke(New Object() {}), _
                                            "ClearMasterfiles", CallType.Method)
 
@@ -244,7 +247,9 @@ Public Class frmMasterfileDataCache
                                 LoadData()
                                 Exit Sub
                             Catch ex As Exception
-
+                                MessageBox.Show("Unable to reload " & FileName & ": " & ex.Message, _ScreenTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                LoadData()
+                                Exit Sub
                             End Try
                         End If
                     End If

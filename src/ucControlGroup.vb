@@ -138,10 +138,12 @@ Public Class ucControlGroup
                 tb = Me.Controls(fName)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(i - 1) = FormatNumericTextBox(tb)
-                Else
+                ElseIf padvalues Then
                     ' Text codes are padded with spaces to CurrCodeDef.Length, the same form the
                     ' selector dialog receives in SetupData.
                     s(i - 1) = TELTANORSystem.QSSNETBase.CoreRoutines.GetFixedLengthString(tb.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    s(i - 1) = tb.Text
                 End If
 
             End If
@@ -363,7 +365,9 @@ Public Class ucControlGroup
                                          "ComboCode", "ComboName", _
                                          "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -377,7 +381,9 @@ Public Class ucControlGroup
 
             ' At 120 DPI or more (125% scaling and up), box widths grow by 1.25, the control by
             ' 1.5 and the left edge moves 40 pixels right. Below that every factor stays 1.
-            KeepAspectRatio = Me.CreateGraphics.DpiX >= 120
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                KeepAspectRatio = g.DpiX >= 120
+            End Using
             If KeepAspectRatio Then
                 factor = 1.5
                 factorlabel = 1.25

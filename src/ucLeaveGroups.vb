@@ -149,10 +149,12 @@ Public Class ucLeaveGroups
                 Dim tbx As TELTANORTextBox = CType(Me.Controls.Item(ctrlName), TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     values(x - 1) = modGlobal.FormatNumericTextBox(tbx)
-                Else
+                ElseIf padvalues Then
                     ' Non-numeric codes are returned fixed to CurrCodeDef.Length, filled with
                     ' spaces.
                     values(x - 1) = CoreRoutines.GetFixedLengthString(tbx.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values(x - 1) = tbx.Text
                 End If
             End If
         Next
@@ -347,8 +349,10 @@ Public Class ucLeaveGroups
             _SelectorForm = New frmMasterFileSelect("useevents", "leavegrp", CurrDataTable, False, CurrSortMode _
                                                        , "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -362,7 +366,10 @@ Public Class ucLeaveGroups
     ''' </summary>
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
-            Dim gm As Boolean = (CreateGraphics.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
+            Dim gm As Boolean
+            Using g As Graphics = CreateGraphics()
+                gm = (g.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
+            End Using
             Dim widthMultiplier, heightMultiplier As Double
             widthMultiplier = 1.0
             heightMultiplier = 1.0

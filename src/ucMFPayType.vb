@@ -138,8 +138,10 @@ Public Class ucMFPayType
                 Dim c As TELTANORTextBox = DirectCast(Me.Controls(ctlname), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     myArray(idx - 1) = FormatNumericTextBox(c)
-                Else
+                ElseIf padvalues Then
                     myArray(idx - 1) = GetFixedLengthString(c.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    myArray(idx - 1) = c.Text
                 End If
 
             End If
@@ -160,8 +162,10 @@ Public Class ucMFPayType
                 Dim c As TELTANORTextBox = DirectCast(Me.Controls(ctlname), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     myStr &= FormatNumericTextBox(c)
-                Else
+                ElseIf padvalues Then
                     myStr &= GetFixedLengthString(c.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    myStr &= c.Text
                 End If
             End If
         Next
@@ -189,7 +193,7 @@ Public Class ucMFPayType
     End Sub
 
     ''' <summary>
-    ''' Unlike SetValues, this does not clear first, so boxes past s.Length keep their earlier text.
+    ''' Like SetValues, this clears first, so boxes past s.Length end up empty.
     ''' </summary>
     Private Sub _SelectorForm_ReturnData(ByVal s() As String) Handles _SelectorForm.ReturnData
         On Error Resume Next
@@ -197,6 +201,7 @@ Public Class ucMFPayType
             Return
         End If
 
+        Call Me.ClearField()
         For idx As Integer = 0 To s.Length - 1
             Dim ctlname As String = "qtbCode" & (idx + 1).ToString
             If (Me.Controls.ContainsKey(ctlname)) Then
@@ -347,8 +352,10 @@ Public Class ucMFPayType
             ' The dialog is modal; the picked codes come back through _SelectorForm_ReturnData
             ' before this returns.
             Call Me._SelectorForm.ShowDialog()
+            Me._SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -368,7 +375,10 @@ Public Class ucMFPayType
             ' is 42, offset 51, lblOffset 53 and rangeOffset 106. At 120 DPI, CType rounds 52.5 to
             ' 52, giving offset 61, lblOffset 63 and rangeOffset 126. The range size becomes 776
             ' by 26.
-            Dim gq As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim gq As Boolean
+            Using g As Graphics = Me.CreateGraphics()
+                gq = g.DpiX >= 120
+            End Using
             Dim gfactor As Double = 1
             Dim gfactorW As Double = 1
             Dim gOffset As Integer = 0

@@ -186,9 +186,11 @@ Public Class ucPaySchedule
                 Dim ctrlItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Number Then
                     values(intIndex - 1) = FormatNumericTextBox(ctrlItem)
-                Else
+                ElseIf padvalues Then
                     ' Alphanumeric codes are padded with spaces to CurrCodeDef.Length.
                     values(intIndex - 1) = TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrlItem.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values(intIndex - 1) = ctrlItem.Text
                 End If
             End If
         Next
@@ -208,8 +210,10 @@ Public Class ucPaySchedule
                 Dim ctrlItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Number Then
                     values += FormatNumericTextBox(ctrlItem)
-                Else
+                ElseIf padvalues Then
                     values += TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrlItem.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    values += ctrlItem.Text
                 End If
             End If
         Next
@@ -404,9 +408,10 @@ Public Class ucPaySchedule
             ' The selector is modal. It reads current values through SetupData and writes picks
             ' back through ReturnData before ShowDialog returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
-            'do nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -420,7 +425,10 @@ Public Class ucPaySchedule
 
             ' At 120 DPI or more, widths are scaled. For example, QTBWidth becomes 73 * 1.25,
             ' stored as the Integer 91, and the control width becomes 930 * 1.5 = 1395.
-            Dim useBiggerScreenMerge As Boolean = (Me.CreateGraphics.DpiX >= 120)
+            Dim useBiggerScreenMerge As Boolean
+            Using g As Graphics = Me.CreateGraphics()
+                useBiggerScreenMerge = (g.DpiX >= 120)
+            End Using
             Dim fmx As Double = 1
             Dim fmy As Double = 1
             Dim gapX As Integer = 0

@@ -162,8 +162,10 @@ Public Class ucRaceEthnic
                 Dim tbox As TELTANORTextBox = CType(Me.Controls(strTmp), TELTANORTextBox)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     tmpArr(i - 1) = modGlobal.FormatNumericTextBox(tbox)
-                Else
+                ElseIf padvalues Then
                     tmpArr(i - 1) = CoreRoutines.GetFixedLengthString(tbox.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    tmpArr(i - 1) = tbox.Text
                 End If
             End If
         Next
@@ -345,7 +347,9 @@ Public Class ucRaceEthnic
                 False, CType(CurrSortMode, frmMasterFileSelect.SortMode), "ComboCode", "ComboName", _
                 "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -354,7 +358,10 @@ Public Class ucRaceEthnic
             ' A DPI of 120 or more (125% scaling) multiplies the control widths by 1.5 (479
             ' becomes 718) and the spacing base by 1.25 (28 becomes 35), and shifts the first
             ' box's base x by 40.
-            Dim highDPI As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim highDPI As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                highDPI = g.DpiX >= 120
+            End Using
             Dim factorX As Double = 1
             Dim factor As Double = 1
             Dim addLeft As Integer = 0

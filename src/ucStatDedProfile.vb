@@ -169,10 +169,12 @@ Public Class ucStatDedProfile
 
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     p(i - 1) = FormatNumericTextBox(textBox)
-                Else
+                ElseIf padvalues Then
                     ' This passes CurrCodeDef.Length and a space character, the same length
                     ' EnforceDataDefinition gives as MaxLength.
                     p(i - 1) = CoreRoutines.GetFixedLengthString(textBox.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    p(i - 1) = textBox.Text
                 End If
 
             End If
@@ -398,8 +400,10 @@ Public Class ucStatDedProfile
                                     "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             ' ShowDialog blocks until the selector closes.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -413,7 +417,10 @@ Public Class ucStatDedProfile
 
             ' At 120 DPI and above the sizes grow. For example fitWidth becomes 73 * 1.25 = 91 and
             ' startOffset becomes 157.
-            Dim adjustForDPI As Boolean = Me.CreateGraphics.DpiX >= 120
+            Dim adjustForDPI As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics
+                adjustForDPI = g.DpiX >= 120
+            End Using
 
             Dim xScaleFactor As Double = 1.0
             Dim yScaleFactor As Double = 1.0

@@ -142,8 +142,10 @@ Public Class ucTerminationReason
                 Dim t As TELTANORTextBox = Me.Controls(c)
                 If CurrCodeDef.Type = MasterfileCodeDef.CodeType.Numeric Then
                     r(i - 1) = FormatNumericTextBox(t)
-                Else
+                ElseIf padvalues Then
                     r(i - 1) = GetFixedLengthString(t.Text, CurrCodeDef.Length, " "c, True)
+                Else
+                    r(i - 1) = t.Text
                 End If
             End If
         Next i
@@ -314,8 +316,9 @@ Public Class ucTerminationReason
             ' SetupData and ReturnData are handled here.
             _SelectorForm = New frmMasterFileSelect("useevents", "terminationreason", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
-            ' do nothing...
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -328,7 +331,10 @@ Public Class ucTerminationReason
         Try
             ' At 120 DPI or more, widths scale by 1.5, heights by 1.25, and boxes shift 40 to the
             ' right. 479 * 1.5 = 718.5 becomes 718, because CType rounds halves to even.
-            Dim useScaling As Boolean = CreateGraphics.DpiX >= 120
+            Dim useScaling As Boolean
+            Using g As Graphics = CreateGraphics()
+                useScaling = g.DpiX >= 120
+            End Using
             Dim scaleFactor As Double = 1.0
             Dim scaleFactorHeight As Double = 1.0
             Dim addedOffset As Integer = 0

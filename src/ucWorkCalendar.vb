@@ -112,8 +112,10 @@ Public Class ucWorkCalendar
                 With DirectCast(Me.Controls.Item(item), TELTANORTextBox)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         out(x - 1) = FormatNumericTextBox(DirectCast(Me.Controls.Item(item), TELTANORTextBox))
-                    Else
+                    ElseIf padvalues Then
                         out(x - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(.Text, CurrCodeDef.Length, " "c, True)
+                    Else
+                        out(x - 1) = .Text
                     End If
                 End With
             End If
@@ -326,8 +328,10 @@ Public Class ucWorkCalendar
             _SelectorForm = New frmMasterFileSelect("useevents", "workcalendar", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode), "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -336,7 +340,9 @@ Public Class ucWorkCalendar
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
             Dim HighDpiMode As Boolean
-            HighDpiMode = CreateGraphics().DpiX >= 120
+            Using g As Graphics = CreateGraphics()
+                HighDpiMode = g.DpiX >= 120
+            End Using
 
             Dim ReSizeBox As Double = 1.0
             Dim ReSizeBoxFactor As Double = 1.0

@@ -279,6 +279,18 @@ Public Class TATests
             Assert.Equal(1, shown.Count)
             Assert.Contains("SeqNo: 1 " & c(5), shown(0))
         Next
+        ' Closing with Yes to saving, where the save is refused, keeps the screen and its edits.
+        Answer(Sub()
+                   f.grdMain("AR1", 0).Value = "ZZ"
+                   f.grdMain("Hours1", 0).Value = "2"
+                   f.Close()
+               End Sub, DialogResult.Yes)
+        Session.Ui(Sub()
+                       Assert.False(f.IsDisposed)
+                       Assert.Equal("ZZ", f.grdMain("AR1", 0).Value)
+                       f.grdMain("AR1", 0).Value = ""
+                       f.grdMain("Hours1", 0).Value = ""
+                   End Sub)
         Answer(Sub() f.Close(), DialogResult.No)
     End Sub
 
@@ -303,6 +315,11 @@ Public Class TATests
                                                                          messages.Add(Msg(a))
                                                                          PressEnter(a, a.txtID, "104")
                                                                          messages.Add(a.lblLG.Text)
+                                                                         ' An ID typed over the found one, and not looked up, is not saved as him.
+                                                                         a.txtID.Text = "105"
+                                                                         a.tsbSave.PerformClick()
+                                                                         messages.Add(Msg(a))
+                                                                         PressEnter(a, a.txtID, "104")
                                                                          a.tsbSave.PerformClick()
                                                                      End Sub
                                                   t.Start()
@@ -316,7 +333,7 @@ Public Class TATests
                                                   f.Close()
                                               End Sub)
         Assert.Empty(shown)
-        Assert.Equal({"A valid employee must be entered", "EMPLOYEE IS ALREADY ON FORM 262003", "LG: 02"}, messages)
+        Assert.Equal({"A valid employee must be entered", "EMPLOYEE IS ALREADY ON FORM 262003", "LG: 02", "A valid employee must be entered"}, messages)
     End Sub
 #End Region
 
