@@ -23,7 +23,7 @@ Partial Public Class Employee
         If String.IsNullOrEmpty(Key) OrElse
            Key.Length <> 12 OrElse
            Not IsNumeric(Key) Then
-            MessageBox.Show("Caller: " + CType(New System.Diagnostics.StackFrame(1), System.Diagnostics.StackFrame).GetMethod.Name +
+            MessageBox.Show("Caller: " + New System.Diagnostics.StackFrame(1).GetMethod.Name +
                             vbNewLine + "Cannot get employee demographic data because the search key " + Key +
                             " is mal-formed", _
                             "Employee.GetEmpDemographic()", _

@@ -47,12 +47,12 @@ Partial Public Class frmMasterFileSelect
     End Sub
     ''' <summary>
     ''' Adds every slot value that was not found and is not blank after Trim. Both arrays must hold
-    ''' at least twenty entries. A Nothing value in an unfound slot throws on ToString.
+    ''' at least twenty entries. A Nothing value in an unfound slot throws on Trim.
     ''' </summary>
     Private Sub FillTo()
         For arrayCounter As Integer = 0 To 19
             If arrayEntryFound(arrayCounter) = False Then
-                If arrayEntryValue(arrayCounter).ToString.Trim <> "" Then AddTo(arrayEntryValue(arrayCounter))
+                If arrayEntryValue(arrayCounter).Trim <> "" Then AddTo(arrayEntryValue(arrayCounter))
             End If
         Next
     End Sub
@@ -63,7 +63,7 @@ Partial Public Class frmMasterFileSelect
     Private Sub FillToPos()
         For arrayCounter As Integer = 0 To 19
             If arrayEntryFound(arrayCounter) = False Then
-                If arrayEntryValue(arrayCounter).ToString.Trim <> "" Then AddToPlan(arrayEntryValue(arrayCounter), arrayCounter)
+                If arrayEntryValue(arrayCounter).Trim <> "" Then AddToPlan(arrayEntryValue(arrayCounter), arrayCounter)
             End If
         Next
     End Sub

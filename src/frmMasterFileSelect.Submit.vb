@@ -48,9 +48,9 @@ Partial Public Class frmMasterFileSelect
             End Select
             ' Each entry must be at least nStart characters long, or Substring throws. An entry
             ' exactly nStart long compares as an empty description.
-            If CStr(x).ToString().Substring(nStart, CStr(x).ToString().Length - nStart) < CStr(y).ToString().Substring(nStart, CStr(y).ToString().Length - nStart) Then
+            If CStr(x).Substring(nStart, CStr(x).Length - nStart) < CStr(y).Substring(nStart, CStr(y).Length - nStart) Then
                 Return -1
-            ElseIf CStr(x).ToString().Substring(nStart, CStr(x).ToString().Length - nStart) > CStr(y).ToString().Substring(nStart, CStr(y).ToString().Length - nStart) Then
+            ElseIf CStr(x).Substring(nStart, CStr(x).Length - nStart) > CStr(y).Substring(nStart, CStr(y).Length - nStart) Then
                 Return 1
             Else
                 Return 0

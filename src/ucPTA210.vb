@@ -46,17 +46,17 @@ Public Class ucPTA210
                 Select Case UserSecurityManager.USERSEC_PTA210.AccessLevel
                     Case UserSecurityManager.USERSEC_PTA210.SiteAccess.Logon
                         qcmbSite.Enabled = False
-                        Dim NoMatch As Boolean = False
+                        Dim matchFound As Boolean = False
                         For i = 0 To EntryPoint._PayLocationDataTable.Rows.Count - 1
                             Try
                                 Dim currSite As String = EntryPoint._PayLocationDataTable.Rows(i).Item("KeyCol").ToString
                                 ' KeyCol is compared as stored, so it matches only if it is kept
                                 ' in the same four-digit zero-padded form.
                                 If currSite = UserSite.PadLeft(4, "0"c) Then
-                                    NoMatch = True
+                                    matchFound = True
                                     mRow = .NewRow
-                                    mRow("Value") = Trim(currSite.ToString)
-                                    mRow("Description") = currSite.ToString.PadRight(4, " "c) & " - " & _
+                                    mRow("Value") = Trim(currSite)
+                                    mRow("Description") = currSite.PadRight(4, " "c) & " - " & _
                                                                                              EntryPoint._PayLocationDataTable.Rows(i).Item("Description").ToString.PadRight(30, " "c)
                                     .Rows.Add(mRow)
                                     holdSelectedValue = currSite
@@ -65,10 +65,10 @@ Public Class ucPTA210
 
                             End Try
                         Next
-                        ' NoMatch becomes True once a matching row is added. If it stays False,
+                        ' matchFound becomes True once a matching row is added. If it stays False,
                         ' the user's padded site code is added alone so the disabled combo still
                         ' has a value to show.
-                        If NoMatch = False Then
+                        If matchFound = False Then
                             mRow = .NewRow
                             mRow("Value") = UserSite.PadLeft(4, "0"c)
                             mRow("Description") = UserSite.PadLeft(4, "0"c)
@@ -85,8 +85,8 @@ Public Class ucPTA210
                             Try
                                 Dim currSite As String = EntryPoint._PayLocationDataTable.Rows(i).Item("KeyCol").ToString
                                 mRow = .NewRow
-                                mRow("Value") = Trim(currSite.ToString)
-                                mRow("Description") = currSite.ToString.PadRight(4, " "c) & " - " & _
+                                mRow("Value") = Trim(currSite)
+                                mRow("Description") = currSite.PadRight(4, " "c) & " - " & _
                                                                                          EntryPoint._PayLocationDataTable.Rows(i).Item("Description").ToString.PadRight(30, " "c)
                                 .Rows.Add(mRow)
 
@@ -102,8 +102,8 @@ Public Class ucPTA210
                                 ' skips that site.
                                 If UserSecurityManager.USERSEC_PTA210SX.IsValidSite(CType(currSite, Integer)) = True Then
                                     mRow = .NewRow
-                                    mRow("Value") = Trim(currSite.ToString)
-                                    mRow("Description") = currSite.ToString.PadRight(4, " "c) & " - " & _
+                                    mRow("Value") = Trim(currSite)
+                                    mRow("Description") = currSite.PadRight(4, " "c) & " - " & _
                                                                                              EntryPoint._PayLocationDataTable.Rows(i).Item("Description").ToString.PadRight(30, " "c)
                                     .Rows.Add(mRow)
                                 End If

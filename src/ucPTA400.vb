@@ -47,7 +47,7 @@ Public Class ucPTA400
         Dim msg As New StringBuilder(4000)
         With frmReport.PTA400
             msg.Append(GetFixedLengthString(.qtxtBatch.Text, 4, "0"c, False))
-            msg.Append(GetFixedLengthString(.txtFY.Text.ToString, 2, "0"c, False))
+            msg.Append(GetFixedLengthString(.txtFY.Text, 2, "0"c, False))
             msg.Append(GetFixedLengthString(.txtReportTitle.Text, 30, " "c, True))
             ' Appends one character: "1" for report only or "2" for report and update.
             msg.Append(.qcmbReportOptions.SelectedValue.ToString)

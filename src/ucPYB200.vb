@@ -159,9 +159,9 @@ Public Class ucPYB200
             TransactionString.Append(GetFixedLengthString(.qtxtBxRepTitle3.Text, 30, " "c, True))
             ' The year and batch numbers are padded with zeros, while the title and codes are
             ' padded with spaces.
-            TransactionString.Append(GetFixedLengthString(.qtxtBxYr.Text.ToString, 2, "0"c, False))
-            TransactionString.Append(GetFixedLengthString(.txtBatchFrom.Text.ToString, 4, "0"c, False))
-            TransactionString.Append(GetFixedLengthString(.txtBatchTo.Text.ToString, 4, "0"c, False))
+            TransactionString.Append(GetFixedLengthString(.qtxtBxYr.Text, 2, "0"c, False))
+            TransactionString.Append(GetFixedLengthString(.txtBatchFrom.Text, 4, "0"c, False))
+            TransactionString.Append(GetFixedLengthString(.txtBatchTo.Text, 4, "0"c, False))
 
             ' Nothing and 1/1/1900 both count as no date and send ten blanks.
             If .qdateTransactionFrom.DateOnScreen = Nothing OrElse .qdateTransactionFrom.DateOnScreen = #1/1/1900# Then
@@ -271,11 +271,11 @@ Public Class ucPYB200
             _textCol15.MaxInputLength = 4
             _textCol16.MaxInputLength = 4
 
-            Dim ZeroWidth As Integer = 30
+            Dim columnWidth As Integer = 30
             .Columns.Add(_textCol1)
             .Columns.Item(0).Name = "ColOne"
             .Columns.Item(0).HeaderText = ""
-            .Columns("ColOne").Width = (ZeroWidth)
+            .Columns("ColOne").Width = (columnWidth)
             .Columns("ColOne").ReadOnly = False
             .Columns("ColOne").Visible = True
             .Columns("ColOne").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -284,7 +284,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol2)
             .Columns.Item(1).Name = "ColTwo"
             .Columns.Item(1).HeaderText = ""
-            .Columns("ColTwo").Width = (ZeroWidth)
+            .Columns("ColTwo").Width = (columnWidth)
             .Columns("ColTwo").ReadOnly = False
             .Columns("ColTwo").Visible = True
             .Columns("ColTwo").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -292,7 +292,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol3)
             .Columns.Item(2).Name = "ColThree"
             .Columns.Item(2).HeaderText = ""
-            .Columns("ColThree").Width = (ZeroWidth)
+            .Columns("ColThree").Width = (columnWidth)
             .Columns("ColThree").ReadOnly = False
             .Columns("ColThree").Visible = True
             .Columns("ColThree").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -300,7 +300,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol4)
             .Columns.Item(3).Name = "ColFour"
             .Columns.Item(3).HeaderText = ""
-            .Columns("ColFour").Width = (ZeroWidth)
+            .Columns("ColFour").Width = (columnWidth)
             .Columns("ColFour").ReadOnly = False
             .Columns("ColFour").Visible = True
             .Columns("ColFour").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -308,7 +308,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol5)
             .Columns.Item(4).Name = "ColFive"
             .Columns.Item(4).HeaderText = ""
-            .Columns("ColFive").Width = (ZeroWidth)
+            .Columns("ColFive").Width = (columnWidth)
             .Columns("ColFive").ReadOnly = False
             .Columns("ColFive").Visible = True
             .Columns("ColFive").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -316,7 +316,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol6)
             .Columns.Item(5).Name = "ColSix"
             .Columns.Item(5).HeaderText = ""
-            .Columns("ColSix").Width = (ZeroWidth)
+            .Columns("ColSix").Width = (columnWidth)
             .Columns("ColSix").ReadOnly = False
             .Columns("ColSix").Visible = True
             .Columns("ColSix").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -324,7 +324,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol7)
             .Columns.Item(6).Name = "ColSeven"
             .Columns.Item(6).HeaderText = ""
-            .Columns("ColSeven").Width = (ZeroWidth)
+            .Columns("ColSeven").Width = (columnWidth)
             .Columns("ColSeven").ReadOnly = False
             .Columns("ColSeven").Visible = True
             .Columns("ColSeven").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -332,7 +332,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol8)
             .Columns.Item(7).Name = "ColEight"
             .Columns.Item(7).HeaderText = ""
-            .Columns("ColEight").Width = (ZeroWidth)
+            .Columns("ColEight").Width = (columnWidth)
             .Columns("ColEight").ReadOnly = False
             .Columns("ColEight").Visible = True
             .Columns("ColEight").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -340,7 +340,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol9)
             .Columns.Item(8).Name = "ColNine"
             .Columns.Item(8).HeaderText = ""
-            .Columns("ColNine").Width = (ZeroWidth)
+            .Columns("ColNine").Width = (columnWidth)
             .Columns("ColNine").ReadOnly = False
             .Columns("ColNine").Visible = True
             .Columns("ColNine").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -349,7 +349,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol10)
             .Columns.Item(9).Name = "ColTen"
             .Columns.Item(9).HeaderText = ""
-            .Columns("ColTen").Width = (ZeroWidth)
+            .Columns("ColTen").Width = (columnWidth)
             .Columns("ColTen").ReadOnly = False
             .Columns("ColTen").Visible = True
             .Columns("ColTen").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -358,7 +358,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol11)
             .Columns.Item(10).Name = "ColEleven"
             .Columns.Item(10).HeaderText = ""
-            .Columns("ColEleven").Width = (ZeroWidth)
+            .Columns("ColEleven").Width = (columnWidth)
             .Columns("ColEleven").ReadOnly = False
             .Columns("ColEleven").Visible = True
             .Columns("ColEleven").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -366,7 +366,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol12)
             .Columns.Item(11).Name = "ColTwelve"
             .Columns.Item(11).HeaderText = ""
-            .Columns("ColTwelve").Width = (ZeroWidth)
+            .Columns("ColTwelve").Width = (columnWidth)
             .Columns("ColTwelve").ReadOnly = False
             .Columns("ColTwelve").Visible = True
             .Columns("ColTwelve").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -375,7 +375,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol13)
             .Columns.Item(12).Name = "ColThirteen"
             .Columns.Item(12).HeaderText = ""
-            .Columns("ColThirteen").Width = (ZeroWidth)
+            .Columns("ColThirteen").Width = (columnWidth)
             .Columns("ColThirteen").ReadOnly = False
             .Columns("ColThirteen").Visible = True
             .Columns("ColThirteen").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -384,7 +384,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol14)
             .Columns.Item(13).Name = "ColFourteen"
             .Columns.Item(13).HeaderText = ""
-            .Columns("ColFourteen").Width = (ZeroWidth)
+            .Columns("ColFourteen").Width = (columnWidth)
             .Columns("ColFourteen").ReadOnly = False
             .Columns("ColFourteen").Visible = True
             .Columns("ColFourteen").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -393,7 +393,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol15)
             .Columns.Item(14).Name = "ColFifteen"
             .Columns.Item(14).HeaderText = ""
-            .Columns("ColFifteen").Width = (ZeroWidth)
+            .Columns("ColFifteen").Width = (columnWidth)
             .Columns("ColFifteen").ReadOnly = False
             .Columns("ColFifteen").Visible = True
             .Columns("ColFifteen").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -402,7 +402,7 @@ Public Class ucPYB200
             .Columns.Add(_textCol16)
             .Columns.Item(15).Name = "ColSixteen"
             .Columns.Item(15).HeaderText = ""
-            .Columns("ColSixteen").Width = (ZeroWidth)
+            .Columns("ColSixteen").Width = (columnWidth)
             .Columns("ColSixteen").ReadOnly = False
             .Columns("ColSixteen").Visible = True
             .Columns("ColSixteen").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter

@@ -299,7 +299,7 @@ Public Class uctlPHBenefits
 
 
         TotalDoc.AppendLine()
-        TotalDoc.AppendLine("".PadLeft(93, "-"))
+        TotalDoc.AppendLine("".PadLeft(MaxLineWidth, "-"))
 
         Return TotalDoc.ToString
 
@@ -441,7 +441,7 @@ Public Class uctlPHBenefits
         Next
 
         TotalDoc.AppendLine()
-        TotalDoc.AppendLine("".PadLeft(93, "-"))
+        TotalDoc.AppendLine("".PadLeft(MaxLineWidth, "-"))
 
         Return TotalDoc.ToString
 
