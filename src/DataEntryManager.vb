@@ -1303,9 +1303,7 @@ Public Class DataEntryManager
         Dim filename As String = String.Concat(TELTANORGlobal.TELTANORPathDataQCCUser, "\Data\", filenameonly)
 
         Dim fs As FileStream = Nothing
-        ' This local variable hides the shared field of the same name, so the field is changed
-        ' only by the caller's assignment.
-        Dim RetrievedDataEntryLimitsInfo As DataEntryConstraintsInfo = Nothing
+        Dim result As DataEntryConstraintsInfo = Nothing
 
         If File.Exists(filename) Then
             Try
@@ -1317,18 +1315,18 @@ Public Class DataEntryManager
             End Try
 
             Try
-                RetrievedDataEntryLimitsInfo = CType(BFormatter.Deserialize(fs), DataEntryConstraintsInfo)
+                result = CType(BFormatter.Deserialize(fs), DataEntryConstraintsInfo)
             Catch ex As Exception
-                RetrievedDataEntryLimitsInfo = Nothing
+                result = Nothing
             Finally
                 fs.Close()
             End Try
 
         Else
-            RetrievedDataEntryLimitsInfo = Nothing
+            result = Nothing
         End If
 
-        Return RetrievedDataEntryLimitsInfo
+        Return result
 
     End Function
 

@@ -340,16 +340,16 @@ Partial Public Class Employee
     ''' of the simple spec goes into the first slot of the matching code list.
     ''' </summary>
     Protected Friend Shared Function EmployeeSearchSpecToEmployeeSearchSpecEx(ByVal spec As EMPLOYEE_SEARCH_SPEC) As EMPLOYEE_SEARCH_SPEC_EX
-        Dim ex As New EMPLOYEE_SEARCH_SPEC_EX()
+        Dim specEx As New EMPLOYEE_SEARCH_SPEC_EX()
         Dim exType As Type = GetType(EMPLOYEE_SEARCH_SPEC_EX)
         For Each f As System.Reflection.FieldInfo In GetType(EMPLOYEE_SEARCH_SPEC).GetFields()
             If f.IsStatic Then Continue For
             Dim exField As System.Reflection.FieldInfo = exType.GetField(f.Name)
             If exField IsNot Nothing AndAlso Not exField.IsStatic AndAlso exField.FieldType Is f.FieldType Then
-                exField.SetValue(ex, f.GetValue(spec))
+                exField.SetValue(specEx, f.GetValue(spec))
             End If
         Next
-        With ex
+        With specEx
             .OriginalSearchType = spec.SearchType
             SetFirstCode(.EmpTypes, spec.EmpType)
             SetFirstCode(.WorkLocations, spec.WorkLocation)
@@ -366,7 +366,7 @@ Partial Public Class Employee
             SetFirstCode(.LGCodes, spec.LeaveGroup)
             SetFirstCode(.TermCodes, spec.TerminationReasonCode)
         End With
-        Return ex
+        Return specEx
     End Function
 
     Private Shared Sub SetFirstCode(ByVal codes() As String, ByVal value As String)

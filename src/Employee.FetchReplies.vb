@@ -364,13 +364,13 @@ Partial Public Class Employee
                 .LongBaseDate = _PerPay.LongBaseDate
                 .AnnBaseDate = _PerPay.AnnBaseDate
 
-                ' EVIDX stays -1 when no immunization code is "TB", so TBExDate is then left
+                ' tbIndex stays -1 when no immunization code is "TB", so TBExDate is then left
                 ' empty. ImmuDates is indexed by the same position as ImmunizeCodes.
-                Dim EVIDX As Integer = -1
+                Dim tbIndex As Integer = -1
                 For IDX As Integer = LBound(_PEmerData.ImmunizeCodes) To UBound(_PEmerData.ImmunizeCodes)
                     If Not _PEmerData.ImmunizeCodes(IDX) Is Nothing Then
                         If Trim(UCase(_PEmerData.ImmunizeCodes(IDX))) = "TB" Then
-                            EVIDX = IDX
+                            tbIndex = IDX
                             Exit For
                         End If
                     End If
@@ -382,8 +382,8 @@ Partial Public Class Employee
                 .ElligibleForRehire = _PerPay.EligibleForRehire
                 .SEIDFlag = _PerPay.SeidFlag
                 .SEID = _PerPay.Seid
-                If EVIDX >= 0 Then
-                    .TBExDate = _PEmerData.ImmuDates(EVIDX)
+                If tbIndex >= 0 Then
+                    .TBExDate = _PEmerData.ImmuDates(tbIndex)
                 Else
                     .TBExDate = Nothing
                 End If

@@ -29,7 +29,6 @@ Partial Public Class Employee
 
                 .Append(SearchTypeToString(SearchType)) '1
                 s = District
-                'EK-527
                 If forServerCall AndAlso s = " a" Then
                     ' Lowercase " a" is raised to " A" for server calls.
                     s = " A"
@@ -46,7 +45,6 @@ Partial Public Class Employee
                 .Append(SearchCategoryToString(SearchCategory)) '1
                 .Append(GetFixedLengthString(Value, 40, CChar(Space(1)), True)) '40
                 s = Employee.TermFlagToString(TermFlag)
-                'EK-527
                 If forServerCall AndAlso s = "-" Then
                     s = Space(1)
                 End If

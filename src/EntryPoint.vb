@@ -308,7 +308,7 @@ Module EntryPoint
 
         Dim newRow As DataRow
         Dim sendRequestString As String
-        Dim sendCommandInfo As TELTANORDataStructures.ServerTaskInfo
+        Dim taskInfo As TELTANORDataStructures.ServerTaskInfo
 
         ' The columns and the KeyCol primary key are built only when the table has no columns. The
         ' key is what makes Rows.Contains work in ProcessPayScheduleRecord.
@@ -348,7 +348,7 @@ Module EntryPoint
         Try
             ' The request is 10 characters long: the four-digit year at positions 1 to 4, then six
             ' blanks at positions 5 to 10.
-            sendRequestString = sendRequestString.PadRight(TREE_EXPAND, " "c)
+            sendRequestString = sendRequestString.PadRight(10, " "c)
 
             Mid(sendRequestString, 1, 4) = getFullYear(TELTANORClass.UserYear)
             Mid(sendRequestString, 5, 6) = Space(6)
@@ -362,8 +362,8 @@ Module EntryPoint
 
         _IsProcessing = True
 
-        sendCommandInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMN2", "GENERAL")
-        SearchSocket.SendCommand(sendCommandInfo, New TELTANORDataStructures.ServerCommandInfo(sendCommandInfo, "12", "21", "00", "N", sendRequestString))
+        taskInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMN2", "GENERAL")
+        SearchSocket.SendCommand(taskInfo, New TELTANORDataStructures.ServerCommandInfo(taskInfo, "12", "21", "00", "N", sendRequestString))
 
         ' This waits until ProcessPayScheduleRecord or HandleTimeout clears _IsProcessing.
         While _IsProcessing
@@ -575,7 +575,7 @@ Module EntryPoint
                                             If arecord.PbdFieldNo(j) = 0 Then
                                                 rowPayBatchFields("Field") = ""
                                             Else
-                                                rowPayBatchFields("Field") = CStr(arecord.PbdFieldNo(j).ToString.PadLeft(2, "0"c))
+                                                rowPayBatchFields("Field") = arecord.PbdFieldNo(j).ToString.PadLeft(2, "0"c)
                                             End If
                                             rowPayBatchFields("Value") = arecord.PbdFieldValue(j)
 
@@ -693,17 +693,16 @@ Module EntryPoint
 
         strUserSecurity = TELTANORClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
         If String.IsNullOrEmpty(strUserSecurity) Then
-            strUserSecurity = Space(TREE_EXPAND_D)
+            strUserSecurity = Space(11)
         End If
-        ' Substring is zero-based and Mid is one-based, so index TREE_EXPAND (10) and Mid position
-        ' TREE_EXPAND_D (11) are the same 11th character. Space(TREE_EXPAND_D) gives 11 blanks,
-        ' which is just long enough for this read.
-        Dim ch As String = strUserSecurity.Substring(TREE_EXPAND, 1)
+        ' Substring is zero-based and Mid is one-based, so index 10 and Mid position 11 are the
+        ' same 11th character. Space(11) gives 11 blanks, which is just long enough for this read.
+        Dim ch As String = strUserSecurity.Substring(10, 1)
 
         ' Any value at that position other than 1 to 6, including a blank from an empty reply, is
         ' forced to "6".
         If Not "123456".Contains(ch) Then
-            Mid(strUserSecurity, TREE_EXPAND_D, 1) = "6"
+            Mid(strUserSecurity, 11, 1) = "6"
         End If
 
         Dim GuiEmpIdSecurity As New StringBuilder(strUserSecurity)
@@ -891,13 +890,13 @@ Module EntryPoint
         _DistrictsDictionary = QSSXDSProxy.ReturnMFAsObjectDictionary(_DistrictId, New TELTANORSystem.Databases.PERPAY.DISTRICT, _MySocketProxy.ServerDataType)
 
         'get the districts..same as above, include the No Field so as to determine the default value of district without adding code..
-        Dim ldataTableballs As New SettingsMFDataTable
-        ldataTableballs.SelectionParms = _DistrictId
-        ldataTableballs.targetObject = New TELTANORSystem.Databases.PERPAY.DISTRICT(Nothing)
-        ldataTableballs.ServerDataType = _MySocketProxy.ServerDataType
-        ldataTableballs.CreateDisplayColumn = False
-        ldataTableballs.FieldsToBeIncluded = New String(0) {}
-        With ldataTableballs
+        Dim districtTable As New SettingsMFDataTable
+        districtTable.SelectionParms = _DistrictId
+        districtTable.targetObject = New TELTANORSystem.Databases.PERPAY.DISTRICT(Nothing)
+        districtTable.ServerDataType = _MySocketProxy.ServerDataType
+        districtTable.CreateDisplayColumn = False
+        districtTable.FieldsToBeIncluded = New String(0) {}
+        With districtTable
 
             .FieldsToBeIncluded(0) = "No"
             .ReturnTheObject = True
@@ -906,7 +905,7 @@ Module EntryPoint
 
         End With
 
-        _DistrictRecord.DistrictDataSet = QSSXDSProxy.ReturnMFAsDataTable(ldataTableballs)
+        _DistrictRecord.DistrictDataSet = QSSXDSProxy.ReturnMFAsDataTable(districtTable)
 
         'get the transaction districts
 
@@ -1354,9 +1353,9 @@ Module EntryPoint
         AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessInit
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
-        Dim sendCommandInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
+        Dim taskInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
         ' Command 02, option 01 is sent with an empty body, and the reply content is not read.
-        SearchSocket.SendCommand(sendCommandInfo, New TELTANORDataStructures.ServerCommandInfo(sendCommandInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
+        SearchSocket.SendCommand(taskInfo, New TELTANORDataStructures.ServerCommandInfo(taskInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
 
         While _IsSearching
             System.Windows.Forms.Application.DoEvents()
@@ -1389,9 +1388,9 @@ Module EntryPoint
         AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessInit
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
-        Dim sendCommandInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
+        Dim taskInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
         ' Command 03, option 01 is sent with an empty body, and the reply content is not read.
-        SearchSocket.SendCommand(sendCommandInfo, New TELTANORDataStructures.ServerCommandInfo(sendCommandInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
+        SearchSocket.SendCommand(taskInfo, New TELTANORDataStructures.ServerCommandInfo(taskInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
 
         While _IsSearching
             System.Windows.Forms.Application.DoEvents()
@@ -1430,8 +1429,8 @@ Module EntryPoint
         AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessMasterFile
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
-        Dim sendCommandInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
-        SearchSocket.SendCommand(sendCommandInfo, New TELTANORDataStructures.ServerCommandInfo(sendCommandInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
+        Dim taskInfo = New TELTANORDataStructures.ServerTaskInfo("HRE", "HRMFMNT", "GENERAL")
+        SearchSocket.SendCommand(taskInfo, New TELTANORDataStructures.ServerCommandInfo(taskInfo, strSendCmd, strSendOpt, "00", "N", sendRequestString))
 
         While _IsSearching
             System.Windows.Forms.Application.DoEvents()

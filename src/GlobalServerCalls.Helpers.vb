@@ -220,7 +220,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         Catch ex As Exception
         End Try
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessuthorizedPositionReturn
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessAuthorizedPositionReturn
         Catch ex As Exception
         End Try
         Try

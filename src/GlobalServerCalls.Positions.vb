@@ -409,7 +409,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
 
-        AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessuthorizedPositionReturn
+        AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessAuthorizedPositionReturn
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _MySocket = _MySocketProxy
@@ -434,7 +434,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
 
     End Function
-    Private Shared Sub ProcessuthorizedPositionReturn(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+    Private Shared Sub ProcessAuthorizedPositionReturn(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         ' Only a reply with command 04 and option 54 ends this wait.
         If MH.strCmd = "04" And MH.strOption = "54" Then
             'Process all records.

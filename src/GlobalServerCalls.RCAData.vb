@@ -21,7 +21,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         ''' </summary>
         Private Function GetRetirementMonth(ByVal RetSys As String, ByVal RetPeriod As String) As String
             'The Retirement System and Retirement System Period determine the Retirement Month
-            Dim holdRetirementPeriod As String = ""
+            Dim retirementMonth As String = ""
 
             Try
                 Select Case RetSys
@@ -32,40 +32,40 @@ Partial Public NotInheritable Class GlobalServerCalls
                     Case "01"
                         If RetPeriod = "01" OrElse RetPeriod = "21" OrElse RetPeriod = "41" OrElse RetPeriod = "61" _
                             OrElse RetPeriod = "81" OrElse RetPeriod = "33" OrElse RetPeriod = "34" Then
-                            holdRetirementPeriod = "07"
+                            retirementMonth = "07"
                         ElseIf RetPeriod = "02" OrElse RetPeriod = "22" OrElse RetPeriod = "42" OrElse RetPeriod = "62" _
                             OrElse RetPeriod = "82" OrElse RetPeriod = "35" OrElse RetPeriod = "36" Then
-                            holdRetirementPeriod = "08"
+                            retirementMonth = "08"
                         ElseIf RetPeriod = "03" OrElse RetPeriod = "23" OrElse RetPeriod = "43" OrElse RetPeriod = "63" _
                             OrElse RetPeriod = "83" OrElse RetPeriod = "37" OrElse RetPeriod = "38" Then
-                            holdRetirementPeriod = "09"
+                            retirementMonth = "09"
                         ElseIf RetPeriod = "04" OrElse RetPeriod = "24" OrElse RetPeriod = "44" OrElse RetPeriod = "64" _
                             OrElse RetPeriod = "84" OrElse RetPeriod = "39" OrElse RetPeriod = "40" Then
-                            holdRetirementPeriod = "10"
+                            retirementMonth = "10"
                         ElseIf RetPeriod = "05" OrElse RetPeriod = "25" OrElse RetPeriod = "45" OrElse RetPeriod = "65" _
                             OrElse RetPeriod = "85" OrElse RetPeriod = "53" OrElse RetPeriod = "54" Then
-                            holdRetirementPeriod = "11"
+                            retirementMonth = "11"
                         ElseIf RetPeriod = "06" OrElse RetPeriod = "26" OrElse RetPeriod = "46" OrElse RetPeriod = "66" _
                             OrElse RetPeriod = "86" OrElse RetPeriod = "55" OrElse RetPeriod = "56" Then
-                            holdRetirementPeriod = "12"
+                            retirementMonth = "12"
                         ElseIf RetPeriod = "07" OrElse RetPeriod = "27" OrElse RetPeriod = "47" OrElse RetPeriod = "67" _
                             OrElse RetPeriod = "87" OrElse RetPeriod = "57" OrElse RetPeriod = "58" Then
-                            holdRetirementPeriod = "01"
+                            retirementMonth = "01"
                         ElseIf RetPeriod = "08" OrElse RetPeriod = "28" OrElse RetPeriod = "48" OrElse RetPeriod = "68" _
                             OrElse RetPeriod = "88" OrElse RetPeriod = "59" OrElse RetPeriod = "60" Then
-                            holdRetirementPeriod = "02"
+                            retirementMonth = "02"
                         ElseIf RetPeriod = "09" OrElse RetPeriod = "29" OrElse RetPeriod = "49" OrElse RetPeriod = "69" _
                             OrElse RetPeriod = "89" OrElse RetPeriod = "73" OrElse RetPeriod = "74" Then
-                            holdRetirementPeriod = "03"
+                            retirementMonth = "03"
                         ElseIf RetPeriod = "10" OrElse RetPeriod = "30" OrElse RetPeriod = "50" OrElse RetPeriod = "70" _
                             OrElse RetPeriod = "90" OrElse RetPeriod = "75" OrElse RetPeriod = "76" Then
-                            holdRetirementPeriod = "04"
+                            retirementMonth = "04"
                         ElseIf RetPeriod = "11" OrElse RetPeriod = "31" OrElse RetPeriod = "51" OrElse RetPeriod = "71" _
                             OrElse RetPeriod = "91" OrElse RetPeriod = "77" OrElse RetPeriod = "78" Then
-                            holdRetirementPeriod = "05"
+                            retirementMonth = "05"
                         ElseIf RetPeriod = "12" OrElse RetPeriod = "32" OrElse RetPeriod = "52" OrElse RetPeriod = "72" _
                             OrElse RetPeriod = "92" OrElse RetPeriod = "79" OrElse RetPeriod = "80" Then
-                            holdRetirementPeriod = "06"
+                            retirementMonth = "06"
                         ElseIf RetPeriod = "13" OrElse RetPeriod = "14" OrElse RetPeriod = "15" OrElse RetPeriod = "16" _
                             OrElse RetPeriod = "17" OrElse RetPeriod = "18" OrElse RetPeriod = "19" OrElse RetPeriod = "20" _
                             OrElse RetPeriod = "93" OrElse RetPeriod = "94" OrElse RetPeriod = "95" OrElse RetPeriod = "96" _
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
                             ' Codes 13-20 and 93-99 give "13", which is not one of the months
                             ' 01-12. "00" is not listed and gives "".
-                            holdRetirementPeriod = "13"
+                            retirementMonth = "13"
                         End If
                     Case "02"
                         ' System "02" uses calendar months: a code from 01 to 96 maps to ((code -
@@ -81,40 +81,40 @@ Partial Public NotInheritable Class GlobalServerCalls
                         ' "00" are not listed and give "".
                         If RetPeriod = "01" OrElse RetPeriod = "13" OrElse RetPeriod = "25" OrElse RetPeriod = "37" _
                              OrElse RetPeriod = "49" OrElse RetPeriod = "61" OrElse RetPeriod = "73" OrElse RetPeriod = "85" Then
-                            holdRetirementPeriod = "01"
+                            retirementMonth = "01"
                         ElseIf RetPeriod = "02" OrElse RetPeriod = "14" OrElse RetPeriod = "26" OrElse RetPeriod = "38" _
                              OrElse RetPeriod = "50" OrElse RetPeriod = "62" OrElse RetPeriod = "74" OrElse RetPeriod = "86" Then
-                            holdRetirementPeriod = "02"
+                            retirementMonth = "02"
                         ElseIf RetPeriod = "03" OrElse RetPeriod = "15" OrElse RetPeriod = "27" OrElse RetPeriod = "39" _
                              OrElse RetPeriod = "51" OrElse RetPeriod = "63" OrElse RetPeriod = "75" OrElse RetPeriod = "87" Then
-                            holdRetirementPeriod = "03"
+                            retirementMonth = "03"
                         ElseIf RetPeriod = "04" OrElse RetPeriod = "16" OrElse RetPeriod = "28" OrElse RetPeriod = "40" _
                              OrElse RetPeriod = "52" OrElse RetPeriod = "64" OrElse RetPeriod = "76" OrElse RetPeriod = "88" Then
-                            holdRetirementPeriod = "04"
+                            retirementMonth = "04"
                         ElseIf RetPeriod = "05" OrElse RetPeriod = "17" OrElse RetPeriod = "29" OrElse RetPeriod = "41" _
                              OrElse RetPeriod = "53" OrElse RetPeriod = "65" OrElse RetPeriod = "77" OrElse RetPeriod = "89" Then
-                            holdRetirementPeriod = "05"
+                            retirementMonth = "05"
                         ElseIf RetPeriod = "06" OrElse RetPeriod = "18" OrElse RetPeriod = "30" OrElse RetPeriod = "42" _
                              OrElse RetPeriod = "54" OrElse RetPeriod = "66" OrElse RetPeriod = "78" OrElse RetPeriod = "90" Then
-                            holdRetirementPeriod = "06"
+                            retirementMonth = "06"
                         ElseIf RetPeriod = "07" OrElse RetPeriod = "19" OrElse RetPeriod = "31" OrElse RetPeriod = "43" _
                              OrElse RetPeriod = "55" OrElse RetPeriod = "67" OrElse RetPeriod = "79" OrElse RetPeriod = "91" Then
-                            holdRetirementPeriod = "07"
+                            retirementMonth = "07"
                         ElseIf RetPeriod = "08" OrElse RetPeriod = "20" OrElse RetPeriod = "32" OrElse RetPeriod = "44" _
                              OrElse RetPeriod = "56" OrElse RetPeriod = "68" OrElse RetPeriod = "80" OrElse RetPeriod = "92" Then
-                            holdRetirementPeriod = "08"
+                            retirementMonth = "08"
                         ElseIf RetPeriod = "09" OrElse RetPeriod = "21" OrElse RetPeriod = "33" OrElse RetPeriod = "45" _
                              OrElse RetPeriod = "57" OrElse RetPeriod = "69" OrElse RetPeriod = "81" OrElse RetPeriod = "93" Then
-                            holdRetirementPeriod = "09"
+                            retirementMonth = "09"
                         ElseIf RetPeriod = "10" OrElse RetPeriod = "22" OrElse RetPeriod = "34" OrElse RetPeriod = "46" _
                              OrElse RetPeriod = "58" OrElse RetPeriod = "70" OrElse RetPeriod = "82" OrElse RetPeriod = "94" Then
-                            holdRetirementPeriod = "10"
+                            retirementMonth = "10"
                         ElseIf RetPeriod = "11" OrElse RetPeriod = "23" OrElse RetPeriod = "35" OrElse RetPeriod = "47" _
                              OrElse RetPeriod = "59" OrElse RetPeriod = "71" OrElse RetPeriod = "83" OrElse RetPeriod = "95" Then
-                            holdRetirementPeriod = "11"
+                            retirementMonth = "11"
                         ElseIf RetPeriod = "12" OrElse RetPeriod = "24" OrElse RetPeriod = "36" OrElse RetPeriod = "48" _
                              OrElse RetPeriod = "60" OrElse RetPeriod = "72" OrElse RetPeriod = "84" OrElse RetPeriod = "96" Then
-                            holdRetirementPeriod = "12"
+                            retirementMonth = "12"
                         End If
                 End Select
 
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
             End Try
 
-            GetRetirementMonth = holdRetirementPeriod
+            GetRetirementMonth = retirementMonth
 
         End Function
 

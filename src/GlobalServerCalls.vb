@@ -386,15 +386,15 @@ Partial Public NotInheritable Class GlobalServerCalls
                 Exit Sub
             End If
 
-            Dim jCodeRecords() As String = SplitRecords(tmpArray, CInt(MH.strRec_Size), False)
+            Dim locationRecords() As String = SplitRecords(tmpArray, CInt(MH.strRec_Size), False)
             Try
                 Select Case MH.strStatus
                     Case "03"   'Success
                         Dim iRecSize As Integer = LOCATION.GetSize(_MySocketProxy.ServerDataType)
-                        ReDim _Locations(UBound(jCodeRecords))
-                        For i As Integer = 0 To UBound(jCodeRecords)
+                        ReDim _Locations(UBound(locationRecords))
+                        For i As Integer = 0 To UBound(locationRecords)
                             Dim LocationRec As New LOCATION
-                            LocationRec = LocationRec.FromString(Mid(jCodeRecords(i), 1, iRecSize), _MySocketProxy.ServerDataType)
+                            LocationRec = LocationRec.FromString(Mid(locationRecords(i), 1, iRecSize), _MySocketProxy.ServerDataType)
 
                             _Locations(i) = LocationRec
                         Next

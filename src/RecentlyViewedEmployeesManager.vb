@@ -170,7 +170,7 @@
 
     End Sub
 
-    Public Sub RemoveEmployee(ByVal newEmp As Employee)
+    Public Sub RemoveEmployee(ByVal theEmp As Employee)
 
         If _RecentlyViewedEmployees IsNot Nothing Then
 
@@ -181,8 +181,8 @@
 
 
                 For i As Integer = 0 To emps.Length - 1
-                    'filter out newEmp
-                    If emps(i).DI0SSNKey <> newEmp.DI0SSNKey Then
+                    'filter out theEmp
+                    If emps(i).DI0SSNKey <> theEmp.DI0SSNKey Then
                         ReDim Preserve newEmps(newEmpsIndex)
                         newEmps(newEmpsIndex) = emps(i)
                         newEmpsIndex += 1

@@ -423,19 +423,19 @@ Partial Public NotInheritable Class UserSecurityManager
         ''' Parses the setting
         ''' </summary>
         ''' <param name="p1"></param>
-        Private Shared Sub Parse(p1 As String)
+        Private Shared Sub Parse(str As String)
             ' Any failure leaves the flags as already set, and the remaining lines still run.
             On Error Resume Next
             ' A whitespace-only value is not skipped here, but spaces never match "Yy", so all
             ' three flags come out False.
-            If String.IsNullOrEmpty(p1) Then Exit Sub
+            If String.IsNullOrEmpty(str) Then Exit Sub
             ' Padding to 3 guarantees each Substring yields one character. String.Contains returns
             ' True for an empty string, so this padding also prevents a false match. Position 1 is
             ' N, position 2 is X, position 3 is G/B.
-            p1 = p1.PadRight(3)
-            AllowN = ("Yy".Contains(p1.Substring(0, 1)))
-            AllowX = ("Yy".Contains(p1.Substring(1, 1)))
-            AllowGB = ("Yy".Contains(p1.Substring(2, 1)))
+            str = str.PadRight(3)
+            AllowN = ("Yy".Contains(str.Substring(0, 1)))
+            AllowX = ("Yy".Contains(str.Substring(1, 1)))
+            AllowGB = ("Yy".Contains(str.Substring(2, 1)))
         End Sub
     End Class
 

@@ -97,31 +97,31 @@ Public Class dlgScreenShot
             Return Nothing
         End If
         Dim h As Int32 = frm.Handle
-        Dim hDC As IntPtr
-        Dim BMDC As Int32
+        Dim bitmapDC As IntPtr
+        Dim windowDC As Int32
         Dim b As Bitmap = Nothing
         Dim w As Int32
         w = frm.Width
-        Dim t As Int32
-        t = frm.Height
-        ' Form width/height will be used.
+        Dim formHeight As Int32
+        formHeight = frm.Height
+        ' Form width/formHeight will be used.
 
         Try
-            b = New Bitmap(w, t)
+            b = New Bitmap(w, formHeight)
             Using g As Graphics = Graphics.FromImage(b)
 
                 ' The window DC covers the whole window, title bar included, so its size matches Width
-                ' and Height.
-                BMDC = GetWindowDC(h)
-                hDC = g.GetHdc
+                ' and formHeight.
+                windowDC = GetWindowDC(h)
+                bitmapDC = g.GetHdc
                 Try
-                    BitBlt(hDC.ToInt32, 0, 0, w, t, BMDC, 0, 0, SRCCOPY)
+                    BitBlt(bitmapDC.ToInt32, 0, 0, w, formHeight, windowDC, 0, 0, SRCCOPY)
                 Finally
-                    ' Each DC is released by the side that obtained it: Graphics for its own HDC,
+                    ' Each DC is released by the side that obtained it: Graphics for its own bitmapDC,
                     ' ReleaseDC for the window DC.
-                    g.ReleaseHdc(hDC)
+                    g.ReleaseHdc(bitmapDC)
 
-                    ReleaseDC(h, BMDC)
+                    ReleaseDC(h, windowDC)
                 End Try
             End Using
         Catch ex As Exception

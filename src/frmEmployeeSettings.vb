@@ -848,7 +848,7 @@ Friend Class frmEmployeeSettings
 
         'main form
         With EntryPoint._mainForm
-            With CType(.grdResults, DataGridView)
+            With .grdResults
                 ' Both the plain and the alternating row styles get the selection colors, so every
                 ' selected row looks the same.
                 .RowsDefaultCellStyle.SelectionBackColor = _GridHighlightBackColor
@@ -940,7 +940,7 @@ Friend Class frmEmployeeSettings
 
     Private Sub blinkTimer_Tick(sender As Object, e As EventArgs) Handles blinkTimer.Tick
         ' Holds the text restored after each blank phase, kept across ticks.
-        Static st As String = "Sample Blinking Text"
+        Static sampleText As String = "Sample Blinking Text"
         Try
             With Me.lblBlinkPreview
                 .Text = String.Empty
@@ -953,7 +953,7 @@ Friend Class frmEmployeeSettings
                 Do While DateAndTime.Timer - startTime <= 0.5
                     System.Windows.Forms.Application.DoEvents()
                 Loop
-                .Text = st
+                .Text = sampleText
                 CurrentEmployee.TerminationDate = Date.Today
                 lblSampleEmployeeInfo.Invalidate()
                 lblSampleEmployeeInfo.Invalidate()
@@ -1052,14 +1052,14 @@ Friend Class frmEmployeeSettings
                     Try
                         'determine indentation string
                         Dim sz As SizeF = canvas.MeasureString(vbTab, tsl.Font)
-                        Dim doubletabwidth As Single = sz.Width
+                        Dim tabWidth As Single = sz.Width
                         sz = canvas.MeasureString(Space(1), tsl.Font)
                         Dim spacewidth As Single = sz.Width
                         ' One indent step is half the tab width, counted in spaces. For example, a
                         ' 32 px tab and a 4 px space give 8, halved to 4 spaces, and level 3 then
                         ' appends two steps, which is 8 spaces. The Integer conversions round,
                         ' with halves going to even.
-                        Dim spaces As Integer = CType(CType(doubletabwidth / spacewidth, Integer) / 2, Integer)
+                        Dim spaces As Integer = CType(CType(tabWidth / spacewidth, Integer) / 2, Integer)
                         If spaces > 0 Then indentationString = Space(spaces)
                     Catch ex As Exception
 

@@ -342,7 +342,7 @@ Public Class frmMasterfileDataCache
                                     Dim objKeys = CallByName(MyObject, "Keys", CallType.Get)
 
                                     If Not IsNothing(objDateTimeStamp) Then
-                                        SetInformation(CStr(Member.Name), objDateTimeStamp, objDisplayName, objKeys)
+                                        SetInformation(Member.Name, objDateTimeStamp, objDisplayName, objKeys)
                                     End If
                                 End If
                             End If
@@ -404,7 +404,7 @@ Public Class frmMasterfileDataCache
             Dim strDi As String = _DistrictRecord(UserDiNo)
             CoreRoutines.SetupFormCaption(Me, _ScreenTitle, strDi)
         Catch ex As Exception
-            CoreRoutines.SetupFormCaption(Me, _ScreenTitle, CStr(UserDiNo & " - NO NAME"))
+            CoreRoutines.SetupFormCaption(Me, _ScreenTitle, UserDiNo & " - NO NAME")
         End Try
     End Sub
 
@@ -550,7 +550,6 @@ Public Class frmMasterfileDataCache
     ''' no mapping, and callers keep the derived name in that case.
     ''' </summary>
     Public Shared Function SpecialMasterFile(ByVal FileName As String) As String
-        Dim stringStuff As String = ""
         Try
             If FileName = "PERPAY_D_PC_SCHEDULE_CACHE" Then
                 Return "PERPAY_D_PC_SCHEDULE_ENHANCED_CACHE"
@@ -561,7 +560,7 @@ Public Class frmMasterfileDataCache
         Catch ex As Exception
 
         End Try
-        Return stringStuff
+        Return ""
     End Function
 
 #Region "Get Records Section"
@@ -586,7 +585,7 @@ Public Class frmMasterfileDataCache
         _MFSCB.SuppressStatus = True
         Dim strBuffer As String = ""
         Try
-            strBuffer = strBuffer.PadRight(89, CStr(" "))
+            strBuffer = strBuffer.PadRight(89, " "c)
         Catch ex As Exception
 
         End Try
@@ -659,19 +658,19 @@ Public Class frmMasterfileDataCache
 
                             Dim myNewRow As DataRow = _MasterfileRecs.NewRow()
 
-                            Dim stringStuff As String
+                            Dim cacheTypeName As String
                             ' The cache type name is derived from the key. For example, Mfkey
                             ' "PERPAY.D.SCHEDULE" becomes "PERPAY_D_SCHEDULE_CACHE", and
                             ' SpecialMasterFile then maps it to
                             ' "PERPAY_D_PC_SCHEDULE_STANDARD_CACHE".
-                            stringStuff = oMFR.Mfkey.Replace(".", "_")
-                            stringStuff = stringStuff & "_CACHE"
-                            If SpecialMasterFile(stringStuff) <> "" Then
-                                stringStuff = SpecialMasterFile(stringStuff)
+                            cacheTypeName = oMFR.Mfkey.Replace(".", "_")
+                            cacheTypeName = cacheTypeName & "_CACHE"
+                            If SpecialMasterFile(cacheTypeName) <> "" Then
+                                cacheTypeName = SpecialMasterFile(cacheTypeName)
                             End If
-                            myNewRow("FileName") = CStr(stringStuff)
+                            myNewRow("FileName") = cacheTypeName
                             myNewRow("ServerDateTime") = CStr(oMFR.DateTime)
-                            myNewRow("DisplayName") = CStr(oMFR.Mfkey)
+                            myNewRow("DisplayName") = oMFR.Mfkey
                             ' Each row starts as "N" so that it is removed unless LoadData finds a
                             ' matching cache.
                             myNewRow("OnFile") = "N"

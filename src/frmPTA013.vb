@@ -171,11 +171,11 @@ too:
     End Function
 
     Private Function SetupGridSettings() As String
-        Dim cft As Boolean = True
-        Dim sft As Boolean = False
-        Dim tht As Boolean = False
-        Dim fot As Boolean = False
-        Dim fft As Boolean = False
+        Dim showWeek1 As Boolean = True
+        Dim showWeek2 As Boolean = False
+        Dim showWeek3 As Boolean = False
+        Dim showWeek4 As Boolean = False
+        Dim showWeek5 As Boolean = False
         Dim strSecurity As String
         ' The week columns shown depend on the third character of the PTA010 user security string.
         ' "1" shows week 1 only, "2" weeks 1-2, "3" or blank weeks 1-3, "4" weeks 1-4, "5" all
@@ -185,22 +185,22 @@ too:
         Select Case strSecurity
             Case "1"
             Case "2"
-                sft = True
+                showWeek2 = True
             Case "3", " "
-                sft = True
-                tht = True
+                showWeek2 = True
+                showWeek3 = True
             Case "4"
-                sft = True
-                tht = True
-                fot = True
+                showWeek2 = True
+                showWeek3 = True
+                showWeek4 = True
             Case "5"
-                sft = True
-                tht = True
-                fot = True
-                fft = True
+                showWeek2 = True
+                showWeek3 = True
+                showWeek4 = True
+                showWeek5 = True
             Case Else
-                sft = True
-                tht = True
+                showWeek2 = True
+                showWeek3 = True
         End Select
         With qgrdHours
             .Columns.Clear()
@@ -272,7 +272,7 @@ too:
             .Columns.Add(New TELTANORMoneyTextBoxColumn2)
             .Columns(_GRD_WEEK1_INDEX).Name = "WEEK1"
             .Columns("WEEK1").HeaderText = "Week 1"
-            .Columns("WEEK1").Visible = cft
+            .Columns("WEEK1").Visible = showWeek1
             .Columns("WEEK1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("WEEK1").Width = 50
             ' Week columns are made read-only only if formMode is already View_Blank_Only when the
@@ -286,7 +286,7 @@ too:
             .Columns.Add(New TELTANORMoneyTextBoxColumn2)
             .Columns(_GRD_WEEK2_INDEX).Name = "WEEK2"
             .Columns("WEEK2").HeaderText = "Week 2"
-            .Columns("WEEK2").Visible = sft
+            .Columns("WEEK2").Visible = showWeek2
             .Columns("WEEK2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("WEEK2").Width = 50
             If formMode = TELTANOREnumerations.DATA_FORM_MODE.View_Blank_Only Then
@@ -298,7 +298,7 @@ too:
             .Columns.Add(New TELTANORMoneyTextBoxColumn2)
             .Columns(_GRD_WEEK3_INDEX).Name = "WEEK3"
             .Columns("WEEK3").HeaderText = "Week 3"
-            .Columns("WEEK3").Visible = tht
+            .Columns("WEEK3").Visible = showWeek3
             .Columns("WEEK3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("WEEK3").Width = 50
             If formMode = TELTANOREnumerations.DATA_FORM_MODE.View_Blank_Only Then
@@ -310,7 +310,7 @@ too:
             .Columns.Add(New TELTANORMoneyTextBoxColumn2)
             .Columns(_GRD_WEEK4_INDEX).Name = "WEEK4"
             .Columns("WEEK4").HeaderText = "Week 4"
-            .Columns("WEEK4").Visible = fot
+            .Columns("WEEK4").Visible = showWeek4
             .Columns("WEEK4").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("WEEK4").Width = 50
             If formMode = TELTANOREnumerations.DATA_FORM_MODE.View_Blank_Only Then
@@ -322,7 +322,7 @@ too:
             .Columns.Add(New TELTANORMoneyTextBoxColumn2)
             .Columns(_GRD_WEEK5_INDEX).Name = "WEEK5"
             .Columns("WEEK5").HeaderText = "Week 5"
-            .Columns("WEEK5").Visible = fft
+            .Columns("WEEK5").Visible = showWeek5
             .Columns("WEEK5").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("WEEK5").Width = 50
             If formMode = TELTANOREnumerations.DATA_FORM_MODE.View_Blank_Only Then
@@ -594,12 +594,12 @@ too:
             AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
             t = New ServerTaskInfo("HRE", "HRPTA", "GENERAL")
 
-            Dim y As ServerCommandInfo = New ServerCommandInfo(t, strOp, strTType, strTable, "N", strDataString)
+            Dim cmdInfo As ServerCommandInfo = New ServerCommandInfo(t, strOp, strTType, strTable, "N", strDataString)
             ' The record count goes with the block; it is 40, or fewer in the last block, e.g. 15
             ' for 95 rows.
-            y.NumberOfRecords = howmanylines.ToString
+            cmdInfo.NumberOfRecords = howmanylines.ToString
             With SearchSocket
-                .CommandInfo = y
+                .CommandInfo = cmdInfo
                 .SendCommand(t, .CommandInfo)
                 ' pass command information to server
             End With
@@ -676,8 +676,8 @@ too:
         strDataString = strDataString & qcmbFormat.SelectedValue.ToString
         strDataString = strDataString & _CurrEmp.SSN  '11 characters
         strDataString = strDataString & _CurrPayLine("ACCT_CLASS").ToString.PadRight(64, " "c) '64 characters
-        strDataString = strDataString & _CurrPayLine("ACCT_PPP_SEQ").ToString.ToString.PadLeft(2, "0"c) '2 characters
-        strDataString = strDataString & _CurrPayLine("ACCT_PPA_SEQ").ToString.ToString.PadLeft(2, "0"c) '2 characters
+        strDataString = strDataString & _CurrPayLine("ACCT_PPP_SEQ").ToString.PadLeft(2, "0"c) '2 characters
+        strDataString = strDataString & _CurrPayLine("ACCT_PPA_SEQ").ToString.PadLeft(2, "0"c) '2 characters
         ' RATE goes as five digits with the decimal point removed. For example, "12.50" becomes
         ' "1250" and then "01250". This relies on the text carrying exactly two decimals.
         strDataString = strDataString & _CurrPayLine("RATE").ToString.Replace(".", "").PadLeft(5, "0"c)  '5 characters
@@ -1075,12 +1075,12 @@ too:
         Dim strfilter As String = "FormNo = '" & qcmbFormat.SelectedValue.ToString & "'"
         drarray = _FormDataTable.Select(strfilter)
 
-        Dim strDist As String = ""
+        Dim strSite As String = ""
         ' Pay lines are filtered by the site of the selected form. When no form matches, the site
         ' is empty.
-        If drarray.Length > 0 Then strDist = drarray(0)("FormSiteNo").ToString
+        If drarray.Length > 0 Then strSite = drarray(0)("FormSiteNo").ToString
 
-        GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strDist)
+        GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strSite)
 
         With qcmbPayLine
             .DataSource = _PayLineDataTable
@@ -1151,10 +1151,10 @@ too:
                 Dim strfilter As String = "FormNo = '" & qcmbFormat.SelectedValue.ToString & "'"
                 drarray = _FormDataTable.Select(strfilter)
 
-                Dim strDist As String = ""
-                If drarray.Length > 0 Then strDist = drarray(0)("FormSiteNo").ToString
+                Dim strSite As String = ""
+                If drarray.Length > 0 Then strSite = drarray(0)("FormSiteNo").ToString
 
-                GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strDist)
+                GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strSite)
 
                 With qcmbPayLine
                     .DataSource = _PayLineDataTable
@@ -1201,10 +1201,10 @@ too:
             Dim strfilter As String = "FormNo = '" & qcmbFormat.SelectedValue.ToString & "'"
             drarray = _FormDataTable.Select(strfilter)
 
-            Dim strDist As String = ""
-            If drarray.Length > 0 Then strDist = drarray(0)("FormSiteNo").ToString
+            Dim strSite As String = ""
+            If drarray.Length > 0 Then strSite = drarray(0)("FormSiteNo").ToString
 
-            GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strDist)
+            GlobalServerCalls.GetPayLineRecords(EntryPoint._MySocketProxy, TELTANORClass.UserDiNo, TELTANORClass.UserYear, _CurrEmp.SSN, strSite)
 
             With qcmbPayLine
                 .DataSource = _PayLineDataTable

@@ -591,14 +591,14 @@ Public Class frmReport
                 .qdateStart.Focus()
                 Return True
             ElseIf InCurrentFiscalYear(.qdateStart.DateOnScreen, UserYear) = False Then
-                DisplayMsg("Start Date must be in fiscal year " & UserYear.ToString)
+                DisplayMsg("Start Date must be in fiscal year " & UserYear)
                 .qdateStart.Focus()
                 Return True
             ElseIf isZeroDate(.qdateEnd.DateOnScreen) Then
                 DisplayMsg("End Date is required")
                 Return True
             ElseIf InCurrentFiscalYear(.qdateEnd.DateOnScreen, UserYear) = False Then
-                DisplayMsg("End Date must be in fiscal year " & UserYear.ToString)
+                DisplayMsg("End Date must be in fiscal year " & UserYear)
                 .qdateEnd.Focus()
                 Return True
             ElseIf CheckGenericRange(.qdateStart, .qdateEnd, True) = False Then
@@ -927,14 +927,14 @@ Public Class frmReport
             'check if any codes exist
             Dim c As Integer
             Dim codename As String
-            Dim chkbx As TELTANORTextBox
+            Dim codeBox As TELTANORTextBox
             ' Code boxes are found by name, from qtxtCode1 to qtxtCode10. Names that do not exist
             ' on the control are skipped, so only the codes present are saved.
             For c = 1 To 10
                 codename = "qtxtCode" & c.ToString
                 If .Controls.ContainsKey(codename) Then
-                    chkbx = CType(.Controls(codename), TELTANORTextBox)
-                    Preset.AddBulkTagValue("Code" & c.ToString, chkbx.Text, False)
+                    codeBox = CType(.Controls(codename), TELTANORTextBox)
+                    Preset.AddBulkTagValue("Code" & c.ToString, codeBox.Text, False)
                 End If
             Next
 
@@ -1230,12 +1230,12 @@ Public Class frmReport
                 'check if any codes exist
                 Dim c As Integer
                 Dim codename As String
-                Dim chkbx As TELTANORTextBox
+                Dim codeBox As TELTANORTextBox
                 For c = 1 To 10
                     codename = "qtxtCode" & c.ToString
                     If .Controls.ContainsKey(codename) Then
-                        chkbx = CType(.Controls(codename), TELTANORTextBox)
-                        chkbx.Text = Preset.BulkTagsValue("Code" & c.ToString, "")
+                        codeBox = CType(.Controls(codename), TELTANORTextBox)
+                        codeBox.Text = Preset.BulkTagsValue("Code" & c.ToString, "")
                     End If
                 Next
 
@@ -1329,7 +1329,7 @@ Public Class frmReport
         Try
             If combo.Enabled Then
                 For i As Integer = 0 To combo.Items.Count
-                    If (combo.Items(i).ToString().Substring(0, 2) = String.Format("{0:00}", Val(Preset.BulkTagsValue(fieldname, UserDiNo.ToString())))) Then
+                    If (combo.Items(i).ToString().Substring(0, 2) = String.Format("{0:00}", Val(Preset.BulkTagsValue(fieldname, UserDiNo)))) Then
                         combo.SelectedIndex = i
                         Exit For
                     End If
@@ -1350,7 +1350,7 @@ Public Class frmReport
         Try
             If combo.Enabled Then
                 For i As Integer = 0 To combo.Items.Count
-                    If combo.Items(i).ToString().Substring(0, 3).Trim.PadLeft(3, "0"c) = String.Format("{0:000}", Val(Preset.BulkTagsValue(fieldname, UserDiNo.ToString()))) Then
+                    If combo.Items(i).ToString().Substring(0, 3).Trim.PadLeft(3, "0"c) = String.Format("{0:000}", Val(Preset.BulkTagsValue(fieldname, UserDiNo))) Then
                         combo.SelectedIndex = i
                         Exit For
                     End If

@@ -102,7 +102,7 @@ Partial Module modGlobal
             normTextString = strNT.ToString
 
 
-            Dim seird As Single
+            Dim xPos As Single
 
             Dim termString As String = Nothing
             Dim termBlinkString As String = String.Empty
@@ -202,7 +202,7 @@ Partial Module modGlobal
             'We use a StaticProperty Dictionary to ensure that different Tool
             ' Strip Labels don't push each other's 'isBlink' state out of phase
 
-            Dim bt As Boolean
+            Dim blinkSuppressed As Boolean
             Static isBlink As Boolean = True
 
 
@@ -211,7 +211,7 @@ Partial Module modGlobal
 
             'Let's make sure that the strip does not make false blinks
             ' in case of formActivation (timer wasn't active before since form is deactive, but the last blink status if!
-            bt = False
+            blinkSuppressed = False
 
             ' Blink phase is kept per label so that several labels sharing one timer do not toggle
             ' each other out of phase. The first paint of a label stores True, so its termination
@@ -229,7 +229,7 @@ Partial Module modGlobal
                         'Make sure to deactivate blink on inactive forms
                         If frm Is Nothing OrElse Not frm Is Form.ActiveForm Then
                             isBlink = True
-                            bt = True
+                            blinkSuppressed = True
                         ElseIf Not frm_FirstForm Is frm Then
                             isBlink = False
                             frm_FirstForm = frm
@@ -253,7 +253,7 @@ Partial Module modGlobal
             ' EmployeeLoader.blinkTimer.Interval property to (de)synchronize it
             ' with the other timers.  NO, Blinking on non-active forms was depriving 
             ' Timers of their CPU time, it doesn't seem to for VB6
-            If Not bt Then
+            If Not blinkSuppressed Then
                 If isBlink Then
                     'Use a scaled blink interval.
                     EmployeeLoader.blinkTimer.Interval = CInt(7500 / SettingsTerminatedEmployeeBlinkSettings.BlinkInterval)
@@ -271,30 +271,30 @@ Partial Module modGlobal
             End If
 
             'Finally, draw the text to the ToolStripLabel
-            seird = 5
+            xPos = 5
 
             'Print text
             If applicantChk Then
                 ' Applicants are marked by a bold italic name. The font is created on every paint.
                 Using fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
-                    gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+                    gr.DrawString(normTextString, fontF, textBrush, xPos, (rcBound.Height - szxNTF.Height) / 2)
                 End Using
             Else
-                gr.DrawString(normTextString, tsl.Font, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+                gr.DrawString(normTextString, tsl.Font, textBrush, xPos, (rcBound.Height - szxNTF.Height) / 2)
             End If
 
 
             ' The segments are laid left to right with a 5 px margin and 5 px gaps. For example, a
             ' name 80 px wide puts the next segment at x = 90. If that segment is 120 px wide, the
             ' termination text starts at x = 215.
-            seird = seird + szxNTF.Width + 5
-            gr.DrawString(formattedString, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
+            xPos = xPos + szxNTF.Width + 5
+            gr.DrawString(formattedString, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
 
-            seird = seird + szxF.Width + 5
-            gr.DrawString(termDisplayString, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
+            xPos = xPos + szxF.Width + 5
+            gr.DrawString(termDisplayString, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
 
-            seird = seird + szxT.Width + 5
-            gr.DrawString(keyCmts, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
+            xPos = xPos + szxT.Width + 5
+            gr.DrawString(keyCmts, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
 
         Catch ex As Exception
 
@@ -366,7 +366,7 @@ Partial Module modGlobal
         normTextString = strNT.ToString
 
 
-        Dim seird As Single
+        Dim xPos As Single
 
         Dim termString As String = Nothing
 
@@ -441,26 +441,26 @@ Partial Module modGlobal
         Dim szxT As SizeF = gr.MeasureString(termString, tsl.Font)
 
         'Finally, draw the text to the ToolStripLabel
-        seird = 5
+        xPos = 5
 
         'Print text
         If emp.IsApplicant Then
             Using fontF As New Font(tsl.Font.Name, tsl.Font.Size, FontStyle.Bold Or FontStyle.Italic)
-                gr.DrawString(normTextString, fontF, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+                gr.DrawString(normTextString, fontF, textBrush, xPos, (rcBound.Height - szxNTF.Height) / 2)
             End Using
         Else
-            gr.DrawString(normTextString, tsl.Font, textBrush, seird, (rcBound.Height - szxNTF.Height) / 2)
+            gr.DrawString(normTextString, tsl.Font, textBrush, xPos, (rcBound.Height - szxNTF.Height) / 2)
         End If
 
-        seird = seird + szxNTF.Width + 5
+        xPos = xPos + szxNTF.Width + 5
 
-        gr.DrawString(formattedString, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
-        seird = seird + szxF.Width + 5
+        gr.DrawString(formattedString, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
+        xPos = xPos + szxF.Width + 5
 
-        gr.DrawString(termString, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
-        seird = seird + szxT.Width + 5
+        gr.DrawString(termString, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
+        xPos = xPos + szxT.Width + 5
 
-        gr.DrawString(keyCmts, tsl.Font, textBrush, seird, (rcBound.Height - szxF.Height) / 2)
+        gr.DrawString(keyCmts, tsl.Font, textBrush, xPos, (rcBound.Height - szxF.Height) / 2)
 
         textBrush.Dispose()
         hatchBrush.Dispose()

@@ -146,7 +146,7 @@ Partial Module modGlobal
 
                                     Dim userTemplate As String = Mid(usec, 2, 9)
                                     Dim sb As New StringBuilder()
-                                    Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                    Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                     Dim uLen As Integer = userTemplate.Length
                                     'join the two numbers - replacing @ with the user entered 
                                     For i As Integer = 1 To uLen
@@ -157,7 +157,7 @@ Partial Module modGlobal
                                         End If
                                     Next
                                     arr(0) = FormatSSN(sb.ToString)
-                                    If DoesTempHaveA_0 Then
+                                    If templateHasAt Then
                                         'remove the additional spaces due to the formatssn conversion join
                                         arr(0) = arr(0).Replace(Space(1), "*")
                                     End If
@@ -173,7 +173,7 @@ Partial Module modGlobal
                                 Else
                                     Dim userTemplate As String = Mid(usec, 2, 9)
                                     Dim sb As New StringBuilder()
-                                    Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                    Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                     Dim uLen As Integer = userTemplate.Length
                                     'join the two numbers - replacing @ with the user entered 
                                     For i As Integer = 1 To uLen
@@ -184,7 +184,7 @@ Partial Module modGlobal
                                         End If
                                     Next
                                     arr(0) = FormatSSN(sb.ToString)
-                                    If DoesTempHaveA_0 Then
+                                    If templateHasAt Then
                                         'remove the additional spaces due to the formatssn conversion join
                                         arr(0) = arr(0).Replace(Space(1), "*")
                                     End If
@@ -197,7 +197,7 @@ Partial Module modGlobal
                             If e.IsApplicant Then
                                 Dim userTemplate As String = Mid(usec, 2, 9)
                                 Dim sb As New StringBuilder()
-                                Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                 Dim uLen As Integer = userTemplate.Length
                                 'join the two numbers - replacing @ with the user entered 
                                 For i As Integer = 1 To uLen
@@ -208,7 +208,7 @@ Partial Module modGlobal
                                     End If
                                 Next
                                 arr(0) = FormatSSN(sb.ToString)
-                                If DoesTempHaveA_0 Then
+                                If templateHasAt Then
                                     'remove the additional spaces due to the formatssn conversion join
                                     arr(0) = arr(0).Replace(Space(1), "*")
                                 End If
@@ -225,7 +225,7 @@ Partial Module modGlobal
                             Else
                                 Dim userTemplate As String = Mid(usec, 2, 9)
                                 Dim sb As New StringBuilder()
-                                Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                 Dim uLen As Integer = userTemplate.Length
                                 'join the two numbers - replacing @ with the user entered 
                                 For i As Integer = 1 To uLen
@@ -236,7 +236,7 @@ Partial Module modGlobal
                                     End If
                                 Next
                                 arr(0) = FormatSSN(sb.ToString)
-                                If DoesTempHaveA_0 Then
+                                If templateHasAt Then
                                     'remove the additional spaces due to the formatssn conversion join
                                     arr(0) = arr(0).Replace(Space(1), "*")
                                 End If
@@ -268,7 +268,7 @@ Partial Module modGlobal
                                 End If
                                 Dim userTemplate As String = Mid(usec, 2, 9)
                                 Dim sb As New StringBuilder()
-                                Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                 Dim uLen As Integer = userTemplate.Length
                                 'join the two numbers - replacing @ with the user entered 
                                 For i As Integer = 1 To uLen
@@ -279,7 +279,7 @@ Partial Module modGlobal
                                     End If
                                 Next
                                 arr(1) = FormatSSN(sb.ToString)
-                                If DoesTempHaveA_0 Then
+                                If templateHasAt Then
                                     'remove the additional spaces due to the formatssn conversion join
                                     arr(1) = arr(1).Replace(Space(1), "*")
                                 End If
@@ -297,7 +297,7 @@ Partial Module modGlobal
                                 End If
                                 Dim userTemplate As String = Mid(usec, 2, 9)
                                 Dim sb As New StringBuilder()
-                                Dim DoesTempHaveA_0 As Boolean = userTemplate.Contains("@")
+                                Dim templateHasAt As Boolean = userTemplate.Contains("@")
                                 Dim uLen As Integer = userTemplate.Length
                                 'join the two numbers - replacing @ with the user entered 
                                 For i As Integer = 1 To uLen
@@ -308,7 +308,7 @@ Partial Module modGlobal
                                     End If
                                 Next
                                 arr(1) = FormatSSN(sb.ToString)
-                                If DoesTempHaveA_0 Then
+                                If templateHasAt Then
                                     'remove the additional spaces due to the formatssn conversion join
                                     arr(1) = arr(1).Replace(Space(1), "*")
                                 End If
@@ -514,7 +514,7 @@ Partial Module modGlobal
         With qdd
             For i As Integer = 0 To .Items.Count - 1
                 strInput = .Items(i).ToString
-                sz = g.MeasureString(New String(strInput.ToCharArray), .Font)
+                sz = g.MeasureString(strInput, .Font)
 
                 If sz.Width > LongestWidth Then LongestWidth = sz.Width
             Next
@@ -536,7 +536,7 @@ Partial Module modGlobal
         With cbo
             For i As Integer = 0 To .Items.Count - 1
                 strInput = .Items(i).ToString
-                sz = g.MeasureString(New String(strInput.ToCharArray), .Font)
+                sz = g.MeasureString(strInput, .Font)
 
                 If sz.Width > LongestWidth Then LongestWidth = sz.Width
             Next
@@ -570,7 +570,7 @@ Partial Module modGlobal
 
             Using g As Graphics = qdd.CreateGraphics()
             Dim sz As SizeF
-            Dim bar As String
+            Dim itemText As String
             'we can change the font by changing the font style, font size
             'loop thru the table values and produce its length and store max only
             With qdd
@@ -578,8 +578,8 @@ Partial Module modGlobal
                 ' DBNull cells are not Nothing and measure as empty text.
                 For i As Integer = 0 To tbl.Rows.Count - 1
                     If tbl.Rows(i).Item(ColumnIndex) IsNot Nothing Then
-                        bar = tbl.Rows(i).Item(ColumnIndex).ToString
-                        sz = g.MeasureString(New String(bar.ToCharArray), .Font)
+                        itemText = tbl.Rows(i).Item(ColumnIndex).ToString
+                        sz = g.MeasureString(itemText, .Font)
 
                         If sz.Width > LongestWidth Then LongestWidth = sz.Width
                     End If

@@ -313,18 +313,18 @@ Partial Module modGlobal
     End Function
 
     Public Function StringToDouble(ByVal sNumber As String) As Double
-        Dim iReturn As Double
+        Dim dReturn As Double
 
         Try
             If sNumber IsNot Nothing Then sNumber = sNumber.Trim
             ' A failed TryParse leaves 0. Parsing uses the current culture's decimal and group
             ' separators.
-            Double.TryParse(sNumber, iReturn)
+            Double.TryParse(sNumber, dReturn)
         Catch ex As Exception
-            iReturn = 0
+            dReturn = 0
         End Try
 
-        Return iReturn
+        Return dReturn
     End Function
 
     Public Function StringToInteger(ByVal sNumber As String) As Integer
@@ -446,13 +446,13 @@ Partial Module modGlobal
         ' Adding 100 keeps at least three digits, so subtracting 1 from year "00" gives 99 and the
         ' last-two-digit Substring always works. For example, "05" gives 105, then 104, then "04",
         ' so DateFrom is 7/1/04.
-        Dim txtPrevYear As Integer = Val(FiscalYear) + 100
+        Dim prevYear As Integer = Val(FiscalYear) + 100
         sb.Append("7")
         sb.Append("/")
         sb.Append("1")
         sb.Append("/")
-        txtPrevYear -= 1
-        sb.Append((Val(txtPrevYear.ToString.Substring(txtPrevYear.ToString.Length - 2, 2))).ToString.PadLeft(2, "0"c))
+        prevYear -= 1
+        sb.Append((Val(prevYear.ToString.Substring(prevYear.ToString.Length - 2, 2))).ToString.PadLeft(2, "0"c))
         ' Both dates are built as month/day/two-digit year text. CDate reads them with the current
         ' culture and its two-digit-year window, so FiscalYear is expected as two digits.
         DateFrom = CDate(sb.ToString)
@@ -501,8 +501,8 @@ Partial Module modGlobal
 
         'For this form we display the termination date for the selected employee unless the form is read only
         ownerStatus = Nothing
-        Dim fyDistSEIDhd As String
-        fyDistSEIDhd = Employee.GetSEIDStringForEmployee(emp, False)
+        Dim fySeid As String
+        fySeid = Employee.GetSEIDStringForEmployee(emp, False)
 
         If (mode <> DATA_FORM_MODE.DATA_MODE_READ_ONLY) Then
             ownerStatus = Employee.GetTerminationString(emp)
@@ -537,7 +537,7 @@ Partial Module modGlobal
             ' empinfo1(1) is appended whenever the caption is visible, regardless of the check on
             ' empinfo1 just above.
             If EntryPoint._mainForm.lblExtRefCaption.Visible Then .Append(Space(1)) : .Append(empinfo1(1))
-            If Not String.IsNullOrEmpty(fyDistSEIDhd) Then .Append(Space(1)) : .Append(fyDistSEIDhd)
+            If Not String.IsNullOrEmpty(fySeid) Then .Append(Space(1)) : .Append(fySeid)
         End With
         hpKeyStr = sb.ToString
 

@@ -373,7 +373,7 @@ Public Class ucControlGroup
     End Sub
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
-            Dim KeepAspectRatio As Boolean
+            Dim isHighDpi As Boolean
             Dim factor As Double = 1
             Dim factorlabel As Double = 1
             Dim addPixels As Integer = 0
@@ -382,9 +382,9 @@ Public Class ucControlGroup
             ' At 120 DPI or more (125% scaling and up), box widths grow by 1.25, the control by
             ' 1.5 and the left edge moves 40 pixels right. Below that every factor stays 1.
             Using g As System.Drawing.Graphics = Me.CreateGraphics
-                KeepAspectRatio = g.DpiX >= 120
+                isHighDpi = g.DpiX >= 120
             End Using
-            If KeepAspectRatio Then
+            If isHighDpi Then
                 factor = 1.5
                 factorlabel = 1.25
                 addPixels = 40

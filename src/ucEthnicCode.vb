@@ -351,16 +351,16 @@ Public Class ucEthnicCode
             With Me
                 ' At 120 DPI or more the control widens by 1.5, boxes widen by 1.25 (28 becomes
                 ' 35) and the first box moves 40 further right, so firX becomes 157.
-                Dim hi As Boolean
+                Dim isHighDpi As Boolean
                 Using g As Graphics = .CreateGraphics
-                    hi = g.DpiX >= 120
+                    isHighDpi = g.DpiX >= 120
                 End Using
                 Dim origsize As Drawing.Size = New Drawing.Size(479, 26)
                 Dim rangesize As Drawing.Size = New Drawing.Size(524, 26)
                 Dim pWidth As Double = 1
                 Dim pHeight As Double = 1
                 Dim addShift As Integer = 0
-                If hi Then
+                If isHighDpi Then
                     pWidth = 1.5
                     pHeight = 1.25
                     addShift = 40

@@ -126,7 +126,7 @@ Public Class ucJobCategory
                     If (Me.Controls.ContainsKey(ckey)) Then
                         Dim tb As TELTANORTextBox = Controls.Item(ckey)
                         tb.Text = values(idx - 1)
-                        If (CurrCodeDef.Type = 0) Then
+                        If (CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then
                             FormatNumericTextBox(tb)
                         End If
                     End If
@@ -149,10 +149,10 @@ Public Class ucJobCategory
             If (Me.Controls.ContainsKey(ckey)) Then
                 Dim tb As TELTANORTextBox = Controls.Item(ckey)
 
-                If (CurrCodeDef.Type = 0) Then
+                If (CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then
                     sValues(i - 1) = FormatNumericTextBox(tb)
                 ElseIf padvalues Then
-                    ' Non-type-0 codes are padded with spaces to CurrCodeDef.Length.
+                    ' Non-numeric codes are padded with spaces to CurrCodeDef.Length.
                     sValues(i - 1) = CoreRoutines.GetFixedLengthString(tb.Text, CurrCodeDef.Length, " "c, True)
                 Else
                     sValues(i - 1) = tb.Text
@@ -207,7 +207,7 @@ Public Class ucJobCategory
             If (Me.Controls.ContainsKey(ckey)) Then
                 Dim tb As TELTANORTextBox = Controls.Item(ckey)
                 tb.Text = s(idx)
-                If (CurrCodeDef.Type = 0) Then
+                If (CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then
                     FormatNumericTextBox(tb)
                 End If
             End If
@@ -225,7 +225,7 @@ Public Class ucJobCategory
             Dim ckey As String = "qtbCode" & idx.ToString
             If (Me.Controls.ContainsKey(ckey)) Then
                 Dim tb As TELTANORTextBox = Controls.Item(ckey)
-                If (CurrCodeDef.Type = 0) Then
+                If (CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then
                     s(idx - 1) = FormatNumericTextBox(tb)
                 Else
                     s(idx - 1) = CoreRoutines.GetFixedLengthString(tb.Text, CurrCodeDef.Length, " "c, True)
@@ -313,7 +313,7 @@ Public Class ucJobCategory
 
         'Only format *if* the user decides not to set the current code
         'to an alphanumeric value
-        If (CurrCodeDef.Type <> 0) Then Exit Sub
+        If (CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then Exit Sub
 
         Dim ckey As String
 
@@ -336,7 +336,7 @@ Public Class ucJobCategory
 
         'Only format *if* the user decides not to set the current code
         'to an alphanumeric value
-        If (CurrCodeDef.Type <> 0) Then Exit Sub
+        If (CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then Exit Sub
 
         ctb = CType(sender, TELTANORTextBox)
         ' A type-0 box is formatted as soon as it passes validation.
@@ -345,7 +345,7 @@ Public Class ucJobCategory
 
     Private Sub btnPayCodeSelections_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPayCodeSelections.Click
         Try
-            If (CurrCodeDef.Type = 0) Then
+            If (CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric) Then
                 ' Boxes are formatted before the selector opens so it starts from the same values
                 ' GetValues would return.
                 FormatNumericTextBoxes(sender, e)
@@ -407,9 +407,9 @@ Public Class ucJobCategory
             Dim rangeIncrement As Integer = singleIncrement + 2
             Dim textBoxStart As Integer = 117 + iAdditionalRangeLabelOffset
             Dim currentLocationy As Integer = qtbCode1.Location.Y
-            Dim lblLocationX As Integer = 7
+            Dim lblLocationY As Integer = 7
 
-            Dim dluid As Integer = textBoxStart + textIncrement
+            Dim labelStartX As Integer = textBoxStart + textIncrement
             Dim lblRangeLenY As Integer = 13
             Dim rangeIncrementLabel As Integer = 2 * textIncrement + 22
 
@@ -451,10 +451,9 @@ Public Class ucJobCategory
                             Me.Controls.Add(lblRangeX)
 
                             With lblRangeX
-                                ' Dash k is placed at 147 + 82 * (k - 1). The value 7 is used here
-                                ' as the label's Y. The label is created only the first time Range
-                                ' is chosen and later only shown or hidden.
-                                .Location = New System.Drawing.Point(dluid + (rangeIncrementLabel * (lblRangeIndex - 1)), lblLocationX)
+                                ' Dash k is placed at 147 + 82 * (k - 1). The label is created only
+                                ' the first time Range is chosen and later only shown or hidden.
+                                .Location = New System.Drawing.Point(labelStartX + (rangeIncrementLabel * (lblRangeIndex - 1)), lblLocationY)
                                 .Visible = bVis
                                 .BringToFront()
                             End With
@@ -483,8 +482,8 @@ Public Class ucJobCategory
                         Dim labelName As String = rlname & labelIndex.ToString
 
                         If Me.Controls.ContainsKey(labelName) Then
-                            Dim lblRange As Label = CType(Me.Controls.Item(labelName), Label)
-                            lblRange.Visible = bVis
+                            Dim rangeLabel As Label = CType(Me.Controls.Item(labelName), Label)
+                            rangeLabel.Visible = bVis
                         End If
                     End If
                 Next

@@ -366,15 +366,15 @@ Public Class ucLeaveGroups
     ''' </summary>
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Try
-            Dim gm As Boolean
+            Dim isHighDpi As Boolean
             Using g As Graphics = CreateGraphics()
-                gm = (g.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
+                isHighDpi = (g.DpiX >= 120) 'Increase Size Of Search Dialog Boxes 120 DPI
             End Using
             Dim widthMultiplier, heightMultiplier As Double
             widthMultiplier = 1.0
             heightMultiplier = 1.0
             Dim dLeft As Int32 = 0
-            If gm Then
+            If isHighDpi Then
                 widthMultiplier = 1.5
                 heightMultiplier = 1.25
                 dLeft = 40

@@ -286,7 +286,7 @@ Public Class ucMFPayType
                 Dim ctlname As String = "qtbCode" & idx.ToString
                 If (Me.Controls.ContainsKey(ctlname)) Then
                     Dim c As TELTANORTextBox = DirectCast(Me.Controls(ctlname), TELTANORTextBox)
-                    c.TextAlign = CType(CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)), HorizontalAlignment)
+                    c.TextAlign = CType(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right), HorizontalAlignment)
                     ' Both branches give Alphanumeric, so digit-only entry comes from
                     ' NumericKeyPressCheck, not ContentSpec.
                     c.ContentSpec = CType(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANOREnumerations.TELTANORTextSpec.Alphanumeric, TELTANOREnumerations.TELTANORTextSpec.Alphanumeric), TELTANOREnumerations.TELTANORTextSpec)
@@ -375,14 +375,14 @@ Public Class ucMFPayType
             ' is 42, offset 51, lblOffset 53 and rangeOffset 106. At 120 DPI, CType rounds 52.5 to
             ' 52, giving offset 61, lblOffset 63 and rangeOffset 126. The range size becomes 776
             ' by 26.
-            Dim gq As Boolean
+            Dim isHighDpi As Boolean
             Using g As Graphics = Me.CreateGraphics()
-                gq = g.DpiX >= 120
+                isHighDpi = g.DpiX >= 120
             End Using
             Dim gfactor As Double = 1
             Dim gfactorW As Double = 1
             Dim gOffset As Integer = 0
-            If gq = True Then
+            If isHighDpi = True Then
                 gfactor = 3 / 2
                 gfactorW = 5 / 4
                 gOffset = 40

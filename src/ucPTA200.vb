@@ -51,11 +51,11 @@ Public Class ucPTA200
             .Rows.Add(dr)
             For i As Integer = 0 To EntryPoint._PayLocationDataTable.Rows.Count - 1
                 Try
-                    Dim db As String = EntryPoint._PayLocationDataTable.Rows.Item(i).Item("KeyCol").ToString()
+                    Dim siteCode As String = EntryPoint._PayLocationDataTable.Rows.Item(i).Item("KeyCol").ToString()
                     dr = .NewRow
                     ' Codes are stored trimmed, while the all-sites entry keeps four spaces.
-                    dr.Item("Value") = Trim(db.ToString())
-                    dr.Item("Description") = db.ToString.PadRight(4, " "c) & " - " & EntryPoint._PayLocationDataTable.Rows.Item(i).Item("Description").ToString.PadRight(30, " "c)
+                    dr.Item("Value") = Trim(siteCode)
+                    dr.Item("Description") = siteCode.PadRight(4, " "c) & " - " & EntryPoint._PayLocationDataTable.Rows.Item(i).Item("Description").ToString.PadRight(30, " "c)
                     .Rows.Add(dr)
                 Catch ex As Exception
 
@@ -146,14 +146,14 @@ Public Class ucPTA200
 
     Public Shared Sub Send(ByRef msgSend As String)
 
-        Dim S_S_Code As String
+        Dim msgType As String
         Dim prefixDiNo As String
         Dim prefixFyYear As String
         Dim prefixSite As String
         Dim suffixQueueName As String
         Dim pstr As String
 
-        S_S_Code = "00"
+        msgType = "00"
         prefixDiNo = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo.PadLeft(3, "0"c)
         prefixFyYear = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear.PadLeft(4, "0"c)
         prefixSite = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserSite.PadLeft(4, "0"c)
@@ -163,7 +163,7 @@ Public Class ucPTA200
 
         ' The header is 80 characters: 2 + 3 + 4 + 4 + 37 + 30 for the queue name. The body from
         ' GetData follows it.
-        msgSend = S_S_Code & prefixDiNo & prefixFyYear & prefixSite & Space(37) & suffixQueueName & pstr
+        msgSend = msgType & prefixDiNo & prefixFyYear & prefixSite & Space(37) & suffixQueueName & pstr
 
     End Sub
 

@@ -37,16 +37,16 @@ Public Class ucPYB000
     ''' </summary>
     Public Shared Sub Send(ByRef msgSend As String)
 
-        Dim strSiteNo As String = "00"
+        Dim strMsgType As String = "00"
         ' PadLeft never truncates, so a longer value moves every later field.
         Dim struserno As String = TELTANORClass.UserDiNo.PadLeft(3, "0"c)
         Dim struserYr As String = TELTANORClass.UserYear.PadLeft(4, "0"c)
-        Dim strDistNo As String = TELTANORClass.UserSite.PadLeft(4, "0"c)
-        Dim srtAppInfo As String = "pyb005st.!pjsch.!pact         "
+        Dim strSite As String = TELTANORClass.UserSite.PadLeft(4, "0"c)
+        Dim strAppInfo As String = "pyb005st.!pjsch.!pact         "
         Dim strAppData As String
         strAppData = frmReport.PYB000.GetData()
 
-        msgSend = strSiteNo & struserno & struserYr & strDistNo & Space(37) & srtAppInfo & strAppData
+        msgSend = strMsgType & struserno & struserYr & strSite & Space(37) & strAppInfo & strAppData
     End Sub
     Public Sub ClearField()
 

@@ -151,12 +151,12 @@ Public Class ucPYB010
         Dim sbString As New System.Text.StringBuilder(4000)
         With frmReport.PYB010
             sbString.Append(GetFixedLengthString(.qtxtBxRepTitle3.Text, 30, " "c, True))
-            sbString.Append(GetFixedLengthString(.qtxtBxYr.Text.ToString, 2, "0"c, False))
+            sbString.Append(GetFixedLengthString(.qtxtBxYr.Text, 2, "0"c, False))
             ' Writes the one-character key (A, O, C, R, P or V) from dtSelect, so each key must
             ' stay a single character.
             sbString.Append(.qcmbMode.SelectedValue.ToString())
-            sbString.Append(GetFixedLengthString(.txtBatchFrom.Text.ToString, 4, "0"c, False))
-            sbString.Append(GetFixedLengthString(.txtBatchTo.Text.ToString, 4, "0"c, False))
+            sbString.Append(GetFixedLengthString(.txtBatchFrom.Text, 4, "0"c, False))
+            sbString.Append(GetFixedLengthString(.txtBatchTo.Text, 4, "0"c, False))
             Dim optionStr As String
             optionStr = .qcmbOption.SelectedValue.ToString
             ' Site area by option. Option 0 writes the logon site, then 95 blank 4-char slots.
@@ -194,23 +194,23 @@ Public Class ucPYB010
     ''' Shared, so it reaches the panel through frmReport.PYB010 rather than Me.
     ''' </summary>
     Public Shared Sub Send(ByRef msgSend As String)
-        Dim strDI As String = "00"
+        Dim strMsgType As String = "00"
         Dim strUser As String = TELTANORClass.UserDiNo.PadLeft(3, "0"c)
         Dim strYear As String = TELTANORClass.UserYear.PadLeft(4, "0"c)
         Dim strOrg As String = TELTANORClass.UserSite.PadLeft(4, "0"c)
-        Dim sbString As String
+        Dim strJobCode As String
         ' The two job strings are the same length, so the data that follows starts at the same
         ' offset whichever job is chosen.
         If frmReport.PYB010.qcmbOption.SelectedValue.ToString = "2" Then
-            sbString = "pyb100st.!pjsch.!pact         "
+            strJobCode = "pyb100st.!pjsch.!pact         "
         Else
-            sbString = "pyb110st.!pjsch.!pact         "
+            strJobCode = "pyb110st.!pjsch.!pact         "
         End If
         Dim strVariableData As String = frmReport.PYB010.GetData
         ' Header layout: 2-char "00", 3-char user number, 4-char year, 4-char site, 37 blanks, a
         ' 30-char job string, then the panel data from GetData. Every field is fixed width, so
         ' changing any width shifts everything after it.
-        msgSend = strDI & strUser & strYear & strOrg & Space(37) & sbString & strVariableData
+        msgSend = strMsgType & strUser & strYear & strOrg & Space(37) & strJobCode & strVariableData
 
     End Sub
 

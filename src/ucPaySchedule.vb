@@ -123,13 +123,13 @@ Public Class ucPaySchedule
         Dim intSecondStarter As Integer = CInt(codeCount / 2) + 1
         Dim intGap As Integer = CInt(codeCount / 2)
         For intIndex As Integer = intSecondStarter To codeCount
-            Dim strOldCtrlKey As String = "qtbCode" + intIndex.ToString
-            Dim strNewCtrlKey As String = "qtbCode" + (intIndex - intGap).ToString
+            Dim strMovedKey As String = "qtbCode" + intIndex.ToString
+            Dim strTargetKey As String = "qtbCode" + (intIndex - intGap).ToString
 
-            Dim ctrlNewItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(strOldCtrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-            Dim ctrlOldItem As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(strNewCtrlKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+            Dim ctrlMoved As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(strMovedKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+            Dim ctrlTarget As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(strTargetKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
 
-            ctrlNewItem.Location = New Point(ctrlOldItem.Location.X, 29)
+            ctrlMoved.Location = New Point(ctrlTarget.Location.X, 29)
         Next
 
     End Sub
@@ -425,14 +425,14 @@ Public Class ucPaySchedule
 
             ' At 120 DPI or more, widths are scaled. For example, QTBWidth becomes 73 * 1.25,
             ' stored as the Integer 91, and the control width becomes 930 * 1.5 = 1395.
-            Dim useBiggerScreenMerge As Boolean
+            Dim isHighDpi As Boolean
             Using g As Graphics = Me.CreateGraphics()
-                useBiggerScreenMerge = (g.DpiX >= 120)
+                isHighDpi = (g.DpiX >= 120)
             End Using
             Dim fmx As Double = 1
             Dim fmy As Double = 1
             Dim gapX As Integer = 0
-            If useBiggerScreenMerge Then
+            If isHighDpi Then
                 fmx = 1.5
                 fmy = 1.25
                 gapX = 40
@@ -446,7 +446,7 @@ Public Class ucPaySchedule
             Dim LBLWidth As Integer = 9 + QTBWidth
             Dim SPCWidth As Integer = 2 + LBLWidth
             Dim L1StartX As Integer = 117 + gapX
-            Dim L1W As Integer = Me.qtbCode1.Location.Y
+            Dim firstRowY As Integer = Me.qtbCode1.Location.Y
             Dim L1EndX As Integer = L1StartX + QTBWidth
             Dim L2W As Integer = 2 * QTBWidth + 22
             Dim Y1 As Integer = 7
@@ -465,7 +465,7 @@ Public Class ucPaySchedule
                     Dim ctrlTB As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKeyPrefix & intIndex.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If ctrlTB Is Nothing Then Exit For
                     If intIndex Mod 2 = 0 Then
-                        ctrlTB.Location = New Point(L1StartX + (CInt(intIndex / 2) - 1) * L2W + SPCWidth, L1W)
+                        ctrlTB.Location = New Point(L1StartX + (CInt(intIndex / 2) - 1) * L2W + SPCWidth, firstRowY)
                         Dim secondTBNo As Integer = CInt(intIndex / 2)
                         Dim ctrlRangeKey As String = ctrlRange & secondTBNo.ToString
                         Dim ctrlRangeLabel As Label = Nothing
@@ -491,7 +491,7 @@ Public Class ucPaySchedule
                     Else
                         ' Odd boxes start each pair. (intIndex - 1) / 2 is a whole number here, so
                         ' box 2k+1 starts pair k+1.
-                        ctrlTB.Location = New Point(L1StartX + CInt((intIndex - 1) / 2) * L2W, L1W)
+                        ctrlTB.Location = New Point(L1StartX + CInt((intIndex - 1) / 2) * L2W, firstRowY)
                     End If
                     ctrlTB.BringToFront()
                 Next
@@ -503,7 +503,7 @@ Public Class ucPaySchedule
                 For intIndex As Integer = 2 To Me.Count
                     Dim ctrlTB As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlKeyPrefix & intIndex.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If ctrlTB Is Nothing Then Exit For
-                    ctrlTB.Location = New Point(L1StartX + (intIndex - 1) * LBLWidth, L1W)
+                    ctrlTB.Location = New Point(L1StartX + (intIndex - 1) * LBLWidth, firstRowY)
                     If intIndex Mod 2 = 0 Then
                         Dim secondTBNo As Integer = CInt(intIndex / 2)
                         Dim ctrlRangeKey As String = ctrlRange & secondTBNo.ToString

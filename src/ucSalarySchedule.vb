@@ -575,7 +575,7 @@ Public Class ucSalarySchedule
             Dim rangeBoxOffset As Integer = boxSpacing + 2
             Dim minLocation As Integer = 117 + dpiOffset
             Dim originalYCoord As Integer = qtbCode1.Location.Y
-            Dim elaboratedSpacing As Integer = minLocation + rangeDivider
+            Dim labelStartX As Integer = minLocation + rangeDivider
             Dim lblYCoord As Integer = 7
             Dim nextBoxOffset As Integer = 2 * rangeDivider + 22
 
@@ -583,7 +583,7 @@ Public Class ucSalarySchedule
             Dim lblName As String = "lblRange_"
 
             ' True only for Range; both branches use it to set label visibility.
-            Dim mode As Boolean = selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range
+            Dim showRangeLabels As Boolean = selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range
 
             'Provide cues for the items in the various scenarios
             If selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range Then
@@ -615,7 +615,7 @@ Public Class ucSalarySchedule
                         If Me.Controls.ContainsKey(newRange) Then
                             rangeLbl = CType(Me.Controls.Item(newRange), Label)
 
-                            rangeLbl.Visible = mode
+                            rangeLbl.Visible = showRangeLabels
                             rangeLbl.BringToFront()
                         Else
                             rangeLbl = New Label
@@ -631,8 +631,8 @@ Public Class ucSalarySchedule
                                 ' right edge of the "from" box, so the dash fills the gap before
                                 ' the "to" box. The position is set only when the label is first
                                 ' created.
-                                .Location = New Point(elaboratedSpacing + (nextBoxOffset * (newRangeIdx - 1)), lblYCoord)
-                                .Visible = mode
+                                .Location = New Point(labelStartX + (nextBoxOffset * (newRangeIdx - 1)), lblYCoord)
+                                .Visible = showRangeLabels
                                 .BringToFront()
                             End With
                         End If
@@ -660,9 +660,9 @@ Public Class ucSalarySchedule
                         Dim newRange As String = lblName & newRangeIdx.ToString
 
                         If Me.Controls.ContainsKey(newRange) Then
-                            ' Labels are only hidden here, since mode is False, and never removed.
+                            ' Labels are only hidden here, since showRangeLabels is False, and never removed.
                             ' The next switch to Range finds them again by name.
-                            CType(Me.Controls(newRange), Label).Visible = mode
+                            CType(Me.Controls(newRange), Label).Visible = showRangeLabels
                         End If
                     End If
                 Next

@@ -155,25 +155,25 @@ Public Class ucWorkLocation
             Const gLookOffset As Integer = INTERCONTROL_OFFSET + TEXT_CONTDIST_OFFSET
             Dim LabelRangeTopOffset As Integer = RANGE_LABEL_TOP_OFFSET
             ' Width of one from–to pair plus its gap. At normal DPI: 2*30 + (9 + 11 + 2) = 82.
-            Dim excodeWidth As Integer = 2 * PCODEWIDTH + (INTERCONTROL_OFFSET + gLookOffset + TEXT_CONTDIST_OFFSET)
-            Const LabelOffsetName As String = "qtbCode"
-            Const RangeLabelOffsetName As String = "lblRange_"
+            Dim pairWidth As Integer = 2 * PCODEWIDTH + (INTERCONTROL_OFFSET + gLookOffset + TEXT_CONTDIST_OFFSET)
+            Const TextBoxNamePrefix As String = "qtbCode"
+            Const RangeLabelNamePrefix As String = "lblRange_"
             Dim bShowRange As Boolean = selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range
 
             If selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range Then
                 Me.Size = CLIENTSIZERANGE
 
                 For i As Integer = 2 To Count
-                    Dim curText As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(Me.Controls(LabelOffsetName + i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+                    Dim curText As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(Me.Controls(TextBoxNamePrefix + i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If curText Is Nothing Then Exit For
                     If i Mod 2 = 0 Then
                         ' Even box is the "to" code, placed after its "from" box. At normal DPI,
                         ' box 2 goes to 117 + 0*82 + 41 = 158 and box 4 to 117 + 82 + 41 = 240.
-                        curText.Location = New Point(PSTARTOFFSET + ((CInt(i / 2) - 1) * excodeWidth + PTEXTDIST), gYPos)
+                        curText.Location = New Point(PSTARTOFFSET + ((CInt(i / 2) - 1) * pairWidth + PTEXTDIST), gYPos)
                         ' i is even here, so i / 2 converts to a whole number. Pair 1 is boxes
                         ' 1-2, pair 2 is boxes 3-4.
                         Dim gIndex As Integer = i / 2
-                        Dim gLabelKey As String = RangeLabelOffsetName + gIndex.ToString
+                        Dim gLabelKey As String = RangeLabelNamePrefix + gIndex.ToString
                         Dim gLBLx As Label = Nothing
                         ' Dash labels are named lblRange_N and made once per pair, then reused. A
                         ' reused label keeps the position it got when it was made.
@@ -190,7 +190,7 @@ Public Class ucWorkLocation
                             With gLBLx
                                 ' Dash sits just right of the pair's "from" box: 147 + 82*(N - 1)
                                 ' at normal DPI, so pair 1 is at 147 and pair 2 at 229.
-                                .Location = New Point(gXStartOffset + excodeWidth * (gIndex - 1), LabelRangeTopOffset)
+                                .Location = New Point(gXStartOffset + pairWidth * (gIndex - 1), LabelRangeTopOffset)
                                 .Visible = bShowRange
                                 .BringToFront()
                             End With
@@ -199,20 +199,20 @@ Public Class ucWorkLocation
                     Else
                         ' Odd box is the "from" code and starts a new pair. (i - 1) / 2 is whole
                         ' for odd i, so box 3 goes to 117 + 1*82 = 199.
-                        curText.Location = New Point(PSTARTOFFSET + (CInt((i - 1) / 2)) * excodeWidth, gYPos)
+                        curText.Location = New Point(PSTARTOFFSET + (CInt((i - 1) / 2)) * pairWidth, gYPos)
                     End If
                     curText.BringToFront()
                 Next
             Else
                 For i As Integer = 2 To Count
-                    Dim curText As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(Me.Controls(LabelOffsetName + i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+                    Dim curText As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(Me.Controls(TextBoxNamePrefix + i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If curText Is Nothing Then Exit For
                     ' Single mode spaces every box one code width plus 9 apart. Box 2 gets 117 +
                     ' 39 = 156, the designer position.
                     curText.Location = New Point(PSTARTOFFSET + (i - 1) * PCONTROLDIST, gYPos)
                     If i Mod 2 = 0 Then
                         Dim gIndex As Integer = i / 2
-                        Dim gLabelKey As String = RangeLabelOffsetName + gIndex.ToString
+                        Dim gLabelKey As String = RangeLabelNamePrefix + gIndex.ToString
                         ' Labels made for range mode are only hidden here, never removed.
                         If Controls.ContainsKey(gLabelKey) Then
                             Dim gLBLx As Label = DirectCast(Controls(gLabelKey), Label)

@@ -18,13 +18,13 @@ Friend Class uctlTELTANORNetGridNumbered
     Protected Overrides Sub OnRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
         ' Zeros pad the number to the digit count of RowCount, so with 120 rows, row 7 shows as
         ' 007.
-        Dim iRowIndex As String = (e.RowIndex + 1).ToString()
+        Dim rowNumberText As String = (e.RowIndex + 1).ToString()
 
-        While iRowIndex.Length < MyBase.RowCount.ToString().Length
-            iRowIndex = "0" & iRowIndex
+        While rowNumberText.Length < MyBase.RowCount.ToString().Length
+            rowNumberText = "0" & rowNumberText
         End While
 
-        Dim oSize As SizeF = e.Graphics.MeasureString(iRowIndex, Me.Font)
+        Dim oSize As SizeF = e.Graphics.MeasureString(rowNumberText, Me.Font)
 
         ' The header only widens, to the text width plus 20 pixels, and never narrows.
         If MyBase.RowHeadersWidth < CInt((oSize.Width + 20)) Then
@@ -33,7 +33,7 @@ Friend Class uctlTELTANORNetGridNumbered
 
         Dim b As Brush = SystemBrushes.ControlText
 
-        e.Graphics.DrawString(iRowIndex, Me.Font, b, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - oSize.Height) / 2))
+        e.Graphics.DrawString(rowNumberText, Me.Font, b, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - oSize.Height) / 2))
 
         MyBase.OnRowPostPaint(e)
     End Sub
