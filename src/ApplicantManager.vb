@@ -78,7 +78,7 @@ Public Class ApplicantManager
                 ' flag at 0, six-character number at 1 to 6, reserved flag at 7, then 20 filler; 1
                 ' + 6 + 1 + 20 = 28. Exceptions are swallowed, leaving any field not yet parsed
                 ' unset.
-                str = GetFixedLengthString(str, 28, " "c, True)
+                str = GetFixedLengthString(str, SIZE, " "c, True)
                 Me.OdometerFound = HPYesNoToBoolean(str.Substring(0, 1))
                 Me.OdometerNumber = str.Substring(1, 6)
                 Me.OdometerReservedFlag = HPYesNoToBoolean(str.Substring(7, 1))

@@ -333,7 +333,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                     RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
                     _IsProcessing = False
-                Case STR_04, "05"
+                Case STR_04, STR_05
                     RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetResolvedAcctClassFromPseudoCode
                     RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessGetResolvedAcctClassFromPseudoCode
                     RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout

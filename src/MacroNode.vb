@@ -16,10 +16,10 @@ Public Class MacroNode
         Name = pName
         Text = pName
         Tag = "M"
-        ImageKey = 14.ToString
+        ImageKey = TREE_MACRONODE.ToString
     End Sub
     Sub New()
-        ImageKey = 14.ToString
+        ImageKey = TREE_MACRONODE.ToString
     End Sub
     Public Property Links() As System.Collections.ArrayList
         Get

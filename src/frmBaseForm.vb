@@ -96,7 +96,7 @@ Public Class frmBaseForm
         End If
     End Sub
 
-    'Added for Master Details and other table driven screens : bug # 1617
+    'Added for Master Details and other table driven screens
     Protected Overridable Sub GetFormData()
     End Sub
 #Region " Form Functionality "
@@ -782,7 +782,6 @@ Public Class frmBaseForm
             End If
 
         End If
-        'usecase 1088
         'Specific Cleanup / Save settings AFTER helping user make the right decision to save.
         SaveSettings()
         _InstanceCount -= 1

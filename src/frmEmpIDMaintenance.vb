@@ -154,7 +154,7 @@ Public Class frmEmpIDMaintenance
             Else
                 ' OdometerCheck mode only reads IsOdometered from the result. The SSN and ExtRef
                 ' fields are zero-filled to widths 9 and 6, and txtExtRef.MaxLength is also 6.
-                Dim checkReq As New GlobalServerCalls.CheckDuplicateExtRefRequest(currDist, New String("0"c, 9), New String("0"c, 6), GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.OdometerCheck)
+                Dim checkReq As New GlobalServerCalls.CheckDuplicateExtRefRequest(currDist, New String("0"c, 9), New String("0"c, EMP_EXT_REF_LEN), GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.OdometerCheck)
                 Try
                     isOdo = GlobalServerCalls.CheckDuplicateExtRef(_MySocketProxy, checkReq).IsOdometered
                     CurrDistrictOdometerMapDic.Add(CurrentEmployee.District, isOdo)
@@ -1190,7 +1190,7 @@ Public Class frmEmpIDMaintenance
 
             ' Only the editable path sends the typed text. The odometered path sends six zeros,
             ' matching the branch in ShowExtRefPanel.
-            Dim newExtref As String = IIf(txtExtRef.Editable, txtExtRef.Text, New String("0"c, 6))
+            Dim newExtref As String = IIf(txtExtRef.Editable, txtExtRef.Text, New String("0"c, EMP_EXT_REF_LEN))
 
             Dim newExtRefReq As GlobalServerCalls.CheckDuplicateExtRefRequest = _
                 New GlobalServerCalls.CheckDuplicateExtRefRequest(CurrentEmployee.District, CurrentEmployee.SSN, newExtref, GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.Update)
@@ -1543,7 +1543,7 @@ Public Class frmEmpIDMaintenance
                 ' length. Unassigned codes show "N/A" unmasked.
                 Dim display As String = Me.CurrEIDCodeValue.EIDCode
                 If Not IsValueAssigned() Then
-                    display = "N/A" 'added on 7/20/2015: OASIS-935
+                    display = "N/A"
                 Else
                     'Changed GetMaskedString to GetMaskedExpression to handle "available" EIDCodes.
                     If Access = UserSecurityManager.EIDAccess.NoView Then display = GetMaskedExpression(display, "*", display.Length, True)

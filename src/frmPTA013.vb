@@ -90,7 +90,7 @@ Public Class frmPTA013
                     e.SuppressKeyPress = True
                     e.Handled = True
                     If qgrdHours.RowIndex < (qgrdHours.RowCount - 1) Then
-                        qgrdHours.CurrentCell = qgrdHours(5, qgrdHours.RowIndex + 1)
+                        qgrdHours.CurrentCell = qgrdHours(_GRD_WEEK1_INDEX, qgrdHours.RowIndex + 1)
                         qgrdHours.BeginEdit(True)
                     End If
                     Exit Sub
@@ -699,7 +699,7 @@ too:
             DisplayMsg("Add Complete")
             ' Column 5 is WEEK1. The new row is last because ProcessPTAReturn appends it and no
             ' column is sortable.
-            qgrdHours.CurrentCell = qgrdHours(5, qgrdHours.RowCount - 1)
+            qgrdHours.CurrentCell = qgrdHours(_GRD_WEEK1_INDEX, qgrdHours.RowCount - 1)
             qgrdHours.BeginEdit(True)
         Else
             DisplayMsg("Add Failed")
@@ -1034,7 +1034,7 @@ too:
             If _TimeCardDataTable.Rows.Count = 0 Then
                 DisplayMsg("No records found")
             Else
-                qgrdHours.CurrentCell = qgrdHours(5, 0)
+                qgrdHours.CurrentCell = qgrdHours(_GRD_WEEK1_INDEX, 0)
                 qgrdHours.BeginEdit(True)
             End If
 

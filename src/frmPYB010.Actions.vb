@@ -75,7 +75,7 @@ Partial Public Class frmPYB010
             ' Unlike the branches above, this one does not parse PbcRecord. The record starts from
             ' udtBatch as declared, and only the fields set below come from the grid. It is sent
             ' with no action prefix and under transaction "05" instead of "04".
-            Case _strNewLiteral, "Open"  'open
+            Case _strNewLiteral, _strOpenLiteral2  'open
                 udtBatch.PbcRefDist = UserDiNo
                 udtBatch.PbcRefYear = UserYear
                 udtBatch.PbcStatus = "O"
@@ -232,7 +232,7 @@ Partial Public Class frmPYB010
                 Me.mnuActionReOpen.Enabled = True
                 Me.mnuActionClose.Enabled = False
                 Me.mnuActionOpen.Enabled = False
-            Case "Open"
+            Case _strOpenLiteral
                 Me.mnuActionRelease.Enabled = True
                 Me.mnuActionReOpen.Enabled = False
                 Me.mnuActionClose.Enabled = True
@@ -267,7 +267,7 @@ Partial Public Class frmPYB010
                 Me.mnuActionClose.Enabled = False
                 Me.mnuActionOpen.Enabled = False
                 Me.mnuActionReleaseAll.Enabled = True
-            Case "Open"
+            Case _strOpenLiteral
                 Me.mnuActionRelease.Enabled = True
                 Me.mnuActionReOpen.Enabled = False
                 Me.mnuActionClose.Enabled = True
@@ -322,7 +322,7 @@ Partial Public Class frmPYB010
                 End With
             Case "2"
                 If VerifyData2(Me.qgrdBatches.RowIndex) Then
-                    UpdatePayBatch(_MySocketProxy, "Open", Me.qgrdBatches.RowIndex)
+                    UpdatePayBatch(_MySocketProxy, _strOpenLiteral2, Me.qgrdBatches.RowIndex)
                     If _booSaveSuccessful Then
                         GetPayBatch(_MySocketProxy, UserYear, Me.qgrdBatches.Item("PbcNo", Me.qgrdBatches.RowIndex).Value.ToString)
                         ' RowIndex is -1 when no row is current. holdrowindex then keeps its

@@ -329,7 +329,7 @@ Public Class frmReport
         End Try
 
         'Validate form sizes by setting to default bounds
-        'if the form is not visible on the screen [554]
+        'if the form is not visible on the screen
         CoreRoutines.ValidateFormSizing(Me, 906, 788, 0, 0, -1, -1, -1, -1)
     End Sub
     ''' <summary>
