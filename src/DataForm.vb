@@ -310,14 +310,11 @@ Public Class DataForm
     Private _HatchColor As Drawing.Color
 
     Private Sub UpdateDateTimeInfo()
-        Dim ci As New CultureInfo("en-US", False)
-        Dim dfi As DateTimeFormatInfo = ci.DateTimeFormat
-
         ' Set the Short Date
         tslDate.Text = Now.ToShortDateString
 
         ' Set the current time in "Long" format which includes AM/PM 
-        tslTime.Text = Date.Now.ToLongTimeString.ToString(dfi)
+        tslTime.Text = Date.Now.ToLongTimeString
 
         ' Set the current Site Selection info (e.g. "Yr: 2013 Dist: 733 Site: 105")
         Dim strInfo As String

@@ -14,7 +14,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 		If MH.strCmd = "18" And MH.strOption = STR_02 Then
 
 
-			Dim intLenght As Integer = CType(MH.strRec_Size, Integer)
+			Dim intLength As Integer = CType(MH.strRec_Size, Integer)
 			Dim intNumRecs As Integer = CType(MH.strNum_Recs, Integer)
 			Select Case MH.strStatus
 				Case STR_01 'no information found then
@@ -28,10 +28,10 @@ Partial Public NotInheritable Class GlobalServerCalls
 					' and 161.
 					For i As Integer = 1 To intNumRecs
 						Dim holdData As New Databases.RETSYS.D_STRS_TRANS
-						holdData = holdData.FromString(Mid(strInfo, intIndex, intLenght), EntryPoint._MySocketProxy.ServerDataType)
+						holdData = holdData.FromString(Mid(strInfo, intIndex, intLength), EntryPoint._MySocketProxy.ServerDataType)
 						_holdGetSTRSRecordData.AddRecordToDataset(holdData)
 						_hadDBError = False
-						intIndex += intLenght
+						intIndex += intLength
 					Next
 				Case STR_03
 					_IsProcessing = False
@@ -112,7 +112,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 		If MH.strCmd = "18" And MH.strOption = STR_03 Then
 
 
-			Dim intLenght As Integer = CType(MH.strRec_Size, Integer)
+			Dim intLength As Integer = CType(MH.strRec_Size, Integer)
 			Dim intNumRecs As Integer = CType(MH.strNum_Recs, Integer)
 			Select Case MH.strStatus
 				Case STR_01 'no information found then
@@ -123,10 +123,10 @@ Partial Public NotInheritable Class GlobalServerCalls
 					Dim intIndex As Integer = 1
 					For i As Integer = 1 To intNumRecs
 						Dim holdData As New Databases.RETSYS.D_PERS_TRANS
-						holdData = holdData.FromString(Mid(strInfo, intIndex, intLenght), EntryPoint._MySocketProxy.ServerDataType)
+						holdData = holdData.FromString(Mid(strInfo, intIndex, intLength), EntryPoint._MySocketProxy.ServerDataType)
 						_holdGetPERSRecordData.AddRecordToDataset(holdData)
 						_hadDBError = False
-						intIndex += intLenght
+						intIndex += intLength
 					Next
 				Case STR_03
 					_IsProcessing = False
@@ -197,7 +197,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 		If MH.strCmd = STR_03 And MH.strOption = STR_01 Then
 
 
-			Dim intLenght As Integer = CType(MH.strRec_Size, Integer)
+			Dim intLength As Integer = CType(MH.strRec_Size, Integer)
 			Dim intNumRecs As Integer = CType(MH.strNum_Recs, Integer)
 			Select Case MH.strStatus
 				Case STR_01 'no information found then
@@ -209,9 +209,9 @@ Partial Public NotInheritable Class GlobalServerCalls
 					For i As Integer = 1 To intNumRecs
 						' Each pass assigns Record, so when several records arrive, the last one
 						' is what remains.
-						_holdGetProgOptData.Record = Mid(strInfo, intIndex, intLenght)
+						_holdGetProgOptData.Record = Mid(strInfo, intIndex, intLength)
 						_hadDBError = False
-						intIndex += intLenght
+						intIndex += intLength
 					Next
 				Case STR_03
 					_IsProcessing = False

@@ -342,7 +342,7 @@ Public Class Heuristics
             Dim sFile As String = String.Concat(TELTANORSystem.TELTANORNetBase.TELTANORGlobal.TELTANORPathDataQCCUser & "\Data\", SaveName, ".fuc")
 
             Dim fs As FileStream = Nothing
-            Dim UH As FeatureUseCounters = Nothing
+            Dim counters As FeatureUseCounters = Nothing
 
             If File.Exists(sFile) Then
                 Try
@@ -353,17 +353,17 @@ Public Class Heuristics
                 End Try
 
                 Try
-                    UH = DirectCast(BFormatter.Deserialize(fs), FeatureUseCounters)
+                    counters = DirectCast(BFormatter.Deserialize(fs), FeatureUseCounters)
                 Catch
-                    UH = Nothing
+                    counters = Nothing
                 Finally
                     fs.Close()
                 End Try
             Else
-                UH = Nothing
+                counters = Nothing
             End If
 
-            Return UH
+            Return counters
 
         End Function
 

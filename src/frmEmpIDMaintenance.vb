@@ -851,13 +851,13 @@ Public Class frmEmpIDMaintenance
     End Sub
 
     Public Sub GetData(ByVal data As Object) Implements IDataForm.GetData
-        Dim parser = TryCast(data, Employee)
-        If parser IsNot Nothing Then
+        Dim emp = TryCast(data, Employee)
+        If emp IsNot Nothing Then
             ' The employee's DI0SSN key, used only to fetch the key comments.
-            Dim DiSSN As String = parser.DI0SSNKey
-            Me.CurrentEmployee = parser
+            Dim DiSSN As String = emp.DI0SSNKey
+            Me.CurrentEmployee = emp
             Me.CurrentEmployee.KeyCommentsString = Employee.GetEmployeeKeyComments(_MySocketProxy, DiSSN)
-            Me._MyID = parser.DI0SSNKey & Me.Header & Me.Mode.ToString
+            Me._MyID = emp.DI0SSNKey & Me.Header & Me.Mode.ToString
         End If
         Exit Sub
     End Sub

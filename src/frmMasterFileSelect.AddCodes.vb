@@ -101,7 +101,7 @@ Partial Public Class frmMasterFileSelect
 
                 For intCounter = 0 To arrayEntryValue.Length - 1
                     If Trim(arrayEntryValue(intCounter)) = "" Then Continue For
-                    If arrayEntryValue(intCounter).ToString.Trim = strCode.ToString.Trim Then
+                    If arrayEntryValue(intCounter).Trim = strCode.Trim Then
                         arrayEntryFound(intCounter) = True
                         arrayEntryShowValue(intCounter) = CType(currRow(CodeColumnName), String).PadRight(2, " "c) + " - " + CType(currRow(DescColumnName), String)
                         Exit For
@@ -115,7 +115,7 @@ Partial Public Class frmMasterFileSelect
                 If Format(arrayEntryShowValue(intCounter), "").Length > 5 Then
                     strCode = arrayEntryShowValue(intCounter)
                 Else
-                    strCode = arrayEntryValue(intCounter).ToString.PadRight(2, " "c)
+                    strCode = arrayEntryValue(intCounter).PadRight(2, " "c)
                 End If
                 AddTo(strCode)
             Next
@@ -411,10 +411,10 @@ Partial Public Class frmMasterFileSelect
 
     Private Sub HideListBoxesGeneric()
         Dim intCount As Integer
-        Dim strItemCount As String
+        Dim strCtlName As String
         For intCount = _itemCount To 19            'added 4/6/2016
-            strItemCount = "qlstbx" + intCount.ToString
-            CType(Me.Controls(strItemCount), ListBox).Visible = False
+            strCtlName = "qlstbx" + intCount.ToString
+            CType(Me.Controls(strCtlName), ListBox).Visible = False
         Next
     End Sub
 

@@ -244,11 +244,11 @@ Public Class frmPYB000
 
                 Dim location As String = EntryPoint._PayLocationDataTable.Rows(i)("KeyCol").ToString
 
-                If location.ToString <> "0000" Then
+                If location <> "0000" Then
                     dataRow = .NewRow()
 
-                    dataRow("Value") = Trim(location.ToString)
-                    dataRow("Description") = location.ToString.PadRight(4, " ") & " - " &
+                    dataRow("Value") = Trim(location)
+                    dataRow("Description") = location.PadRight(4, " ") & " - " &
                                              EntryPoint._PayLocationDataTable.Rows(i)("Description").ToString.PadRight(30, " ")
                     .Rows.Add(dataRow)
                 End If
@@ -1023,7 +1023,7 @@ Public Class frmPYB000
             For JX = 0 To Districtin.AcNoFields - 1
                 .FldLen(JX) = Districtin.AcFieldLen(JX)
                 .FldDelimiter(JX) = CChar(Districtin.AcFieldDelim(JX))
-                .FldNumeric(JX) = CBool(IIf(Districtin.AcFieldType(JX) = "N", True, False))
+                .FldNumeric(JX) = (Districtin.AcFieldType(JX) = "N")
             Next
 
             .AcctTitle = Districtin.AcctTitle
@@ -1097,7 +1097,7 @@ Public Class frmPYB000
         txtRegularRate.Text = FormatNumericString(objPayBatchDef.PbdRegularRate, "#,##0.00")
         txtDegreedRate.Text = FormatNumericString(objPayBatchDef.PbdDegreeRate, "#,##0.00")
         txtHoursPerDay.Text = FormatNumericString(objPayBatchDef.PbdHoursDay, "#,##0.00")
-        chkAllowOverride.Checked = If(objPayBatchDef.PbdAllowOveride = "Y", True, False)
+        chkAllowOverride.Checked = (objPayBatchDef.PbdAllowOveride = "Y")
         cmbStaDedProfile.SelectedValue = Trim(objPayBatchDef.PbdStatDedProfile)
 
         cmbPayType.SelectedValue = Trim(objPayBatchDef.PbdPayType)
@@ -1289,8 +1289,8 @@ Public Class frmPYB000
 
     Private Sub qcmbSelectedCode_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles qcmbSelectedCode.SelectedValueChanged
         If qcmbSelectedCode.SelectedValue IsNot Nothing Then
-            LoadTab(CInt(qcmbSelectedCode.SelectedIndex))
-            _CurrentRow = CInt(qcmbSelectedCode.SelectedIndex)
+            LoadTab(qcmbSelectedCode.SelectedIndex)
+            _CurrentRow = qcmbSelectedCode.SelectedIndex
         End If
     End Sub
 

@@ -418,10 +418,8 @@ Partial Public Class frmPYB010
                 ' Only rows whose PbsStatus is exactly "New" are sent as new batch sites. All
                 ' other rows are left as they are.
                 For i = 0 To qgrdBatches.RowCount - 1
-                    Dim strChanged
-                    strChanged = CStr(qgrdBatches.Item("PbsStatus", i).Value.ToString)
 
-                    If CStr(qgrdBatches.Item("PbsStatus", i).Value.ToString) = _strNewLiteral Then 'New Record Needs to be added.
+                    If qgrdBatches.Item("PbsStatus", i).Value.ToString = _strNewLiteral Then 'New Record Needs to be added.
                         AddPayBatchSites(_MySocketProxy, i)
                     End If
                 Next i
@@ -457,7 +455,7 @@ Partial Public Class frmPYB010
                     Dim strChanged As String
                     ' RowChanged "A" marks a row to add and "Y" a row to modify. Any other value
                     ' leaves the row unsent.
-                    strChanged = CStr(qgrdBatches.Item("RowChanged", i).Value.ToString)
+                    strChanged = qgrdBatches.Item("RowChanged", i).Value.ToString
                     Select Case strChanged
                         Case "A" 'Add the new record here
                             UpdatePayBatch(_MySocketProxy, _strNewLiteral, i)

@@ -21,7 +21,7 @@ Public Class frmRecentlyAddedEmployees
 		' path.
 		Try
 			'Add any initialization after the InitializeComponent() call
-			PeformStartupChores()
+			PerformStartupChores()
 		Catch ex As Exception
 
 		End Try
@@ -36,7 +36,7 @@ Public Class frmRecentlyAddedEmployees
 
 #Region " Form handling methods "
 
-	Private Sub PeformStartupChores()
+	Private Sub PerformStartupChores()
 		SetupToolbarAndMenus()
 		_SSManager = New TELTANORStatusStripManager(Me)
 		With _SSManager

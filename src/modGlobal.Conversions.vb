@@ -21,7 +21,7 @@ Partial Module modGlobal
             actin.FldDelimiter(i) = CChar(Districtin.AcFieldDelim(i))
             ' Only a field type of exactly "N" is numeric. Anything else is treated as
             ' non-numeric.
-            actin.FldNumeric(i) = CBool(IIf(Districtin.AcFieldType(i) = "N", True, False))
+            actin.FldNumeric(i) = (Districtin.AcFieldType(i) = "N")
         Next i
         actin.AcctTitle = Districtin.AcctTitle
         actin.AllowLookUp = True

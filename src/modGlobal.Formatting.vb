@@ -117,11 +117,11 @@ Partial Friend Module modGlobal
 		If theString Is Nothing Then Return retVal
 		If theSize = 0 Then Return {theString}
 		If theSize >= theString.Length Then Return {theString}
-		Dim copy As Integer = CInt(Math.Ceiling(theString.Length / theSize))
+		Dim pieceCount As Integer = CInt(Math.Ceiling(theString.Length / theSize))
 		Dim StringLength As Integer = theString.Length
-		ReDim retVal(copy - 1)
+		ReDim retVal(pieceCount - 1)
 		Dim startPosition As Integer = 0
-		For ctr As Integer = 0 To copy - 1
+		For ctr As Integer = 0 To pieceCount - 1
 			If StringLength - startPosition >= theSize Then
 				retVal(ctr) = theString.Substring(startPosition, theSize)
 			Else
@@ -420,11 +420,11 @@ Partial Friend Module modGlobal
 		If Not IsNumeric(value) Then Return Nothing
 		If value.Length >= 4 Then Return value.Substring(0, 4)
 		Try
-			Dim retVal As Integer = CInt(value)
-			If retVal > 49 Then
+			Dim yearNo As Integer = CInt(value)
+			If yearNo > 49 Then
 				Return "19" & value
-			ElseIf retVal < 10 Then
-				value = GetFormattedNumericValue(retVal, 0, 2)
+			ElseIf yearNo < 10 Then
+				value = GetFormattedNumericValue(yearNo, 0, 2)
 			End If
 			Return "20" & value
 		Catch ex As Exception

@@ -206,7 +206,7 @@ Public Class ucBargainingUnit
         Try
             ' If the icon cannot be loaded, the error is swallowed and the button is left without
             ' an image.
-            btnPayCodeSelections.Image = CType(TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap(), Image)
+            btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
             btnPayCodeSelections.Text = ""
         Catch ex As Exception
 
@@ -353,7 +353,7 @@ Public Class ucBargainingUnit
             Dim lblOffset = lblRangeW + 2
             Dim qTextLeft = 117 + offset
             Dim txtY = qtbCode1.Location.Y
-            Dim lblY = qTextLeft + CInt(txtW)
+            Dim hyphenX = qTextLeft + txtW
             Dim lblTop = 7
             Dim textxAdj = (2 * txtW) + 22
             Dim _prefix = "qtbCode"
@@ -391,7 +391,7 @@ Public Class ucBargainingUnit
                                 ' Dash l sits at 117 + 21 + 64 * (l - 1) at 96 DPI, e.g. 138 for
                                 ' the first pair. That is just left of the pair's second box at
                                 ' 149.
-                                .Location = New Point(lblY + (textxAdj * (l - 1)), lblTop)
+                                .Location = New Point(hyphenX + (textxAdj * (l - 1)), lblTop)
                                 .Visible = lblVis
                                 .BringToFront()
                             End With

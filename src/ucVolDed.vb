@@ -298,7 +298,7 @@ Public Class ucVolDed
     ''' </summary>
     Private Sub ucPayCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.btnPayCodeSelections.Image = CType(TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap(), Image)
+            Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
             Me.btnPayCodeSelections.Text = ""
         Catch ex As Exception
         End Try
@@ -368,18 +368,18 @@ Public Class ucVolDed
                         If idx Mod 2 = 0 Then ' code
                             qt.Location = New System.Drawing.Point(tbStartX + ((CInt(idx / 2) - 1) * rowGap + extraLeftGap), tbY)
                             Dim labIdx As Integer = CInt(idx / 2)
-                            Dim theTag As String = lblPrefix & labIdx.ToString()
+                            Dim lblName As String = lblPrefix & labIdx.ToString()
                             Dim lbl As Label = Nothing
                             ' Hyphen labels are made once, named lblRange_1, lblRange_2 and so on.
                             ' An existing label is only shown or hidden, never moved, so a later
                             ' layout with other spacing leaves its hyphen at the first position.
-                            If Me.Controls.ContainsKey(theTag) Then
-                                lbl = CType(Me.Controls(theTag), Label)
+                            If Me.Controls.ContainsKey(lblName) Then
+                                lbl = CType(Me.Controls(lblName), Label)
                                 lbl.Visible = IsRange
                                 lbl.BringToFront()
                             Else
                                 lbl = New Label
-                                lbl.Name = theTag
+                                lbl.Name = lblName
                                 lbl.Text = Me.lblRange.Text
                                 lbl.Font = Me.lblRange.Font
                                 Me.Controls.Add(lbl)
@@ -406,9 +406,9 @@ Public Class ucVolDed
                         qt.Location = New System.Drawing.Point(tbStartX + ((idx - 1) * gapWidth), tbY)
                         If idx Mod 2 = 0 Then ' code
                             Dim labIdx As Integer = CInt(idx / 2)
-                            Dim theTag As String = lblPrefix & labIdx.ToString()
-                            If Me.Controls.ContainsKey(theTag) Then
-                                Dim lbl As Label = CType(Me.Controls(theTag), Label)
+                            Dim lblName As String = lblPrefix & labIdx.ToString()
+                            If Me.Controls.ContainsKey(lblName) Then
+                                Dim lbl As Label = CType(Me.Controls(lblName), Label)
                                 lbl.Visible = IsRange
                             End If
                         End If
@@ -507,15 +507,15 @@ Public Class ucVolDed
                 If idx Mod 2 = 0 Then ' code
                     qt.Location = New System.Drawing.Point(tbStartX + ((CInt(idx / 2) - 1) * rowGap + extraLeftGap), tbY)
                     Dim labIdx As Integer = CInt(idx / 2)
-                    Dim theTag As String = lblPrefix & labIdx.ToString()
+                    Dim lblName As String = lblPrefix & labIdx.ToString()
                     Dim lbl As Label = Nothing
-                    If Me.Controls.ContainsKey(theTag) Then
-                        lbl = CType(Me.Controls(theTag), Label)
+                    If Me.Controls.ContainsKey(lblName) Then
+                        lbl = CType(Me.Controls(lblName), Label)
                         lbl.Visible = IsRange
                         lbl.BringToFront()
                     Else
                         lbl = New Label
-                        lbl.Name = theTag
+                        lbl.Name = lblName
                         lbl.Text = Me.lblRange.Text
                         lbl.Font = Me.lblRange.Font
                         Me.Controls.Add(lbl)

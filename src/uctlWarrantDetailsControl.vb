@@ -24,12 +24,11 @@ Public Class uctlWarrantDetailsControl
         ' This builds fixed-width text: a header row and a value row for the main fields, the same
         ' for the second-row fields, then the account grid.
         Dim sSB As New System.Text.StringBuilder
-        Dim iWidth As Integer = 0
         Dim iaColumnWidths As New Generic.SortedList(Of Integer, Integer)
         Dim iaColumns As New Generic.SortedList(Of Integer, Integer)
         Dim saHeaders As New Generic.SortedList(Of Integer, String)
         Dim saDetails As New Generic.SortedList(Of Integer, String)
-        Dim iColumnTotal, iRowTotal As Integer
+        Dim iColumnTotal, iRowPass As Integer
 
         iColumnTotal = 0
 
@@ -79,9 +78,9 @@ Public Class uctlWarrantDetailsControl
         saDetails(13) = txtS.Text.Trim
 
         'Add the header and data rows to the string builder
-        For iRowTotal = 1 To 2
+        For iRowPass = 1 To 2
             For i As Integer = 0 To iaColumns.Count - 1
-                Select Case iRowTotal
+                Select Case iRowPass
                     Case Is = 1
                         ' PadLeft right-aligns the text and never truncates it. For example,
                         ' "4318.10" in width 11 becomes "    4318.10". A value longer than its
@@ -123,11 +122,11 @@ Public Class uctlWarrantDetailsControl
         saDetails(4) = txtContract.Text.Trim
 
         sSB.AppendLine()
-        For iRowTotal = 1 To 2
+        For iRowPass = 1 To 2
             ' The column lists still hold keys 5 to 13 from the first block, so this loop stops at
             ' a fixed 4 instead of using Count.
             For i As Integer = 0 To 4
-                Select Case iRowTotal
+                Select Case iRowPass
                     Case Is = 1
                         sSB.Append(saHeaders(i).PadLeft(iaColumns(i), " "))
                     Case Is = 2
