@@ -251,12 +251,6 @@ Public Class DataForm
         'Hatch Brush used to paint the Background
         Dim hBr As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DiagonalBrick, Color.White, Color.Silver)
 
-        'DefineBackground colors
-        Dim cb As New Drawing2D.ColorBlend
-        ' This blend is never assigned to a brush; the background uses only the hatch brush.
-        cb.Colors = {Color.White, Color.Silver, Color.Gray}
-        cb.Positions = {0.0F, 0.5F, 1.0F}
-
         'Define the foreground colors
         e.Graphics.FillRectangle(hBr, picCanvas.ClientRectangle)
 

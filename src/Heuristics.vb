@@ -270,7 +270,6 @@ Public Class Heuristics
                     ' employee leave a value of 4.
                     localHeuristic.EmployeeUsageDictionary.Add(emp.DI0SSNKey, 0)
                 End If
-                Dim dicCount As Integer = localHeuristic.EmployeeUsageDictionary.Count
 
             Catch ex As Exception
                 ' let's not worry about ithis

@@ -205,7 +205,6 @@ Public Class frmBaseForm
                 End Select
             ElseIf TypeOf (c) Is ToolStripSplitButton Then
                 'The current master is the selected handler
-                Dim tsb As ToolStripSplitButton = DirectCast(c, ToolStripSplitButton)
             ElseIf TypeOf (c) Is ToolStripDropDownButton Then
                 Dim tsdd As ToolStripDropDownButton = DirectCast(c, ToolStripDropDownButton)
                 'The current master is the selected handler
@@ -225,8 +224,7 @@ Public Class frmBaseForm
             Dim nX, nY As Integer
             nX = CInt(X)
             nY = CInt(Y)
-            Dim pt As Point = New Point(nX, nY)
-            Me.Location = pt
+            Me.Location = New Point(nX, nY)
         Catch ex As Exception
             Me.Location = New Point(0, 0)
         End Try
@@ -333,7 +331,6 @@ Public Class frmBaseForm
     Protected Overridable Sub SetFormMode(ByVal formMode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE)
         'use the collected component collection to set the enable states of form controls
         If _FormControlsDictionary.ContainsKey("grp1") Then
-            Dim c As System.ComponentModel.IComponent = _FormControlsDictionary("grp1")
 
             If formMode = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.DF_MODE_LINK Then
                 'disable everything
@@ -883,8 +880,7 @@ Public Class frmBaseForm
     Public Overridable Sub GetData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.GetData
         Dim emp As Employee = TryCast(data, Employee)
         If emp IsNot Nothing Then
-            Dim DI As String = emp.DI0SSNKey
-            _CurrentEmployee.KeyCommentsString = Employee.GetEmployeeKeyComments(EntryPoint._MySocketProxy, DI)
+            _CurrentEmployee.KeyCommentsString = Employee.GetEmployeeKeyComments(EntryPoint._MySocketProxy, emp.DI0SSNKey)
             _MyID = emp.DI0SSNKey & Me.Header & Me.Mode.ToString
             GetFormData()
         End If

@@ -874,7 +874,6 @@ too:
     End Sub
 
     Private Sub qgrdFields_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles qgrdHours.CellValueChanged
-        Dim rowIndex As Int32 = e.RowIndex
     End Sub
 #End Region
 

@@ -139,7 +139,6 @@ Partial Module modGlobal
                 If RecordBuffers(i) Is Nothing OrElse RecordBuffers(i).Trim = "" Then
                 Else
                     TotRecs = TotRecs + 1
-                    Dim Temp As String = Mid(RecordBuffers(i), pos, RecordLen)
                     S2C(TotRecs - 1) = Mid(RecordBuffers(i), pos, RecordLen)
                     pos = pos + RecordLen
                 End If

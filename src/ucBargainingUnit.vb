@@ -79,7 +79,6 @@ Public Class ucBargainingUnit
 
     Public Sub ClearField()
         On Error Resume Next
-        Dim values(Count - 1) As String
         ' All ten boxes are cleared, including hidden ones, so a lower Count cannot leave stale
         ' values behind.
         For x = 1 To 10

@@ -99,7 +99,6 @@ Public Class ucEthnicCode
     End Property
     Public Sub ClearField()
         On Error Resume Next
-        Dim strValue(Count - 1) As String
         For x As Integer = 1 To 10
             Dim tbDataCtrl As TELTANORSystem.GUI.Controls.TELTANORTextBox
             Dim ctlName As String = "qtbCode" & x.ToString

@@ -95,7 +95,6 @@ Public Class ucLeaveGroups
     Public Sub ClearField()
         On Error Resume Next
         'clear each of the controls
-        Dim values() As String = New String(Me.Count - 1) {}
         Dim ctrlName As String
         For ctr = 1 To 10
             ctrlName = "qtbCode" & ctr.ToString
