@@ -301,16 +301,10 @@ Public Class ucBargainingUnit
                 FormatNumericTextBoxes(sender, e)
             End If
 
-            Static currKey As String = String.Empty
-
-            Dim key As String = CurrDist & CurrSortMode.ToString()
-
             ' The unit list is fetched for the current district and sort mode on every click.
             CurrDataTable = MasterfileDataCache.PERPAY_M_BARG_UNIT_CACHE.GetAllForDistrict(
                 CurrDist,
                 CType(CurrSortMode, MasterfileDataCache.MasterfileSortMode))
-
-            currKey = key
 
             ' A new picker is built on every click. Because the field is WithEvents, ReturnData
             ' and SetupData are wired to that new instance.

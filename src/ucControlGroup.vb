@@ -347,17 +347,11 @@ Public Class ucControlGroup
                 FormatNumericTextBoxes(sender, e)
             End If
 
-            Static pcDist As String = String.Empty
-            Dim secTypeekey As String
-
-            secTypeekey = CurrDist & CurrSortMode.ToString
-
             'Always use the control group table for now
             'Then find a way to correctly get it for all
             'emloyers
             CurrDataTable = MasterfileDataCache.PERPAY_M_CONTROL_GROUP_CACHE.GetAllForDistrict(CurrDist, CurrSortMode)
 
-            pcDist = secTypeekey
             ' A new dialog is created per click. Assigning it to the WithEvents field attaches the
             ' SetupData and ReturnData handlers.
             _SelectorForm = New frmMasterFileSelect("useevents", "controlgrp", _

@@ -326,11 +326,7 @@ Public Class ucEthnicCode
                 Case MasterfileCodeDef.CodeType.Numeric
                     Me.FormatNumericTextBoxes(sender, e)
             End Select
-            Static strOldSortMode As String = ""
-
-            Dim strCurrentSortMode As String = Me.CurrSortMode.ToString
             Me.CurrDataTable = MasterfileDataCache.PERPAY_M_ETHNIC_CACHE.GetAll(CurrSortMode)
-            strOldSortMode = strCurrentSortMode
 
             Me._SelectorForm = New frmMasterFileSelect("useevents", "ethniccode", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
             Me._SelectorForm.ShowDialog()

@@ -336,13 +336,9 @@ Public Class ucLeaveGroups
                 ' values when the selection form reads them.
                 FormatNumericTextBoxes(sender, e)
             End If
-            Static cache As String = String.Empty
-            Dim key As String
-            key = CurrDist & CurrSortMode.ToString
             ' The table is fetched again on every click for the current district and sort mode, so
             ' changing CurrDist or CurrSortMode takes effect on the next open.
             CurrDataTable = MasterfileDataCache.PERPAY_M_ABT_LV_GROUP_CACHE.GetAllForDistrict(CurrDist, CurrSortMode)
-            cache = key
             ' The form is held in the WithEvents field so that its SetupData and ReturnData events
             ' reach the handlers below. A local variable would not raise them here.
             _SelectorForm = New frmMasterFileSelect("useevents", "leavegrp", CurrDataTable, False, CurrSortMode _

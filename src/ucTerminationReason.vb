@@ -305,13 +305,9 @@ Public Class ucTerminationReason
             If CurrCodeDef.Type = MasterfileCodeDef.CodeType.Numeric Then
                 FormatNumericTextBoxes(sender, e)
             End If
-            Static currentKey As String = String.Empty
-            Dim newKey As String
-            newKey = CurrDist & CurrSortMode.ToString
             ' The table is reloaded from the cache on every click for the current district and
             ' sort mode.
             CurrDataTable = MasterfileDataCache.PERPAY_M_TERM_CODE_CACHE.GetAllForDistrict(CurrDist, CurrSortMode)
-            currentKey = newKey
             ' The dialog must be stored in the WithEvents field before ShowDialog so that
             ' SetupData and ReturnData are handled here.
             _SelectorForm = New frmMasterFileSelect("useevents", "terminationreason", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")

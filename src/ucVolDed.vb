@@ -444,14 +444,11 @@ Public Class ucVolDed
     Private Sub btnPayCodeSelections_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPayCodeSelections.Click
         Try
             FormatNumericTextBoxes(sender, e)
-            Static sortFieldName As String = String.Empty
-            Dim tempSortField As String = CurrSortMode.ToString()
             ' The table is reloaded from the cache on every click in the current sort order, which
             ' replaces any table set through CurrDataTable.
             CurrDataTable = MasterfileDataCache.CodeDrivenMasterfileBaseClass(Of
                 MasterfileDataCache.PERPAY_VOL_DEDS_CACHE,
                 TELTANORSystem.Databases.PERPAY.VOL_DEDS).GetAll(CType(CurrSortMode, MasterfileDataCache.MasterfileSortMode))
-            sortFieldName = tempSortField
             ' A new dialog is made for each click, and assigning it to the WithEvents field moves
             ' the SetupData and ReturnData handlers onto it.
             _SelectorForm = New frmMasterFileSelect("useevents", "deductions",

@@ -311,17 +311,10 @@ Public Class ucWorkCalendar
                 FormatNumericTextBoxes(sender, e)
             End If
 
-            Static lastkey As String = String.Empty
-            Dim thiskey As String
-
-            thiskey = CurrDist & CurrFY & CurrSortMode.ToString
-
             ' The table is fetched again on every click, so new CurrDist, CurrFY or CurrSortMode
             ' values apply from the next click. CType between the sort-mode enums maps by
             ' underlying value, so their members must keep the same numbers.
             CurrDataTable = MasterfileDataCache.PERPAY_D_CALENDAR_CACHE.GetAllForDistrictYear(CurrDist, CurrFY, CType(CurrSortMode, MasterfileDataCache.MasterfileSortMode))
-
-            lastkey = thiskey
 
             ' Assigning the WithEvents field hooks SetupData and ReturnData for this form.
             ' ShowDialog is modal, so the click returns only after the picker closes.

@@ -457,16 +457,12 @@ Public Class ucWorkLocation
             ' Formats numeric boxes first so the selector receives the same codes GetValues would
             ' return.
             If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBoxes(sender, e)
-            Static sDist As String = String.Empty
-            Dim DataKey As String = CurrDist + CurrSortMode.ToString()
-
             Dim TempDataTable As DataTable = MasterfileDataCache.DistrictDrivenMasterfileBaseClass(Of MasterfileDataCache.PERPAY_LOCATION_CACHE, TELTANORSystem.Databases.PERPAY.LOCATION).
                 GetAllForDistrict(CurrDist, CurrSortMode)
             Dim dv As DataView = New DataView(TempDataTable)
             ' Only locations flagged W (work locations) are offered.
             dv.RowFilter = "UseFlag = 'W'"
             CurrDataTable = dv.ToTable
-            sDist = DataKey
             ' A new modal selector is made on each click. Its ReturnData and SetupData events are
             ' handled above because it is held WithEvents.
             _SelectorForm = New frmMasterFileSelect("useevents", "workloc", CurrDataTable, False, CurrSortMode, "ComboCode", "ComboName", "DisplayCodeFirst", "DisplayNameFirst")
