@@ -72,8 +72,7 @@ Public NotInheritable Class PTA014Manager
         Dim t As New ServerTaskInfo("HRE", "HRPTA", "GENERAL")
         Dim c As New ServerCommandInfo(t, CMD_ATTENDANCE, opt, location, "N", message)
         If numberOfRecords >= 0 Then c.NumberOfRecords = numberOfRecords.ToString
-        Dim sock As TELTANORSocketProxy = EntryPoint._MySocketProxy
-        With sock
+        With EntryPoint._MySocketProxy
             .CommandInfo = c
             .SendCommand(t, .CommandInfo)
         End With

@@ -150,8 +150,7 @@ Partial Module modGlobal
     Public Function GetStateCodes() As String()
         ' GetNames lists members in order of their underlying values, so the combo follows the
         ' enum's value order, not alphabetical order.
-        Dim vals As String() = [Enum].GetNames(GetType(STATES))
-        Return vals
+        Return [Enum].GetNames(GetType(STATES))
     End Function
 
     Public Sub LoadStatesInCombo(theCombo As TELTANORComboBox)
@@ -338,23 +337,17 @@ Partial Module modGlobal
         Return iReturn
     End Function
     Public Function FormatNumericString(ByVal sNumber As String, Optional ByVal sFormat As String = "#,##0.00") As String
-        Dim sReturn As String
         ' Unparsable text formats as zero, for example "abc" gives "0.00". 1234.5 gives "1,234.50"
         ' with the default pattern.
-        sReturn = Format(StringToDouble(sNumber), sFormat)
-        Return sReturn
+        Return Format(StringToDouble(sNumber), sFormat)
     End Function
 
     Public Function FormatNumericString(ByVal dblNumber As Double, Optional ByVal sFormat As String = "#,##0.00") As String
-        Dim sReturn As String
-        sReturn = dblNumber.ToString(sFormat)
-        Return sReturn
+        Return dblNumber.ToString(sFormat)
     End Function
 
     Public Function FormatNumericString(ByVal intNumber As Integer, Optional ByVal sFormat As String = "#,##0.00") As String
-        Dim sReturn As String
-        sReturn = intNumber.ToString(sFormat)
-        Return sReturn
+        Return intNumber.ToString(sFormat)
     End Function
 
     ''' <summary>

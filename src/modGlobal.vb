@@ -408,8 +408,7 @@ Partial Friend Module modGlobal
     Friend Function IsIntegerInRange(ByVal min As Integer, ByVal max As Integer, ByVal val As Integer) As Boolean
         ' Both ends are inclusive, so min above max always gives False. The value under test
         ' is the last argument, not the first.
-        Dim b As Boolean = (val >= min) AndAlso (val <= max)
-        Return b
+        Return (val >= min) AndAlso (val <= max)
     End Function
 #End Region
 

@@ -170,8 +170,7 @@ Public Class ucPTA210
             ' Four spaces for "All sites", otherwise the trimmed key padded to four characters.
             ' SelectedValue must not be Nothing here, which the Validating handler guards.
             sbData.Append(.qcmbSite.SelectedValue.ToString.PadRight(4, " "c))
-            Dim prepTitle As String = .txtReportTitle.Text
-            sbData.Append(GetFixedLengthString(prepTitle, 30, " "c, True))
+            sbData.Append(GetFixedLengthString(.txtReportTitle.Text, 30, " "c, True))
             sbData.Append(.qcmbTransactionType.SelectedValue.ToString)
 
             ' Pads the body to 299 characters so the level flag lands at position 300. With a

@@ -43,10 +43,8 @@ Public Class ucPYB000
         Dim struserYr As String = TELTANORClass.UserYear.PadLeft(4, "0"c)
         Dim strSite As String = TELTANORClass.UserSite.PadLeft(4, "0"c)
         Dim strAppInfo As String = "pyb005st.!pjsch.!pact         "
-        Dim strAppData As String
-        strAppData = frmReport.PYB000.GetData()
 
-        msgSend = strMsgType & struserno & struserYr & strSite & Space(37) & strAppInfo & strAppData
+        msgSend = strMsgType & struserno & struserYr & strSite & Space(37) & strAppInfo & frmReport.PYB000.GetData()
     End Sub
     Public Sub ClearField()
 
