@@ -198,7 +198,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         ''' </summary>
         Private Sub SetupDataTable()
 
-            Dim MyString As DataColumn
+            Dim dcol As DataColumn
 
             ' If any column fails to add, the Catch leaves the table with only the columns added
             ' before that one.
@@ -208,147 +208,147 @@ Partial Public NotInheritable Class GlobalServerCalls
                 ' which DataColumnCollection.Add would reject as duplicates.
                 STRSRecords = New DataTable
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Report Period"
+                dcol = New DataColumn
+                dcol.ColumnName = "Report Period"
                 ' Every column is text, so amounts, rates and dates are stored as strings and sort
                 ' and compare as text.
-                MyString.DataType = System.Type.GetType("System.String")
+                dcol.DataType = System.Type.GetType("System.String")
                 ' MaxLength is enforced on string columns, so assigning a value longer than 300
                 ' characters throws.
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Year"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Year"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Report Number"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Report Number"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Status"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Status"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Mc Code"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Mc Code"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Acct Code"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Acct Code"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Units"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Units"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Pay Rate"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Pay Rate"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Pay Code"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Pay Code"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Earnings"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Earnings"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Contrib Code"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Contrib Code"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Taxed Contrib Rate"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Taxed Contrib Rate"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Taxed Contrib Amt"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Taxed Contrib Amt"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Pre-tax Contrib Rate"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Pre-tax Contrib Rate"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Pre-tax Contrib Amt"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Pre-tax Contrib Amt"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Service Began"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Service Began"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Service Ended"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Service Ended"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "WR #"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "WR #"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "CC Class Code"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "CC Class Code"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "CC Base Hours"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "CC Base Hours"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Audit ID"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Audit ID"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Audit Date"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Audit Date"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
-                MyString = New DataColumn
-                MyString.ColumnName = "Audit Time"
-                MyString.DataType = System.Type.GetType("System.String")
-                MyString.MaxLength = 300
-                STRSRecords.Columns.Add(MyString)
+                dcol = New DataColumn
+                dcol.ColumnName = "Audit Time"
+                dcol.DataType = System.Type.GetType("System.String")
+                dcol.MaxLength = 300
+                STRSRecords.Columns.Add(dcol)
 
             Catch ex As Exception
 

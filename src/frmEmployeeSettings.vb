@@ -210,7 +210,7 @@ Friend Class frmEmployeeSettings
     Private Function ValidateColors() As Boolean
         'Purpose : make sure employee colors are distinct!
         Dim ErrArray(_EmployeeColors.Length + 2, 1) As Object
-        Dim iCount As Integer
+        Dim highlightSlot As Integer
         Dim HasError As Boolean = False
         Dim iMark As Integer = 0
         For Each obj As System.Drawing.Color In _EmployeeColors
@@ -252,26 +252,26 @@ Friend Class frmEmployeeSettings
         Next
 
         'repeat the test for each employee color and the grid highlight back color
-        iCount = System.Array.IndexOf(_EmployeeColors, _GridHighlightBackColor)
+        highlightSlot = System.Array.IndexOf(_EmployeeColors, _GridHighlightBackColor)
         ' IndexOf gives the first slot holding the row highlight color. A match beyond the active
         ' slots is ignored.
-        If iCount >= 0 AndAlso iCount <= _MaxEmployees - 1 Then
-            Dim str As String = "btnEmp" & (iCount + 1)
+        If highlightSlot >= 0 AndAlso highlightSlot <= _MaxEmployees - 1 Then
+            Dim str As String = "btnEmp" & (highlightSlot + 1)
             str = Me.GroupBox2.Controls.Item(str).Text
-            If ErrArray(iCount, 1) IsNot Nothing AndAlso ErrArray(iCount, 1).ToString.Contains(str) Then
+            If ErrArray(highlightSlot, 1) IsNot Nothing AndAlso ErrArray(highlightSlot, 1).ToString.Contains(str) Then
                 'skip this one, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(iCount, 1) = ErrArray(iCount, 1) & str & ", "
+                    ErrArray(highlightSlot, 1) = ErrArray(highlightSlot, 1) & str & ", "
                 End If
             End If
 
             str = "RowColor"
-            If ErrArray(iCount, 1) IsNot Nothing AndAlso ErrArray(iCount, 1).ToString.Contains(str) Then
+            If ErrArray(highlightSlot, 1) IsNot Nothing AndAlso ErrArray(highlightSlot, 1).ToString.Contains(str) Then
                 'skip this one, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(iCount, 1) = ErrArray(iCount, 1) & str & ", "
+                    ErrArray(highlightSlot, 1) = ErrArray(highlightSlot, 1) & str & ", "
                 End If
             End If
 
@@ -291,8 +291,8 @@ Friend Class frmEmployeeSettings
             str = "FontColor"
             ' This finds the row already holding "RowColor", which may be a slot row from the
             ' check above, so the font color name joins that group.
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "RowColor")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "RowColor")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 
@@ -306,8 +306,8 @@ Friend Class frmEmployeeSettings
                 End If
             End If
             str = "Main Tree FontColor"
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "Main Tree Background")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "Main Tree Background")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 
@@ -321,8 +321,8 @@ Friend Class frmEmployeeSettings
                 End If
             End If
             str = "Employee List Tree FontColor"
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "Employee List Tree Background")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "Employee List Tree Background")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 
@@ -337,7 +337,7 @@ Friend Class frmEmployeeSettings
     Private Function Validate16Colors() As Boolean
         'Purpose : make sure employee colors are distinct!
         Dim ErrArray(_Employee16Colors.Length + 2, 1) As Object
-        Dim iCount As Integer
+        Dim highlightSlot As Integer
         Dim HasError As Boolean = False
         Dim iMark As Integer = 0
         For Each obj As System.Drawing.Color In _Employee16Colors
@@ -375,24 +375,24 @@ Friend Class frmEmployeeSettings
         Next
 
         'repeat the test for each employee color and the grid highlight back color
-        iCount = System.Array.IndexOf(_Employee16Colors, _GridHighlightBackColor)
-        If iCount >= 0 AndAlso iCount <= _MaxEmployees - 1 Then
-            Dim str As String = "btnEmp" & (iCount + 1)
+        highlightSlot = System.Array.IndexOf(_Employee16Colors, _GridHighlightBackColor)
+        If highlightSlot >= 0 AndAlso highlightSlot <= _MaxEmployees - 1 Then
+            Dim str As String = "btnEmp" & (highlightSlot + 1)
             str = Me.GroupBox2.Controls.Item(str).Text
-            If ErrArray(iCount, 1) IsNot Nothing AndAlso ErrArray(iCount, 1).ToString.Contains(str) Then
+            If ErrArray(highlightSlot, 1) IsNot Nothing AndAlso ErrArray(highlightSlot, 1).ToString.Contains(str) Then
                 'skip this one, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(iCount, 1) = ErrArray(iCount, 1) & str & ", "
+                    ErrArray(highlightSlot, 1) = ErrArray(highlightSlot, 1) & str & ", "
                 End If
             End If
 
             str = "RowColor"
-            If ErrArray(iCount, 1) IsNot Nothing AndAlso ErrArray(iCount, 1).ToString.Contains(str) Then
+            If ErrArray(highlightSlot, 1) IsNot Nothing AndAlso ErrArray(highlightSlot, 1).ToString.Contains(str) Then
                 'skip this one, already added
             Else
                 If Not IsAlreadyAdded(ErrArray, str) Then
-                    ErrArray(iCount, 1) = ErrArray(iCount, 1) & str & ", "
+                    ErrArray(highlightSlot, 1) = ErrArray(highlightSlot, 1) & str & ", "
                 End If
             End If
 
@@ -410,8 +410,8 @@ Friend Class frmEmployeeSettings
                 End If
             End If
             str = "FontColor"
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "RowColor")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "RowColor")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 
@@ -425,8 +425,8 @@ Friend Class frmEmployeeSettings
                 End If
             End If
             str = "Main Tree FontColor"
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "Main Tree Background")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "Main Tree Background")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 
@@ -440,8 +440,8 @@ Friend Class frmEmployeeSettings
                 End If
             End If
             str = "Employee List Tree FontColor"
-            Dim counter As Integer = GetPositionForEntry(ErrArray, "Employee List Tree Background")
-            ErrArray(counter, 1) = ErrArray(counter, 1) & str & ", "
+            Dim row As Integer = GetPositionForEntry(ErrArray, "Employee List Tree Background")
+            ErrArray(row, 1) = ErrArray(row, 1) & str & ", "
             If Not HasError Then HasError = True
         End If
 

@@ -332,25 +332,25 @@ Public Class ucTerminationReason
                 useScaling = g.DpiX >= 120
             End Using
             Dim scaleFactor As Double = 1.0
-            Dim scaleFactorHeight As Double = 1.0
+            Dim boxWidthScale As Double = 1.0
             Dim addedOffset As Integer = 0
             If useScaling = True Then
                 scaleFactor = 1.5
-                scaleFactorHeight = 1.25
+                boxWidthScale = 1.25
                 addedOffset = 40
             End If
             Dim singleTxtSize As Size = New Size(CType((479I * scaleFactor), Integer), 26I)
             Dim doubleWidthSize As Size = New Size(CType((524I * scaleFactor), Integer), 26I)
-            Dim smallerControlHeight As Integer = CType((28I * scaleFactorHeight), Integer)
-            Dim textBoxWidths As Integer = smallerControlHeight + 9I
-            Dim textBoxOffsetHeight As Integer = textBoxWidths + 2I
+            Dim scaledBoxWidth As Integer = CType((28I * boxWidthScale), Integer)
+            Dim textBoxStep As Integer = scaledBoxWidth + 9I
+            Dim pairOffset As Integer = textBoxStep + 2I
             Dim textBoxLeft As Integer = 117I + addedOffset
             ' Every box takes the vertical position of the first box. Control height stays 26 in
             ' both modes.
             Dim textBoxTop As Integer = qtbCode1.Location.Y
-            Dim labelLeft As Integer = textBoxLeft + smallerControlHeight
+            Dim labelLeft As Integer = textBoxLeft + scaledBoxWidth
             Dim labelTop As Integer = 7I
-            Dim offsetDist As Integer = 2 * smallerControlHeight + 22I
+            Dim offsetDist As Integer = 2 * scaledBoxWidth + 22I
 
             Dim textBoxNamePrefix As String = "qtbCode"
             Dim labelNamePrefix As String = "lblRange_"
@@ -367,7 +367,7 @@ Public Class ucTerminationReason
                         If i Mod 2 = 0 Then
                             ' i / 2 is floating division, but it is only applied to even i, so no
                             ' rounding occurs.
-                            t.Location = New Point(textBoxLeft + ((CType(i / 2, Int32) - 1) * offsetDist) + textBoxOffsetHeight, textBoxTop)
+                            t.Location = New Point(textBoxLeft + ((CType(i / 2, Int32) - 1) * offsetDist) + pairOffset, textBoxTop)
                             Dim labelNum As Integer = CType(i / 2, Int32)
                             Dim labelName As String = labelNamePrefix & labelNum.ToString
                             Dim lbl As Label = Nothing
@@ -400,7 +400,7 @@ Public Class ucTerminationReason
                     For i As Int32 = 2 To 10
                         Dim t As TELTANORTextBox = Me.Controls(textBoxNamePrefix & i.ToString)
                         If t Is Nothing Then Exit For
-                        t.Location = New Point(textBoxLeft + ((i - 1) * textBoxWidths), textBoxTop)
+                        t.Location = New Point(textBoxLeft + ((i - 1) * textBoxStep), textBoxTop)
                         If i Mod 2 = 0 Then
                             Dim labelNum As Integer = CType(i / 2, Int32)
                             Dim labelName As String = labelNamePrefix & labelNum.ToString
