@@ -538,7 +538,6 @@ Partial Public Class Employee
             'only the last digits of an SSN are logged
             If Spec.SearchCategory = EMP_SEARCH_CATEGORY.SearchBySSN Then
                 Try
-                    strValue = strValue.PadLeft(9)
                     strValue = modGlobal.FormatSSN(Spec.Value)
                     ' A formatted value such as 123-45-6789 keeps the characters from index 7 on,
                     ' giving ***-**-6789.

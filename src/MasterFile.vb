@@ -329,15 +329,15 @@ Public Class MasterFile
     End Property
 
     ''' <summary>
-    ''' PlanRec is the package whose BpkPlan list decides which plans appear.
+    ''' PackageRec is the package whose BpkPlan list decides which plans appear.
     ''' </summary>
-    ReadOnly Property PlanDropdown(District As String, IncludeBlankLine As Boolean, PlanRec As Databases.BENMGT.M_PACKAGE_CODE) As DataTable
+    ReadOnly Property PlanDropdown(District As String, IncludeBlankLine As Boolean, PackageRec As Databases.BENMGT.M_PACKAGE_CODE) As DataTable
         Get
-            Return GetPlanList(District, IncludeBlankLine, PlanRec)
+            Return GetPlanList(District, IncludeBlankLine, PackageRec)
         End Get
     End Property
 
-    Private Function GetPlanList(District As String, IncludeBlankLine As Boolean, PlanRec As Databases.BENMGT.M_PACKAGE_CODE) As DataTable
+    Private Function GetPlanList(District As String, IncludeBlankLine As Boolean, PackageRec As Databases.BENMGT.M_PACKAGE_CODE) As DataTable
         Dim rtn As New DataTable("StatusDataSet")
 
         Try
@@ -367,10 +367,10 @@ Public Class MasterFile
                 Catch ex As Exception
 
                 End Try
-                ' Plans are listed only when the given package admits them. If PlanRec is
+                ' Plans are listed only when the given package admits them. If PackageRec is
                 ' Nothing, CanAssignPlan returns False for every plan, so the list holds at
                 ' most the blank line.
-                If Not IsNothing(obj) AndAlso CanAssignPlan(PlanRec, obj.BpcPlan.PadRight(4, " ")) Then
+                If Not IsNothing(obj) AndAlso CanAssignPlan(PackageRec, obj.BpcPlan.PadRight(4, " ")) Then
                     DR = rtn.NewRow
                     ' Plan codes are padded to four characters, the same width CanAssignPlan
                     ' compares on.
@@ -400,15 +400,15 @@ Public Class MasterFile
     ''' A "$USR" entry anywhere in the package's plan list admits every plan. Otherwise a plan
     ''' is admitted only if some non-blank entry, trimmed and padded to four characters, equals
     ''' the code padded the same way. For example, entry " MED" becomes "MED " and matches code
-    ''' "MED". If PlanRec or its list is Nothing, or an entry is Nothing, the exception ends the
+    ''' "MED". If PackageRec or its list is Nothing, or an entry is Nothing, the exception ends the
     ''' scan and False is returned, so no later entry is tested.
     ''' </summary>
-    Private Function CanAssignPlan(PlanRec As Databases.BENMGT.M_PACKAGE_CODE, code As String) As Boolean
+    Private Function CanAssignPlan(PackageRec As Databases.BENMGT.M_PACKAGE_CODE, code As String) As Boolean
         Dim testCode As String
 
         Try
-            For idx As Integer = 0 To UBound(PlanRec.BpkPlan)
-                testCode = PlanRec.BpkPlan(idx).Trim
+            For idx As Integer = 0 To UBound(PackageRec.BpkPlan)
+                testCode = PackageRec.BpkPlan(idx).Trim
                 If testCode = "$USR" Then Return True
                 If testCode IsNot Nothing AndAlso testCode <> "" AndAlso code.PadRight(4, " ") = testCode.PadRight(4, " ") Then Return True
             Next

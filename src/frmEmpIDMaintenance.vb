@@ -624,15 +624,13 @@ Public Class frmEmpIDMaintenance
     Private Sub UpdateFormCaption()
         If CurrentEmployee IsNot Nothing Then
             Dim currentEmpDistrict As New DISTRICT(Nothing)
-            Dim distText As String = TELTANORClass.UserDiNo
+            Dim distText As String = CurrentEmployee.District
             Dim empName As String = Employee.getDisplayedName(Me.CurrentEmployee)
 
             ' Without a district record the caption shows the district code alone.
             If _DistrictsDictionary.ContainsKey(Me.CurrentEmployee.District) Then
                 currentEmpDistrict = CType(_DistrictsDictionary(Me.CurrentEmployee.District), DISTRICT)
             End If
-
-            distText = CurrentEmployee.District
 
             If currentEmpDistrict.Name IsNot Nothing Then
                 distText = distText & " - " & currentEmpDistrict.Name

@@ -130,13 +130,11 @@ Partial Public Class frmMasterFileSelect
             DisplayStatus("Please select items")
             Exit Sub
         End If
-        Dim strColumn As String = "Description"
-        strColumn = DescByCodeColumnName
+        Dim strColumn As String = DescByCodeColumnName
         For Each selectedItem As Object In qlstBxFrom.SelectedItems
             Dim localItem As DataRowView = TryCast(selectedItem, DataRowView)
             If localItem IsNot Nothing Then
-                Dim value As Object = localItem(strColumn)
-                AddTo(value)
+                AddTo(localItem(strColumn))
             End If
         Next
     End Sub
