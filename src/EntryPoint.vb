@@ -626,16 +626,11 @@ Module EntryPoint
                                 _IsProcessing = False
                                 Exit Select
 
-                            Case 4
-                                remDatabaseEventHandles()
-
-                                _IsProcessing = False
-                                Exit Select
-
                             Case Else
                                 remDatabaseEventHandles()
 
                                 _IsProcessing = False
+                                Exit Select
 
                         End Select
                 End Select

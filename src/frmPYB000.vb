@@ -672,9 +672,6 @@ Public Class frmPYB000
                                 _IsProcessing = False
                                 remDatabaseEventHandles()
                                 _IsProcessing = False
-                            Case 4
-                                remDatabaseEventHandles()
-                                _IsProcessing = False
                             Case Else
                                 remDatabaseEventHandles()
                                 _IsProcessing = False

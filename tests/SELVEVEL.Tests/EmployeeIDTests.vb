@@ -271,29 +271,36 @@ Public Class EmployeeIDTests
     ''' Sets the form's one limit in the limits dialog as the user does (low and high typed in the
     ''' grid, enforcement picked from its list, Save and Close).
     ''' </summary>
-    Private Shared Sub SetLimitInDialog(ByVal df As DataForm, ByVal low As String, ByVal high As String, ByVal enforcement As Integer)
+    ''' <summary>Opens the data form's limits dialog and runs the steps once it shows (it is modal).</summary>
+    Private Shared Sub InLimitsDialog(ByVal df As DataForm, ByVal steps As Action(Of dlgConfigureDataEntryLimits))
         Session.Ui(Sub()
                        Dim t As New Timer With {.Interval = 150}
                        AddHandler t.Tick, Sub()
                                               Dim dlg As dlgConfigureDataEntryLimits = Application.OpenForms.OfType(Of dlgConfigureDataEntryLimits)().FirstOrDefault()
                                               If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
                                               t.Stop()
-                                              With dlg.grdSettings
-                                                  For Each typed As KeyValuePair(Of DataGridViewColumn, String) In {New KeyValuePair(Of DataGridViewColumn, String)(dlg.colLowValue, low), New KeyValuePair(Of DataGridViewColumn, String)(dlg.colHighValue, high)}
-                                                      .CurrentCell = .Item(typed.Key.Index, 0)
-                                                      .BeginEdit(True)
-                                                      .EditingControl.Text = typed.Value
-                                                  Next
-                                                  ' One move from the edited cell onto the list cell edits it, as one click does.
-                                                  .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
-                                                  Application.DoEvents()
-                                                  CType(.EditingControl, ComboBox).SelectedIndex = enforcement
-                                              End With
-                                              dlg.tsmSaveClose.PerformClick()
+                                              steps(dlg)
                                           End Sub
                        t.Start()
                        df.tsmDataEntryLimits.PerformClick()
                    End Sub)
+    End Sub
+
+    Private Shared Sub SetLimitInDialog(ByVal df As DataForm, ByVal low As String, ByVal high As String, ByVal enforcement As Integer)
+        InLimitsDialog(df, Sub(dlg)
+                               With dlg.grdSettings
+                                   For Each typed As KeyValuePair(Of DataGridViewColumn, String) In {New KeyValuePair(Of DataGridViewColumn, String)(dlg.colLowValue, low), New KeyValuePair(Of DataGridViewColumn, String)(dlg.colHighValue, high)}
+                                       .CurrentCell = .Item(typed.Key.Index, 0)
+                                       .BeginEdit(True)
+                                       .EditingControl.Text = typed.Value
+                                   Next
+                                   ' One move from the edited cell onto the list cell edits it, as one click does.
+                                   .CurrentCell = .Item(dlg.colEnforcementType.Index, 0)
+                                   Application.DoEvents()
+                                   CType(.EditingControl, ComboBox).SelectedIndex = enforcement
+                               End With
+                               dlg.tsmSaveClose.PerformClick()
+                           End Sub)
     End Sub
 
     <Fact>
@@ -305,22 +312,14 @@ Public Class EmployeeIDTests
                    End Sub)
         ' A row changed to a value list is checked as one: with no values, Save and Close keeps the dialog.
         Dim stayed As Boolean
-        Session.Ui(Sub()
-                       Dim t As New Timer With {.Interval = 150}
-                       AddHandler t.Tick, Sub()
-                                              Dim dlg As dlgConfigureDataEntryLimits = Application.OpenForms.OfType(Of dlgConfigureDataEntryLimits)().FirstOrDefault()
-                                              If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
-                                              t.Stop()
-                                              dlg.grdSettings.CurrentCell = dlg.grdSettings.Item(dlg.colValidationScope.Index, 0)
-                                              Application.DoEvents()
-                                              CType(dlg.grdSettings.EditingControl, ComboBox).SelectedIndex = DataEntryManager.DataEntryValidationScope.ValueList
-                                              dlg.tsmSaveClose.PerformClick()
-                                              stayed = dlg.Visible
-                                              dlg.tsmClose.PerformClick()
-                                          End Sub
-                       t.Start()
-                       df.tsmDataEntryLimits.PerformClick()
-                   End Sub)
+        InLimitsDialog(df, Sub(dlg)
+                               dlg.grdSettings.CurrentCell = dlg.grdSettings.Item(dlg.colValidationScope.Index, 0)
+                               Application.DoEvents()
+                               CType(dlg.grdSettings.EditingControl, ComboBox).SelectedIndex = DataEntryManager.DataEntryValidationScope.ValueList
+                               dlg.tsmSaveClose.PerformClick()
+                               stayed = dlg.Visible
+                               dlg.tsmClose.PerformClick()
+                           End Sub)
         Assert.True(stayed)
         ' A hard error for any district but 02.
         SetLimitInDialog(df, "02", "02", DataEntryManager.DataEntryEditEnforcementType.HardError)

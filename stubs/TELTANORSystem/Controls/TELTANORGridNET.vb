@@ -269,8 +269,8 @@ Namespace TELTANORSystem.GUI.Controls
             ' Mono's commit of a list cell with text values stores the chosen item's text (again when
             ' a handler ends the edit during the commit): it is set to the item's ValueMember value.
             Dim list As DataGridViewComboBoxCell = TryCast(cell, DataGridViewComboBoxCell)
-            If list IsNot Nothing AndAlso TypeOf list.DataSource Is DataTable AndAlso Not String.IsNullOrEmpty(list.DisplayMember) AndAlso list.Value IsNot Nothing AndAlso ItemHolding(list, list.Value) Is Nothing Then
-                Dim shown As DataRowView = CType(list.DataSource, DataTable).DefaultView.Cast(Of DataRowView)().FirstOrDefault(Function(r) Equals(r(list.DisplayMember), list.Value))
+            If ItemHolding(list, list?.Value) Is Nothing AndAlso Not String.IsNullOrEmpty(list?.DisplayMember) Then
+                Dim shown As DataRowView = ItemHolding(list, list.Value, list.DisplayMember)
                 If shown IsNot Nothing Then list.Value = shown(list.ValueMember) : Exit Sub
             End If
             If cell IsNot Nothing AndAlso cell.IsInEditMode AndAlso Equals(cell.Value, _editStart) Then Exit Sub
@@ -372,11 +372,11 @@ Namespace TELTANORSystem.GUI.Controls
         ' The list's item once it shows the cell's value (-2 before that): another item is a choice.
         Private _listStart As Integer = -2
 
-        ''' <summary>The item of a list cell (bound to a DataTable) whose ValueMember holds the value.</summary>
-        Private Shared Function ItemHolding(ByVal cell As DataGridViewComboBoxCell, ByVal value As Object) As DataRowView
+        ''' <summary>The item of a list cell (bound to a DataTable) whose ValueMember (or the member named) holds the value.</summary>
+        Private Shared Function ItemHolding(ByVal cell As DataGridViewComboBoxCell, ByVal value As Object, Optional ByVal member As String = Nothing) As DataRowView
             If cell Is Nothing OrElse value Is Nothing OrElse Not TypeOf cell.DataSource Is DataTable OrElse String.IsNullOrEmpty(cell.ValueMember) Then Return Nothing
             Dim key As String = If(value.GetType().IsEnum, CInt(value).ToString, value.ToString)
-            Return CType(cell.DataSource, DataTable).DefaultView.Cast(Of DataRowView)().FirstOrDefault(Function(r) CStr(r(cell.ValueMember)) = key)
+            Return CType(cell.DataSource, DataTable).DefaultView.Cast(Of DataRowView)().FirstOrDefault(Function(r) CStr(r(If(member, cell.ValueMember))) = key)
         End Function
 
         ' Mono's data-bound combo cells cannot commit a choice (the item's text is parsed as the
