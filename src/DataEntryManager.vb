@@ -306,8 +306,9 @@ Public Class DataEntryManager
 
         ''' <summary>
         ''' Returning Nothing lets the formatter resolve the type as usual. Only types from this
-        ''' assembly, generic collections from mscorlib and the listed mscorlib types are accepted,
-        ''' and any other type throws SerializationException.
+        ''' assembly, generic collections from mscorlib whose type arguments are themselves
+        ''' accepted, and the listed mscorlib types are accepted; any other type throws
+        ''' SerializationException.
         ''' </summary>
         Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
             ' Only the simple assembly name is compared, so the version, culture and public key
@@ -315,9 +316,22 @@ Public Class DataEntryManager
             Dim asmName As String = New System.Reflection.AssemblyName(assemblyName).Name
             If asmName = GetType(DataEntryManager).Assembly.GetName().Name Then Return Nothing
             If asmName = "mscorlib" Then
-                If typeName.StartsWith("System.Collections.Generic.", StringComparison.Ordinal) OrElse Array.IndexOf(AllowedSystemTypes, typeName) >= 0 Then Return Nothing
+                If (typeName.StartsWith("System.Collections.Generic.", StringComparison.Ordinal) AndAlso Admits(Type.GetType(typeName & ", " & assemblyName))) OrElse Array.IndexOf(AllowedSystemTypes, typeName) >= 0 Then Return Nothing
             End If
             Throw New System.Runtime.Serialization.SerializationException("Unexpected type in saved data entry settings: " & typeName)
+        End Function
+
+        ''' <summary>
+        ''' A type argument is accepted by the same rules, so a collection can't bring in a type
+        ''' the binder would refuse on its own.
+        ''' </summary>
+        Private Shared Function Admits(t As Type) As Boolean
+            If t Is Nothing Then Return False
+            If t.IsArray Then Return Admits(t.GetElementType())
+            If t.Assembly Is GetType(DataEntryManager).Assembly Then Return True
+            If t.Assembly IsNot GetType(String).Assembly Then Return False
+            If Array.IndexOf(AllowedSystemTypes, t.FullName) >= 0 Then Return True
+            Return t.IsGenericType AndAlso t.Namespace = "System.Collections.Generic" AndAlso Array.TrueForAll(t.GetGenericArguments(), AddressOf Admits)
         End Function
     End Class
 
@@ -613,7 +627,7 @@ Public Class DataEntryManager
                             ElseIf .EditType = DataEntryEditType.DateField Then
                                 ' An empty date value passes. A value that does not parse is
                                 ' always a hard error.
-                                If fieldVal Is Nothing Then Continue For
+                                If fieldVal Is Nothing OrElse CStr(fieldVal) = "" Then Continue For
                                 Dim dateFieldVal As DateTime = TELTANORDateTimePicker.ZERO_DATE
                                 If Date.TryParse(CStr(fieldVal), dateFieldVal) = False Then
                                     errTbl.Rows.Add("Error", .FieldName.Trim(), True, CStr(fieldVal), "Invalid Date value.", True, item.EntryConstraint)
@@ -889,7 +903,7 @@ Public Class DataEntryManager
 
                             End Try
                         ElseIf .EditType = DataEntryEditType.DateField Then
-                            If fieldVal Is Nothing Then Continue For
+                            If fieldVal Is Nothing OrElse CStr(fieldVal) = "" Then Continue For
                             Dim dateFieldVal As DateTime = TELTANORDateTimePicker.ZERO_DATE
                             If Date.TryParse(CStr(fieldVal), dateFieldVal) = False Then
                                 errTbl.Rows.Add("Error", .FieldName.Trim(), True, CStr(fieldVal), "Invalid Date value.", True, item.EntryConstraint)

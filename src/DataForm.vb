@@ -1005,7 +1005,8 @@ Public Class DataForm
     ''' <summary>
     ''' Builds the identification text for the employee panel from the user's security settings.
     ''' Index 0 is always drawn. Index 1 is drawn only when the main form shows the external
-    ''' reference caption. Any exception inside returns Nothing instead of the array.
+    ''' reference caption. Any exception inside returns the array as built so far, where a value
+    ''' not reached stays Nothing.
     ''' </summary>
     Private Function EnforceUserSecForDisplayPanel(e As Employee.EMP_DATA) As String()
 
@@ -1190,7 +1191,7 @@ Public Class DataForm
                 End If
             End If
         Catch
-            Return Nothing
+            Return ssnwithdashes
         End Try
         Return ssnwithdashes
 

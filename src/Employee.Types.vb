@@ -173,10 +173,7 @@ Partial Public Class Employee
                 aRetVal.HMName = Mid(stringData, HMNAME_POS, HMNAME_LEN)
                 aRetVal.EmpType = Mid(stringData, EMPTYPE_POS, EMPTYPE_LEN)
                 aRetVal.TermFlag = Mid(stringData, TERMFLAG_POS, TERMFLAG_LEN)
-                ' Substring is zero-based, so the 1-based position is reduced by one. Unlike Mid,
-                ' it throws when the record ends before position 239. The Catch then leaves
-                ' TermDate and every later field at its default.
-                aRetVal.TermDate = DateFromYrMoDyStr(stringData.Substring(TERMDATE_POS - 1, TERMDATE_LEN))
+                aRetVal.TermDate = DateFromYrMoDyStr(Mid(stringData, TERMDATE_POS, TERMDATE_LEN))
                 aRetVal.TermReason = Mid(stringData, TERMREASON_POS, TERMREASON_LEN)
                 aRetVal.Gender = StringToGenderInfo(Mid(stringData, GENDER_POS, GENDER_LEN))
                 aRetVal.WorkLocation = Mid(stringData, WORKLOCATION_POS, WORKLOCATION_LEN)

@@ -18,8 +18,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         If MH.strCmd = "18" And MH.strOption = STR_05 Then      'This also has to be a get PERS option
             Dim Records = _SCB.Records
             ' No cached record means the server returned nothing. The wait is ended with the table
-            ' left unchanged.
+            ' left unchanged, and an error status's message kept.
             If Records(LBound(Records)) Is Nothing Then
+                If MH.strStatus <> STR_03 Then _hadDBError = True : _holdDBError = strInfo
                 _IsProcessing = False
                 Exit Sub
             End If

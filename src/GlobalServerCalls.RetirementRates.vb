@@ -76,8 +76,8 @@ Partial Public NotInheritable Class GlobalServerCalls
     ''' Sends one ExtRef request and blocks until the reply handler clears _IsProcessing.
     ''' _IsProcessing is a single flag for the whole module, so only one request of any kind is
     ''' outstanding at a time. Application.DoEvents keeps the UI responsive while waiting, which
-    ''' also lets other UI code start another call; the leading wait loop queues such a call behind
-    ''' this one.
+    ''' also lets other UI code start another call; the leading wait loop holds such a call until
+    ''' this one's reply has arrived, and this call still returns its own result.
     ''' </summary>
     Public Shared Function GetOdometeredExtRef(ByRef SearchSocket As TELTANORSocketProxy, ByVal parms As GetOdometeredExtRefRequest) As GetOdometeredExtRefResult
         'Check if Currently Processing another request
@@ -103,6 +103,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         _IsProcessing = True
 
         'Reset the result to a new instance
+        ' A lookup started from the UI while another waits in DoEvents runs on that one's stack
+        ' after its reply has arrived; that result is kept here and put back before returning.
+        Dim pendingResult As GetOdometeredExtRefResult = _GetOdometeredExtRefResult
         _GetOdometeredExtRefResult = New GlobalServerCalls.GetOdometeredExtRefResult(Nothing)
 
         'Declare a command structure
@@ -125,7 +128,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         End While
 
         'Return the result
-        Return _GetOdometeredExtRefResult
+        Dim thisResult As GetOdometeredExtRefResult = _GetOdometeredExtRefResult
+        _GetOdometeredExtRefResult = pendingResult
+        Return thisResult
 
     End Function
 
@@ -225,6 +230,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         _IsProcessing = True
 
         'Reset the result to a new instance
+        ' A lookup started from the UI while another waits in DoEvents runs on that one's stack
+        ' after its reply has arrived; that result is kept here and put back before returning.
+        Dim pendingResult As CheckDuplicateExtRefResult = _CheckDuplicateExtRefResult
         _CheckDuplicateExtRefResult = New GlobalServerCalls.CheckDuplicateExtRefResult(Nothing, parms.Mode, False, Nothing)
 
         'Declare a command structure
@@ -244,7 +252,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         End While
 
         'Return the result
-        Return _CheckDuplicateExtRefResult
+        Dim thisResult As CheckDuplicateExtRefResult = _CheckDuplicateExtRefResult
+        _CheckDuplicateExtRefResult = pendingResult
+        Return thisResult
 
     End Function
 
@@ -542,8 +552,9 @@ Partial Public NotInheritable Class GlobalServerCalls
             'No data, go get something to eat, 
             'cause you ain't got shit to do!
             If strRecs(LBound(strRecs)) Is Nothing Then
-                ' An empty reply ends the request with no rows and no error flag, so GetSTRSRates
-                ' returns True with an empty table.
+                ' An empty reply ends the request with no rows. An error status carries no records,
+                ' so its message is kept here, and GetSTRSRates returns False with it.
+                If MH.strStatus <> STR_03 Then _hadDBError = True : _holdDBError = strInfo
                 _IsProcessing = False
                 Exit Sub
             End If

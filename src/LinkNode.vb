@@ -286,6 +286,11 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
             Exit Sub
         End If
         rm = LinkNode.SplitRecords(Precord, LinkNode.BUFFER_LENGTH)
+        ' No slot kept is no records, as above.
+        If rm Is Nothing Then
+            _IsProcessing = False
+            Exit Sub
+        End If
         Application.DoEvents()
         _SearchResults = New LinkNode(0) {}
         For i As Integer = LBound(rm) To UBound(rm)
@@ -348,6 +353,9 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
         cln.ModuleOrTaskFlag = Me.ModuleOrTaskFlag
         cln.ModuleOrTaskName = Me.ModuleOrTaskName
         cln.AdditionalRFU = Me.AdditionalRFU
+        cln.HotKey = Me.HotKey
+        cln.Enabled = Me.Enabled
+        cln.Writable = Me.Writable
         Return cln
 
     End Function

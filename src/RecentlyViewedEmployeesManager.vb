@@ -8,7 +8,7 @@
     <NonSerialized()>
     Private _SubQueueSize As Integer
     Private _SubQueue As New Generic.Queue(Of Employee)
-    Private Shared _BFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+    Private Shared _BFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.Binder = New SavedListBinder()}
     Private Shared ReadOnly _SaveName As String = "RecentlyViewedEmployeesManager"
 
     Public Function ClearEmployee() As Boolean
@@ -295,6 +295,17 @@
 #End Region
 
 #Region " Serialization "
+
+    ' Only the types that make up the saved list may be read back
+    Private Class SavedListBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Dim t As Type = Type.GetType(typeName & ", " & assemblyName)
+            If t Is GetType(RecentlyViewedEmployeesManager) OrElse t Is GetType(Generic.Queue(Of Employee)) OrElse t Is GetType(Employee) OrElse t Is GetType(Employee()) Then Return t
+            Throw New System.Runtime.Serialization.SerializationException("Unexpected type in the recently viewed employees.")
+        End Function
+    End Class
 
     Public Shared Function Serialize(ByVal theRVEM As RecentlyViewedEmployeesManager) As Boolean
 

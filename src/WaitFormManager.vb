@@ -23,9 +23,9 @@ Public Class WaitFormManager
     Friend Shared Sub ShowWaitForm(ByVal theMessage As String)
         'sets the text for notify window
         frmWait.WaitMessage = theMessage
-        ' Calling this again before the previous run has completed throws
-        ' InvalidOperationException, because the worker is still busy.
-        BW.RunWorkerAsync()
+        ' Shown at once: the caller's work that follows holds the UI thread, and the worker's
+        ' completion would only run after it, once CloseWaitForm has already hidden the form.
+        ShowtheForm()
     End Sub
     ''' <summary>
     ''' kills (closes) the wait form. 
@@ -38,11 +38,13 @@ Public Class WaitFormManager
     End Sub
     ''' <summary>
     ''' Displays the wait form, this is the only place where the form is called.
-    ''' SHOW FORM: Shows wait form via backgroundworker
+    ''' SHOW FORM: Shows wait form
     ''' </summary>
     ''' <remarks></remarks>
     Private Shared Sub ShowtheForm()
         _waitForm.Show()
+        ' Painted now, before the UI thread is busy.
+        _waitForm.Refresh()
     End Sub
     ''' <summary>
     ''' If the background worker returns then the form will show

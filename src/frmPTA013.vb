@@ -509,6 +509,8 @@ too:
         If Not VerifyData() Then Return ""
 
         _booSaveSuccessful = False
+        ' This is cleared so a message from an earlier failure is not shown after this save.
+        _errmessage = ""
         Dim strDataString As String = Nothing
 
         Dim strOp, strTType, strTable As String
@@ -548,9 +550,13 @@ too:
         While _IsProcessing = True
             Application.DoEvents() ' do nothing but wait
         End While
+        ' A failed step fails the whole save: no further rows are sent, and the closing step
+        ' still goes out so the server can end the update.
+        Dim stepFailed As Boolean = Not _booSaveSuccessful
 
         'send the grid rows in blocks of 40
         For i As Integer = 0 To CInt(Math.Ceiling(qgrdHours.RowCount / 40) - 1)
+            If stepFailed Then Exit For
 
             EntryPoint._SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
             EntryPoint._SCB.ResetRecords()
@@ -607,14 +613,13 @@ too:
             While _IsProcessing = True
                 Application.DoEvents() ' do nothing but wait
             End While
+            stepFailed = Not _booSaveSuccessful
         Next
 
         strTable = "03"
 
         strDataString = ""
 
-        ' This is cleared so a message from an earlier failure is not shown after this save.
-        _errmessage = ""
         EntryPoint._SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
         EntryPoint._SCB.ResetRecords()
         EntryPoint._SCB.SuppressStatus = True
@@ -623,16 +628,18 @@ too:
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         t = New ServerTaskInfo("HRE", "HRPTA", "GENERAL")
-        SearchSocket.SendCommand(t, New ServerCommandInfo(t, strOp, strTType, strTable, "N", strDataString))
         _IsProcessing = True
+        SearchSocket.SendCommand(t, New ServerCommandInfo(t, strOp, strTType, strTable, "N", strDataString))
 
         While _IsProcessing = True
             Application.DoEvents() ' do nothing but wait
         End While
-        ' This reloads the card from the server after the closing step, replacing the grid
-        ' contents with the stored rows. GetForm also clears _IsDirty.
-        GetForm()
+        If stepFailed Then _booSaveSuccessful = False
         If _booSaveSuccessful = True Then
+            ' This reloads the card from the server after the closing step, replacing the grid
+            ' contents with the stored rows. GetForm also clears _IsDirty. A failed save keeps
+            ' the user's edits.
+            GetForm()
             _IsDirty = False
             DisplayMsg("Update Complete")
         Else

@@ -272,11 +272,15 @@ Partial Public Class frmPYB010
     End Sub
 
     Private Sub tlStrpBttnClose_Click(sender As Object, e As System.EventArgs) Handles CancelCloseF12ToolStripMenuItem.Click, tlStrpBttnClose.Click
-        ' Cancel keeps the form open. Yes and No both go on to close.
+        ' Cancel keeps the form open, and so does Yes when the save fails. No closes without saving.
         If _IsDirty Then
             Dim msgres As DialogResult
             msgres = MessageBox.Show("You have unsaved changes in this form. Do you want to save them before closing?", "Save Dialog", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If msgres = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+            If msgres = System.Windows.Forms.DialogResult.Yes Then
+                tlStrpBttnSave_Click(sender, e)
+                If _IsDirty Then Exit Sub
+            End If
         End If
 
         Me.Close()
@@ -433,6 +437,7 @@ Partial Public Class frmPYB010
                         Case Else
                             LoadProfile0()
                     End Select
+                    _IsDirty = False
                     DisplayMsg("Add Complete")
                 End If
 
@@ -476,6 +481,7 @@ Partial Public Class frmPYB010
                 ' Profile 2 is reloaded only if the flag from the save calls is True.
                 If _booSaveSuccessful = True Then
                     LoadProfile2()
+                    _IsDirty = False
                     DisplayMsg("Update Complete")
                 End If
         End Select

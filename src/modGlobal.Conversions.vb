@@ -168,10 +168,9 @@ Partial Module modGlobal
                 Catch ex As Exception
                 End Try
                 Try
-                    ' Is compares references. A boxed number or an equal string held in a
-                    ' different instance will not match, and the selection is left unchanged.
-                    ' String tags resolve to the String overload below.
-                    If theValue Is theTag Then
+                    ' Equals compares values, so a boxed number matches an equal number. String
+                    ' tags resolve to the String overload below.
+                    If Object.Equals(theValue, theTag) Then
                         theCombo.SelectedIndex = theCount
                         Exit For
                     End If
@@ -464,9 +463,11 @@ Partial Module modGlobal
     End Function
     Friend Function GenderInfoToString(GI As TELTANOREnumerations.GENDERINFO) As String
         Dim theReturnString As String = Space(1)
-        ' Stores the first character of the member name, so Male gives "M". NotRecorded stores a
-        ' single space.
+        ' Stores the first character of the member name, so Male gives "M", except Unisex and TG,
+        ' which store the codes StringToGenderInfo reads (X and G). NotRecorded stores a single space.
         If GI <> TELTANOREnumerations.GENDERINFO.NotRecorded Then theReturnString = GI.ToString.Substring(0, 1)
+        If GI = TELTANOREnumerations.GENDERINFO.Unisex Then theReturnString = "X"
+        If GI = TELTANOREnumerations.GENDERINFO.TG Then theReturnString = "G"
         Return theReturnString
     End Function
     Friend Function StringToGenderInfo(GI As String) As TELTANOREnumerations.GENDERINFO

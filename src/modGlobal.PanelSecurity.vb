@@ -369,9 +369,8 @@ Partial Module modGlobal
                 End If
             End If
         Catch ex As Exception
-            ' Any failure above returns Nothing instead of a partial array, so callers must check
-            ' for Nothing before reading either element.
-            arr = Nothing
+            ' Any failure above returns the array as built so far, so callers must check each
+            ' element for Nothing before reading it.
         End Try
 
         Return arr

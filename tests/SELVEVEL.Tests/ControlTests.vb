@@ -17,6 +17,28 @@ Public Class ControlTests
                    End Sub)
     End Sub
 
+    ''' <summary>A combo item is picked by a number tag equal to its own, not only by the same boxed number.</summary>
+    <Fact>
+    Public Sub ComboItemIsPickedByAnEqualNumberTag()
+        Session.Ui(Sub()
+                       Dim combo As New TELTANORSystem.GUI.Controls.TELTANORComboBox()
+                       combo.Items.AddRange({New TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem("One", 1), New TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem("Two", 2)})
+                       modGlobal.SelectItemByTag(combo, CObj(2))
+                       Assert.Equal(1, combo.SelectedIndex)
+                       combo.Dispose()
+                   End Sub)
+    End Sub
+
+    ''' <summary>A copy of a menu node keeps its hot key and whether it is enabled and writable.</summary>
+    <Fact>
+    Public Sub MenuNodeCopyKeepsItsHotKeyAndState()
+        Dim node As New LinkNode() With {.HotKey = New KeyCombination(Keys.F5), .Enabled = False, .Writable = False}
+        Dim copy As LinkNode = CType(node.Clone(), LinkNode)
+        Assert.Same(node.HotKey, copy.HotKey)
+        Assert.False(copy.Enabled)
+        Assert.False(copy.Writable)
+    End Sub
+
     ''' <summary>
     ''' Every form and user control of the program. Left out: frmMain (the running program's main
     ''' window, which the start test shows), and DataForm and frmEmpIDMaintenance, which are made only

@@ -128,7 +128,11 @@ Public Class EmployeeIDTests
                        Dim nextRef As String = GlobalServerCalls.GetOdometeredExtRef(EntryPoint._MySocketProxy, New GlobalServerCalls.GetOdometeredExtRefRequest("02", False)).ExtRef
                        Assert.Equal("000206", nextRef)
                        req = New GlobalServerCalls.CheckDuplicateExtRefRequest("02", "900000008", "000201", GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.Validate)
+                       ' A check of a free number started from the UI while this one waits keeps its own answer.
+                       Dim nested As GlobalServerCalls.CheckDuplicateExtRefResult = Nothing
+                       EntryPoint._mainForm.BeginInvoke(New Action(Sub() nested = GlobalServerCalls.CheckDuplicateExtRef(EntryPoint._MySocketProxy, New GlobalServerCalls.CheckDuplicateExtRefRequest("02", "900000008", "000999", GlobalServerCalls.CheckDuplicateExtRefRequest.CommandMode.Validate))))
                        Assert.False(GlobalServerCalls.CheckDuplicateExtRef(EntryPoint._MySocketProxy, req).IsExtRefUsable)
+                       Assert.True(nested.IsExtRefUsable)
                    End Sub)
     End Sub
 
@@ -237,7 +241,9 @@ Public Class EmployeeIDTests
                        PickInMainWindow("01900000002")
                        Dim df As DataForm = OpenFromMenu(Of DataForm)("DATAFORM")
                        Dim hours As New TextBox With {.Name = "txtHours", .Text = "45"}
+                       Dim hired As New TextBox With {.Name = "txtHired"}   ' a date with a hard limit, left empty
                        df.Controls.Add(hours)
+                       df.Controls.Add(hired)
                        Try
                            Dim limit As New DataEntryManager.DataEntryConstraint With {
                                .EditType = DataEntryManager.DataEntryEditType.Numeric, .DefaultFieldName = "Hours", .FieldName = "Hours",
@@ -251,7 +257,12 @@ Public Class EmployeeIDTests
                            saved.HighValue = 40
                            DataEntryManager.RetrievedDataEntryLimitsInfo.DataConstraintsDictionary(df.Name) = {New DataEntryManager.DataEntryConstraintDataFormMappingInfo(df, hours, "Text", saved)}
 
-                           Assert.True(DataEntryManager.RegisterDataform(df, {New DataEntryManager.DataEntryConstraintDataFormMappingInfo(df, hours, "Text", limit)}))
+                           Dim dateLimit As New DataEntryManager.DataEntryConstraint With {
+                               .EditType = DataEntryManager.DataEntryEditType.DateField, .DefaultFieldName = "Hired", .FieldName = "Hired",
+                               .DefaultEnforcementType = DataEntryManager.DataEntryEditEnforcementType.HardError,
+                               .DefaultValidationScope = DataEntryManager.DataEntryValidationScope.Range, .DefaultLowValue = #1/1/2020#, .DefaultHighValue = #12/31/2030#}
+                           Assert.True(DataEntryManager.RegisterDataform(df, {New DataEntryManager.DataEntryConstraintDataFormMappingInfo(df, hours, "Text", limit), New DataEntryManager.DataEntryConstraintDataFormMappingInfo(df, hired, "Text", dateLimit)}))
+                           Assert.False(DataEntryManager.GetDataEntryConstraintValidationForControl(df, hired, Nothing).ErrorsOccurred)
                            Dim result As DataEntryManager.DataEntryConstraintValidationInfo = DataEntryManager.GetDataEntryConstraintValidationForDataForm(df)
                            Assert.True(result.ErrorsOccurred)
                            Assert.Equal("Error", CStr(result.ValidationInfoTable.Rows(0)("Exception")))

@@ -74,6 +74,10 @@ Public Class EmployeeTests
     Public Sub AdvancedSearchWithTwoCriteriaListsOnlyEmployeesMeetingBoth()
         Assert.Equal({"NGUYEN, LINDA"}, AdvancedSearch(Sub(f)
                                                            f.ucEmpType.SetValues({"CE"})
+                                                           ' The work location's code is alphanumeric: a letter typed stays.
+                                                           Dim box As Control = f.ucWorkLocation.Controls("qtbCode1")
+                                                           GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW("A"c)), IntPtr.Zero)})
+                                                           Assert.Equal("A", box.Text)
                                                            f.ucWorkLocation.SetValues({"0010"})
                                                        End Sub))
     End Sub
@@ -138,25 +142,36 @@ Public Class EmployeeTests
     ''' <summary>
     ''' Each search record reads back what it writes (the server reads the same layout): the
     ''' extended spec's last field (the voluntary deductions) and the simple spec's work extension,
-    ''' employee ID and reserved area.
+    ''' employee ID and reserved area, and each one's gender.
     ''' </summary>
     <Fact>
     Public Sub SearchSpecsReadBackWhatTheyWrite()
         Dim ex As New Employee.EMPLOYEE_SEARCH_SPEC_EX() With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "01", .Value = "SMITH", .FiscalYear = "26"}
         ex.VolDeds(0) = "VD01"
         ex.LGCodes(0) = "02"
+        ex.Gender = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.GENDERINFO.Unisex
         Dim text As String = ex.ToString(False)
         Assert.Equal(Employee.EMPLOYEE_SEARCH_SPEC_EX.BUFFERSIZE, text.Length)
         Dim back = Employee.EMPLOYEE_SEARCH_SPEC_EX.fromString(text)
         Assert.Equal("VD01", back.VolDeds(0))
         Assert.Equal("02", back.LGCodes(0))
+        Assert.Equal(TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.GENDERINFO.Unisex, back.Gender)
 
-        Dim simple As New Employee.EMPLOYEE_SEARCH_SPEC() With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "01", .FiscalYear = "26", .EmplWorkExtension = "1234567890", .EmpID = "E001", .RFU = ""}
+        Dim simple As New Employee.EMPLOYEE_SEARCH_SPEC() With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "01", .FiscalYear = "26", .EmplWorkExtension = "1234567890", .EmpID = "E001", .RFU = "", .Gender = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.GENDERINFO.TG}
         Dim simpleText As String = simple.ToString(False)
         Assert.Equal(Employee.EMPLOYEE_SEARCH_SPEC.BUFFERSIZE, simpleText.Length)
         Dim simpleBack = Employee.EMPLOYEE_SEARCH_SPEC.fromString(simpleText)
         Assert.Equal("1234567890", simpleBack.EmplWorkExtension)
         Assert.Equal("E001", simpleBack.EmpID)
+        Assert.Equal(TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.GENDERINFO.TG, simpleBack.Gender)
+    End Sub
+
+    ''' <summary>An applicant's record that ends after the employee type still gives his SSN and key.</summary>
+    <Fact>
+    Public Sub ShortApplicantRecordStillGivesHisSsnAndKey()
+        Dim applicant = Employee.EMP_DATA.FromString(("010900000099000042" & "DOE").PadRight(228) & "AP")
+        Assert.Equal("900000099", applicant.SSN_Applicant)
+        Assert.Equal("000000042", applicant.SSN)
     End Sub
 
     ''' <summary>A key the server has no record of gives an empty employee, not the one fetched before it.</summary>

@@ -244,6 +244,15 @@ Public Class PYBTests
                                   f.Close()
                               End Try
                           End Sub, DialogResult.No)
+        ' A change left unsaved: closing asks, and Yes saves it before the screen closes.
+        Session.Answering(Sub()
+                              Dim f As frmPYB010 = OpenFromMenu(Of frmPYB010)("Payroll Batch Control")
+                              TypeInto(f.qgrdBatches, "PbcDesc", RowOf(f.qgrdBatches, "PbcNo", "0007"), "February Regular Payroll")
+                              f.tlStrpBttnClose.PerformClick()
+                              Assert.True(f.IsDisposed)
+                          End Sub, DialogResult.Yes)
+        Assert.Equal("February Regular Payroll", StandInServer.DataStore.ReadLines("pyb/M_PAY_BATCH.txt").Select(Function(l) M_PAY_BATCH.FromString(l, "MPE")).
+                         Single(Function(b) b.PbcNo = "0007").PbcDesc.Trim())
     End Sub
 
     <Fact>

@@ -29,4 +29,27 @@ Public Class StartTests
                    End Sub)
     End Sub
 
+    ''' <summary>The stand-in server has no retirement rates: the request fails with the server's message.</summary>
+    <Fact>
+    Public Sub RetirementRatesTheServerRefusesAreAFailureWithItsMessage()
+        Session.Ui(Sub()
+                       Dim data As New SELVEVEL.GlobalServerCalls.STRSRatesData With {.District = "1", .Year = "26"}
+                       Assert.False(SELVEVEL.GlobalServerCalls.GetSTRSRates(data))
+                       Assert.StartsWith("UNKNOWN COMMAND", data.DBError)
+                   End Sub)
+    End Sub
+
+    ''' <summary>The wait form shows at once, may be asked for again while it shows, and is gone after the close.</summary>
+    <Fact>
+    Public Sub WaitFormShowsDuringTheWorkAndNotAfterIt()
+        Session.Ui(Sub()
+                       SELVEVEL.WaitFormManager.ShowWaitForm("Working")
+                       Assert.True(Application.OpenForms.OfType(Of SELVEVEL.frmWait)().Any(Function(w) w.Visible))
+                       SELVEVEL.WaitFormManager.ShowWaitForm("Still working")
+                       SELVEVEL.WaitFormManager.CloseWaitForm()
+                       Application.DoEvents()
+                       Assert.False(Application.OpenForms.OfType(Of SELVEVEL.frmWait)().Any(Function(w) w.Visible))
+                   End Sub)
+    End Sub
+
 End Class

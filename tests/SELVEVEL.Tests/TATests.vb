@@ -198,6 +198,7 @@ Public Class TATests
                               TypeInto(f.qgrdHours, "WEEK1", 0, "1")
                               f.tlStrpBttnSave.PerformClick()
                               Assert.Equal("Update Failed - FORM 261003 HAS BEEN POSTED - NO CHANGES ALLOWED", Msg(f))
+                              Assert.Equal(1, Val(f.qgrdHours("WEEK1", 0).Value))   ' the refused save keeps the typed hours
                               f.Close()
                           End Sub, DialogResult.No)
     End Sub
